@@ -1,0 +1,61 @@
+Partial Class frmDorberexLibrary
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents _tbMetaData_9 As System.Windows.Forms.TextBox
+	Public WithEvents _tbMetaData_8 As System.Windows.Forms.TextBox
+	Public WithEvents _tbMetaData_7 As System.Windows.Forms.TextBox
+	Public WithEvents _tbMetaData_6 As System.Windows.Forms.TextBox
+	Public WithEvents _tbMetaData_2 As System.Windows.Forms.TextBox
+	Public WithEvents _tbMetaData_1 As System.Windows.Forms.TextBox
+	Public WithEvents _tbMetaData_0 As System.Windows.Forms.TextBox
+	Public WithEvents _lblMetaData_1 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_2 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_3 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_4 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_5 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_6 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_7 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_8 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_9 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_10 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_11 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_12 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_13 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_14 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_15 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_16 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_17 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_18 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_19 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_20 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_21 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_22 As System.Windows.Forms.Label
+	Public WithEvents _lblMetaData_23 As System.Windows.Forms.Label
+    Public WithEvents _LibraryUILabels_0 As System.Windows.Forms.Label
+	Public WithEvents Picture2 As System.Windows.Forms.Panel
+	Public WithEvents _lblMetaData_0 As System.Windows.Forms.Label
+    Public WithEvents fraMetaData As System.Windows.Forms.Panel
+    Public WithEvents tbPreview As System.Windows.Forms.TextBox
+    Public WithEvents _pbToggle_1 As System.Windows.Forms.PictureBox
+    Public WithEvents _pbToggle_2 As System.Windows.Forms.PictureBox
+    Public WithEvents timerImporter As System.Windows.Forms.Timer
+    Public WithEvents cbCategoryPicker As System.Windows.Forms.ComboBox
+    Public WithEvents cbAuthorPicker As System.Windows.Forms.ComboBox
+    Public WithEvents _cmdCategory_1 As System.Windows.Forms.Button
+    Public WithEvents _cmdCategory_0 As System.Windows.Forms.Button
+    Public WithEvents Picture3 As System.Windows.Forms.Panel
+    Public WithEvents fraOrganizer As System.Windows.Forms.Panel
+    Public WithEvents cmdOrganize As System.Windows.Forms.Button
+    Public WithEvents timerKiller As System.Windows.Forms.Timer
+    Public WithEvents cmdCreateBook As System.Windows.Forms.Button
+    Public WithEvents cmdOpenBook As System.Windows.Forms.Button
+    Public WithEvents lstbxBooks As System.Windows.Forms.ListBox
+    Public WithEvents tbEditComment As System.Windows.Forms.TextBox
+    Public WithEvents _cmdEditDetails_0 As System.Windows.Forms.Button
+    Public WithEvents _cmdEditDetails_1 As System.Windows.Forms.Button
+    Public WithEvents Picture1 As System.Windows.Forms.PictureBox
+    Public WithEvents fraEditComment As System.Windows.Forms.Panel
+    Public WithEvents tbBookComment As System.Windows.Forms.TextBox
+    Public WithEvents fraCommentContainer As System.Windows.Forms.Panel
+#End Region
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmDorberexLibrary
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents mnuOpenLibraryFile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSaveALibrary As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuCreateNewLibrary As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHyphen1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuOpen As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHyphen3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuHyphen7 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuHyphen2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuDelete As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuBook As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuMinimize As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHyphen9a As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuViewPreview As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuViewMetaData As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuLocateInLibrary As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuOrganize As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHyphen9 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuCompact As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSettings As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUtilities As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHelpForm As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAbout As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHyphen6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuGoToGutenberg As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuGoToRenvirio As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuMore As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Public WithEvents iuc_CreatePDF As PDFMaker
+    Public WithEvents iuc_CreateImageBook As Imagifier
+    Public WithEvents lstbxCategories As System.Windows.Forms.ListBox
+    Public WithEvents _tbMetaData_5 As System.Windows.Forms.TextBox
+    Public WithEvents _pbToggle_3 As System.Windows.Forms.PictureBox
+    Public WithEvents _cmdEditMeta_1 As System.Windows.Forms.Button
+    Public WithEvents _cmdEditMeta_0 As System.Windows.Forms.Button
+    Public WithEvents _tbMetaData_22 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_23 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_3 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_4 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_21 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_20 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_19 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_18 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_17 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_16 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_15 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_14 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_13 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_12 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_11 As System.Windows.Forms.TextBox
+    Public WithEvents _tbMetaData_10 As System.Windows.Forms.TextBox
+End Class
