@@ -178,6 +178,8 @@ Public Class RdfReader
                             RaiseEvent ItemAdded(Me, New System.EventArgs())
                     End Select
                 Next
+                ' The nodes after the last full thousand are written too.
+                Success = CreateAccessUpdate(Feed, ConnectionString, TemplatePathAndName, DBPathAndName)
 
             Else
                 Feed.ErrorMessage = "Unable to find root <rdf> node"

@@ -218,7 +218,7 @@ Public Class frmGutenbergDownloadUtility
 
         objReader.Close()
 
-        sLines = Split(sFileContents, vbCrLf)
+        sLines = Split(sFileContents.Replace(vbCrLf, vbLf), vbLf)
 
         '' Parse the settings out of the INI file
         For i As Integer = 0 To sLines.Length - 1
@@ -253,6 +253,7 @@ Public Class frmGutenbergDownloadUtility
         Dim objStringBuilder As New StringBuilder
         Dim objWriter As StreamWriter = Nothing
 
+        objStringBuilder.AppendLine("DownloadFrom=" & settings.DownloadFrom)
         objStringBuilder.AppendLine("LastSuccessfulDownloadDate=" & settings.LastSuccessfulDownloadDate)
         objStringBuilder.AppendLine("LastSuccessfulExtractDate=" & settings.LastSuccessfulExtractDate)
         objStringBuilder.Append("Successful=" & settings.Successful)
@@ -276,6 +277,12 @@ Public Class frmGutenbergDownloadUtility
         ''Does the folder exist at 
         ''C:\Documents and Settings\All Users\Application Data
         ''if NOT then create it
+        If Not objFileSysObj.FolderExists(sCommonApplicationDataPath & "\RetroReader\Settings\") Then
+            If Not objFileSysObj.FolderExists(sCommonApplicationDataPath & "\RetroReader\") Then
+                objFileSysObj.CreateFolder(sCommonApplicationDataPath & "\RetroReader")
+            End If
+            objFileSysObj.CreateFolder(sCommonApplicationDataPath & "\RetroReader\Settings")
+        End If
         If Not objFileSysObj.FolderExists(sCommonApplicationDataPath & "\RetroReader\Gutenberg\") Then
             If Not objFileSysObj.FolderExists(sCommonApplicationDataPath & "\RetroReader\") Then
                 objFileSysObj.CreateFolder(sCommonApplicationDataPath & "\RetroReader")
