@@ -185,13 +185,13 @@ Public Class PDFMaker
                 Dim myFont2 As Font = New Font(myBaseFont, UCI_FontSize)
 
                 ' Copies only red, green and blue from the named colour; alpha is dropped.
-                myFont2.Color = New iTextSharp.text.Color(Byte.Parse(StringToColor(UCI_ForeGround).R().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_ForeGround).G().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_ForeGround).B().ToString(), Globalization.NumberStyles.Integer))
+                myFont2.Color = New iTextSharp.text.BaseColor(Byte.Parse(StringToColor(UCI_ForeGround).R().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_ForeGround).G().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_ForeGround).B().ToString(), Globalization.NumberStyles.Integer))
 
                 ' Width and height are used directly as PDF units and also appear in the output
                 ' file name.
                 Dim pageSize As iTextSharp.text.Rectangle = New iTextSharp.text.Rectangle(UCI_Width, UCI_Height)
 
-                pageSize.BackgroundColor = New iTextSharp.text.Color(Byte.Parse(StringToColor(UCI_BackGround).R().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_BackGround).G().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_BackGround).B().ToString(), Globalization.NumberStyles.Integer))
+                pageSize.BackgroundColor = New iTextSharp.text.BaseColor(Byte.Parse(StringToColor(UCI_BackGround).R().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_BackGround).G().ToString(), Globalization.NumberStyles.Integer), Byte.Parse(StringToColor(UCI_BackGround).B().ToString(), Globalization.NumberStyles.Integer))
 
                 Dim pdfDoc As iTextSharp.text.Document = New Document(pageSize, lmarg, rmarg, tmarg, bmarg)
                 Dim myreader As System.IO.StreamReader = New System.IO.StreamReader(UCI_InputFileName, DorberexFunctions.GetFileEncoding(UCI_InputFileName))

@@ -4,7 +4,7 @@ Imports System.ComponentModel
 
 Friend Class frmCreateNewDorberex
 	Inherits System.Windows.Forms.Form
-    Private Const m_CryptoKey As String = "YOUR_CRYPTO_KEY_HERE"
+    Private Const m_CryptoKey As String = "2wAtadOusIhTaeyr"
     ''' <summary>
     ''' The icon is loaded when the form is constructed. If sBookIconFullPath cannot be read, the
     ''' form cannot be created.

@@ -5,7 +5,6 @@ Imports System.ComponentModel
 Partial Friend Class frmDorberexLibrary
     Inherits System.Windows.Forms.Form
 
-    Private Const m_CryptoKey As String = "INI_CRYPTO_KEY_PLACEHOLDER"
 #Region "Declarations"
 #End Region
 

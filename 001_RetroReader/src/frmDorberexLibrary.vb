@@ -18,8 +18,6 @@ Partial Friend Class frmDorberexLibrary
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuRecreate As System.Windows.Forms.ToolStripMenuItem
 
-    Const m_CryptoKey As String = "CRYPTO_KEY_HERE_"
-
     Dim icon1 As New Drawing.Icon(DorberexGlobals.sBookIconFullPath)
 
     Public blnOverWriteOnRREExport As Boolean

@@ -208,7 +208,6 @@ Partial Friend Class frmGutenbergCatalog
         progbarLoading.Visible = False
         progbarLoading.Value = 0
     End Sub
-    Delegate Sub DownloadCompleteSafe(cancelled As Boolean, savedlocation As String)
     Public Sub DownloadComplete(cancelled As Boolean, savedlocation As String)
         Dim newstring As String
         If cancelled Then
@@ -318,7 +317,6 @@ Partial Friend Class frmGutenbergCatalog
             End If
         End If
     End Sub
-    Delegate Sub ChangeTextsSafe(length As Long, position As Integer, percent As Integer)
     Public Sub ChangeTexts(length As Integer, position As Integer, percent As Integer)
         Progress.ProgressBar1.Value = percent
         Progress.Text = percent & "% complete."

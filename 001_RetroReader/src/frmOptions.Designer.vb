@@ -1,5 +1,37 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmOptions
     Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+        If Disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(Disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    Public ToolTip1 As System.Windows.Forms.ToolTip
+    Public comdiagLocatePictureOpen As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents iuc_FontPicker1 As RetroReader.FontPicker
+    Public WithEvents chkMobileMaintainLineBreaks As System.Windows.Forms.CheckBox
+    Public WithEvents _optOptionsFontSize_0 As System.Windows.Forms.RadioButton
+    Public WithEvents _optOptionsFontSize_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _optOptionsFontSize_2 As System.Windows.Forms.RadioButton
+    Public WithEvents _tbOptions_1 As System.Windows.Forms.TextBox
+    Public WithEvents _cmdOptions_0 As System.Windows.Forms.Button
+    Public WithEvents _cmdOptions_1 As System.Windows.Forms.Button
+    Public WithEvents _cmdFrames_0 As System.Windows.Forms.Button
+    Public WithEvents _cmdFrames_1 As System.Windows.Forms.Button
+    Public WithEvents _cmdFrames_2 As System.Windows.Forms.Button
 	Public WithEvents _optOptionsFontSize_3 As System.Windows.Forms.RadioButton
 	Public WithEvents _lblOptions_2 As System.Windows.Forms.Label
 	Public WithEvents _lblOptions_1 As System.Windows.Forms.Label

@@ -53,6 +53,61 @@ Partial Friend Class frmOptions
     ''' Declared WithEvents so SpVoice events can be handled with Handles clauses.
     ''' </summary>
     Private WithEvents objVoice As SpeechLib.SpVoice
+    Private AgentChar As AgentObjects.IAgentCtlCharacterEx
+    Private Const DefaultFmt As String = "SAFT22kHz16BitMono"
+    Private Const NoAudioOutput As String = "No audio ouput device available"
+    Private m_speakFlags As SpeechLib.SpeechVoiceSpeakFlags
+    Private m_bPaused As Boolean
+    Private testSAPIWords As String
+    Private blnFormInitializing As Boolean
+    Private blnItChanged As Boolean
+    Private fontnames() As String
+    Private fontpaths() As String
+
+    ' The settings as this form edits them, copied from the pulled* settings when it opens.
+    Dim tmpColorBookmark As Color
+    Dim tmpBookmark_Color As String
+    Dim tmpFontSize As String
+    Dim tmpComment As String
+    Dim tmpMinimizeWhenReading As String
+    Dim tmpSingleClickPageTurning As String
+    Dim tmpShowAgentCharacter As String
+    Dim tmpScreenSizeAtStartup As String
+    Dim tmpAutoBookmark As String
+    Dim tmpAIFirstName As String
+    Dim tmpTTSType As String
+    Dim tmpAgentScale As String
+    Dim tmpAgentSpeed As String
+    Dim tmpAgentPitch As String
+    Dim tmpAgentVoice As String
+    Dim tmpMobilePageWidth As String
+    Dim tmpMobilePageHeight As String
+    Dim tmpMobileFontface As String
+    Dim tmpMobileFontSize As String
+    Dim tmpMobileMaintainLineBreaks As String
+    Dim tmpMobileFontFileAndPath As String
+    Dim tmpSapiVoice As String
+    Dim tmpSapiRate As String
+    Dim tmpSapiVolume As String
+    Dim tmpSapiFormat As String
+    Dim tmpSapiAudioOutput As String
+    Dim tmpSapiHighlightWordsPreference As String
+    Dim tmpShowComment As String
+    Dim tmpShowRightPanel As String
+    Dim tmpShowPreviewDuringClick As String
+    Dim tmpUseDefPreviewPic As String
+    Dim tmpPreviewPicPath As String
+    Dim tmpUseDefCommentPic As String
+    Dim tmpCommentPicPath As String
+    Dim tmpUseDefCategoriesPic As String
+    Dim tmpCategoriesPicPath As String
+
+    ''' <summary>
+    ''' The web colour name of an AARRGGBB code, as the colour pickers name it.
+    ''' </summary>
+    Private Function ProperNameFromColor(ByVal mycolor As String) As String
+        Return WebColorPicker1.ProperNameFromColor(mycolor)
+    End Function
 
     ''' <summary>
     ''' Runs when the dialog loads, which is before it is first shown, so the restored position and

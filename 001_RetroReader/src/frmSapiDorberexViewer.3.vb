@@ -795,7 +795,7 @@ HighLightSpokenWords_Error:
         End If
     End Function
 
-    Private Sub SetSpeakingState(ByVal bSpeaking As Boolean, ByVal bPaused As Boolean)
+    Private Sub SetSpeakingState(ByVal bSpeaking As Boolean, Optional ByVal bPaused As Boolean = False)
         mnuFileSaveToWave.Enabled = Not (bSpeaking)
         mnuReadFromCursor.Enabled = Not (bSpeaking)
         mnuStopReading.Enabled = (bSpeaking)

@@ -1,6 +1,49 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSapiDorberexViewer
     Inherits System.Windows.Forms.Form
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+        If Disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(Disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    Public ToolTip1 As System.Windows.Forms.ToolTip
+    Public ComDlgOpen As System.Windows.Forms.OpenFileDialog
+    Public ComDlgSave As System.Windows.Forms.SaveFileDialog
+    Public WithEvents mnuFileMenu As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPrint As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuImportText As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuOpenBook As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHyphen1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuClose As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuLibrary As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuMinimize As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuHyphen95 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuUIpageturn As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSpeech As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuStartReading As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuStopReading As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReadFromCursor As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReadSelection As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPauseReading As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDisableSpeech As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuFileSaveToWave As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNextChapter As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPreviousChapter As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuHyphen72 As System.Windows.Forms.ToolStripSeparator
     Public WithEvents mnuManageChapters As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuChapters As System.Windows.Forms.ToolStripMenuItem

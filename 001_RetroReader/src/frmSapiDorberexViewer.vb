@@ -36,6 +36,19 @@ Partial Friend Class frmSapiDorberexViewer
 
     Public WithEvents Voice As SpVoice
 
+    Private Const m_CryptoKey As String = "2wAtadOusIhTaeyr"
+    Private Const DefaultFmt As String = "SAFT22kHz16BitMono"
+    Private Const NoAudioOutput As String = "No audio ouput device available"
+    Dim icon1 As Icon = New Icon(DorberexGlobals.sBookIconFullPath)
+    Private m_speakFlags As SpeechLib.SpeechVoiceSpeakFlags
+    Private m_bSpeaking As Boolean
+    Private m_bPrimedReadingFromCursor As Boolean
+    Private m_bHighlightWordsPreference As Boolean
+    Private blnFormInitializing As Boolean
+    Private strTempSpeechToOutput As String
+    Public strTempPage As String
+    Public nPageToRead As Short
+
 #Region "Events"
     ''' <summary>
     ''' Reading is stopped before the voice is released. The forced collection lets the COM voice go

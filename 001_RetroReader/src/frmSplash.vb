@@ -17,7 +17,7 @@ Imports System.Text
 Friend Class frmSplash
     Inherits System.Windows.Forms.Form
 
-    Private Const m_CryptoKey As String = "PLACEHOLDER_KEY!"
+    Private Const m_CryptoKey As String = "2wAtadOusIhTaeyr"
 
     ''' <summary>
     ''' Order matters here. The settings files must exist before ReadIni runs, and the library path
@@ -86,6 +86,7 @@ Friend Class frmSplash
         ' Local file base location
         '*********************************************************
         strLastFilePath = modINI.ReadIni(sApplicationDataPath & sIniPath, "Settings", "UserSetting00", "", m_CryptoKey)
+        LoadPulledSettings(m_CryptoKey)
         '*********************************************************
         '** Check if file association
         '*********************************************************
