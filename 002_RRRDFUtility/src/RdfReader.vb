@@ -208,7 +208,7 @@ Public Class RdfReader
 
         ' Every etext node must carry rdf:ID. If it is missing, Item returns Nothing and
         ' reading Value throws.
-        result.PGeText = xmlNode.Attributes.Item("rdf:ID").Value
+        result.PGeText = xmlNode.Attributes("rdf:ID").Value
         For _Cnt = 0 To xmlNode.ChildNodes.Count - 1
             Temp = ""
             Select Case xmlNode.ChildNodes(_Cnt).Name
@@ -370,7 +370,7 @@ Public Class RdfReader
         ' and only when that dot comes after the last slash. "etext/12345.txt" gives "txt",
         ' while "a.b/12345" gives none. InStrRev is 1-based, so passing its result to the
         ' 0-based Substring skips the dot itself.
-        result.PGLink = xmlNode.Attributes.Item("rdf:about").Value
+        result.PGLink = xmlNode.Attributes("rdf:about").Value
         If InStrRev(result.PGLink, ".") > 0 And InStrRev(result.PGLink, "/") > 0 Then
             If InStrRev(result.PGLink, ".") > InStrRev(result.PGLink, "/") Then
                 result.PGExtension = result.PGLink.Substring(InStrRev(result.PGLink, "."))
