@@ -120,6 +120,9 @@ Namespace ADODB
             Dim b As New SqliteConnectionStringBuilder
             b.DataSource = DataSource(jet)
             b.FailIfMissing = True
+            ' Each of the programs' statements is its own transaction; not waiting for the disk
+            ' after each keeps a catalog of thousands of rows from taking hours.
+            b.SyncMode = SynchronizationModes.Off
             Return b.ToString()
         End Function
 
@@ -655,8 +658,9 @@ Namespace ADODB
         ''' <summary>
         ''' Double-quoted strings become single-quoted, #m/d/yyyy# dates become 'yyyy-mm-dd',
         ''' "DELETE * FROM" loses its star, "UPDATE T SET T.Col" its table prefixes, and Jet type
-        ''' names in CREATE and ALTER TABLE become SQLite ones. ALTER COLUMN, which only retypes a
-        ''' column and has no SQLite form, gives Nothing: there is nothing to run.
+        ''' names in CREATE and ALTER TABLE become SQLite ones (a Jet BIT is never Null: it starts
+        ''' False). ALTER COLUMN, which only retypes a column and has no SQLite form, gives
+        ''' Nothing: there is nothing to run.
         ''' </summary>
         Function ToSqlite(ByVal sql As String) As String
             Dim s As String = sql.Trim()
@@ -704,6 +708,7 @@ Namespace ADODB
             If ddl Then
                 s = Regex.Replace(s, "\bNote\b", "TEXT", RegexOptions.IgnoreCase)
                 s = Regex.Replace(s, "\bLONG\b", "INTEGER", RegexOptions.IgnoreCase)
+                s = Regex.Replace(s, "\bBIT\b", "BIT NOT NULL DEFAULT 0", RegexOptions.IgnoreCase)
             End If
             Return s
         End Function

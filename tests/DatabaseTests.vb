@@ -181,6 +181,8 @@ Public Class DatabaseTests
 
         cn.Execute("DELETE * FROM SubjectTBL WHERE PG_SubjectID = 1")
         Assert.Equal(1, Module1("GetCount", "SubjectTBL", cn, ""))
+        ' A BIT left unset is False, never Null.
+        Assert.Equal(False, GetRS("SELECT PG_Checked FROM SubjectTBL")(0).Value)
         ' A statement run through Recordset.Open leaves the recordset closed.
         rs = New ADODB.Recordset
         rs.Open("DELETE * FROM SubjectTBL", cn)

@@ -27,7 +27,7 @@ CREATE TABLE BooksTbl (
     BookSourceOrganization TEXT COLLATE NOCASE,
     BookDigitizersName TEXT COLLATE NOCASE,
     BookProofReaderName TEXT COLLATE NOCASE,
-    BookEditedFromOriginal BIT,
+    BookEditedFromOriginal BIT NOT NULL DEFAULT 0,
     BookCreationDate DATE,
     BookISBN13Code TEXT COLLATE NOCASE,
     BookFullTitle TEXT COLLATE NOCASE,
