@@ -35,9 +35,7 @@ Namespace ADODB
     End Enum
 
     Public Enum BookmarkEnum
-        adBookmarkCurrent = 0
         adBookmarkFirst = 1
-        adBookmarkLast = 2
     End Enum
 
     Public Enum MarshalOptionsEnum
@@ -347,17 +345,11 @@ Namespace ADODB
         End Property
 
         ''' <summary>
-        ''' Moves NumRecords rows from the current row, or from the first or last row when Start
-        ''' is adBookmarkFirst or adBookmarkLast. Moving past either end leaves BOF or EOF.
+        ''' Moves NumRecords rows from the current row, or from the first row when Start is
+        ''' adBookmarkFirst. Moving past either end leaves BOF or EOF.
         ''' </summary>
         Public Sub Move(ByVal NumRecords As Integer, Optional ByVal Start As Object = Nothing)
-            Dim from As Integer = m_pos
-            If Start IsNot Nothing Then
-                Select Case CInt(Start)
-                    Case BookmarkEnum.adBookmarkFirst : from = 0
-                    Case BookmarkEnum.adBookmarkLast : from = m_view.Count - 1
-                End Select
-            End If
+            Dim from As Integer = If(Start IsNot Nothing AndAlso CInt(Start) = BookmarkEnum.adBookmarkFirst, 0, m_pos)
             m_pos = Math.Max(-1, Math.Min(m_view.Count, from + NumRecords))
         End Sub
 
