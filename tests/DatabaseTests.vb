@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports RRRDF_Utility
 
 ''' <summary>
@@ -28,13 +27,8 @@ Public Class DatabaseTests
         End Get
     End Property
 
-    ' 002's Module1 is not public, so its GetRS and GetCount are reached by reflection.
-    Private Shared Function Module1(ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return GetType(RdfToAccess).Assembly.GetType("RRRDF_Utility.Module1").GetMethod(name).Invoke(Nothing, args)
-    End Function
-
     Private Function GetRS(ByVal sql As String) As ADODB.Recordset
-        Return CType(Module1("GetRS", sql, ConnString), ADODB.Recordset)
+        Return RRRDF_Utility.Module1.GetRS(sql, ConnString)
     End Function
 
     Private Function Open() As ADODB.Connection
@@ -83,7 +77,7 @@ Public Class DatabaseTests
         rs = GetRS("SELECT * FROM SubjectTBL ORDER BY PG_SubjectID")
         Assert.Equal(2, rs.RecordCount)
         Assert.Equal("France -- History", rs(1).Value)
-        Assert.Equal(2, Module1("GetCount", "CrossSubjectTBL", Open(), "WHERE PG_eTextID = ""etext98"""))
+        Assert.Equal(2, RRRDF_Utility.Module1.GetCount("CrossSubjectTBL", Open(), "WHERE PG_eTextID = ""etext98"""))
 
         rs = GetRS("SELECT * FROM FileTBL")
         Assert.Equal("#etext98", rs.Fields("PG_IsFormOf").Value)
@@ -139,9 +133,9 @@ Public Class DatabaseTests
         rs.AddNew()
         rs.Fields("PG_SubjectID").Value = 2
         rs.Fields("PG_Subject").Value = "History"
-        Assert.Equal(0, Module1("GetCount", "SubjectTBL", cn, "WHERE PG_SubjectID = 2"))
+        Assert.Equal(0, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, "WHERE PG_SubjectID = 2"))
         rs.UpdateBatch()
-        Assert.Equal(1, Module1("GetCount", "SubjectTBL", cn, "WHERE PG_SubjectID = 2"))
+        Assert.Equal(1, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, "WHERE PG_SubjectID = 2"))
 
         ' The new row, once written, is changed in place rather than added again.
         rs.Fields("PG_Subject").Value = "Modern History"
@@ -180,14 +174,14 @@ Public Class DatabaseTests
         Assert.Equal("1999", rs.Fields("PG_Note").Value)
 
         cn.Execute("DELETE * FROM SubjectTBL WHERE PG_SubjectID = 1")
-        Assert.Equal(1, Module1("GetCount", "SubjectTBL", cn, ""))
+        Assert.Equal(1, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, ""))
         ' A BIT left unset is False, never Null.
         Assert.Equal(False, GetRS("SELECT PG_Checked FROM SubjectTBL")(0).Value)
         ' A statement run through Recordset.Open leaves the recordset closed.
         rs = New ADODB.Recordset
         rs.Open("DELETE * FROM SubjectTBL", cn)
         Assert.Equal(ADODB.ObjectStateEnum.adStateClosed, rs.State)
-        Assert.Equal(0, Module1("GetCount", "SubjectTBL", cn, ""))
+        Assert.Equal(0, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, ""))
     End Sub
 
 End Class
