@@ -1,0 +1,110 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+Imports System.Windows.Forms
+Imports RRRDF_Utility
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' 002's jobs as its main window runs them: Run (download from the INI's DownloadFrom, unzip,
+''' build PGDB.pgd) against the Gutenberg stand-in server, Reset, and the RDF batches.
+''' </summary>
+Public Class CatalogUtilityTests
+    Implements IDisposable
+
+    Private ReadOnly m_common As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "/RetroReader"
+    Private ReadOnly m_ini As String = m_common & "/Settings/RetroReaderDownloadUtility.ini"
+    Private ReadOnly m_db As String = m_common & "/Gutenberg/PGDB.pgd"
+    Private m_server As Process
+
+    Public Sub New()
+        Directory.CreateDirectory(m_common & "/Settings")
+        Directory.CreateDirectory(m_common & "/Gutenberg")
+        File.Delete(m_db)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If m_server IsNot Nothing Then m_server.Kill()
+    End Sub
+
+    Private Function StartServer() As Integer
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
+        l.Stop()
+        Dim psi As New ProcessStartInfo("mono", "GutenbergServer.exe " & port)
+        psi.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        m_server = Process.Start(psi)
+        m_server.StandardOutput.ReadLine()
+        Return port
+    End Function
+
+    Private Function Count(ByVal table As String) As Integer
+        Dim cn As New ADODB.Connection
+        cn.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_db)
+        Dim n As Integer = Module1.GetCount(table, cn)
+        cn.Close()
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub RunDownloadsTheCatalogFromDownloadFromAndBuildsTheDatabase()
+        Dim port As Integer = StartServer()
+        File.WriteAllText(m_ini, "DownloadFrom=http://127.0.0.1:" & port & "/feeds/catalog.rdf.zip" & vbCrLf & "Successful=False")
+        File.Delete(m_common & "/Gutenberg/catalog.rdf.zip")
+
+        Dim f As New frmGutenbergDownloadUtility
+        f.Show()
+        f.BackgroundWorker1.RunWorkerAsync()
+        Dim until As Date = Now.AddSeconds(60)
+        Do While Not File.ReadAllText(m_ini).Contains("LastSuccessfulExtractDate=" & Format(Now, "MM/dd/yyyy")) AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Dim ini As String = File.ReadAllText(m_ini)
+        f.Close()
+
+        Assert.Contains("DownloadFrom=http://127.0.0.1:" & port & "/feeds/catalog.rdf.zip", ini)
+        Assert.Contains("Successful=True", ini)
+        Assert.Equal(5, Count("eTextTBL"))
+        Assert.Equal(6, Count("FileTBL"))
+        Assert.True(Count("CreatorTBL") > 0 AndAlso Count("ContributorTBL") > 0 AndAlso Count("SubjectTBL") > 0)
+        Dim rs As ADODB.Recordset = Module1.GetRS("SELECT PGUpdateState FROM PGDescriptionTBL", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_db)
+        Assert.Equal("Updated", rs.Fields(0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub ResetLeavesNoFiles()
+        File.WriteAllText(m_common & "/Gutenberg/catalog.rdf.zip", "x")
+        Directory.CreateDirectory(m_common & "/Gutenberg/catalog.rdf")
+        File.WriteAllText(m_common & "/Gutenberg/catalog.rdf/catalog.rdf", "x")
+        File.WriteAllText(m_db, "x")
+        Dim f As New frmGutenbergDownloadUtility
+        f.Show()
+        GetType(frmGutenbergDownloadUtility).GetMethod("ResetRoutine", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        f.Close()
+        Assert.Empty(Directory.GetFileSystemEntries(m_common & "/Gutenberg"))
+        Assert.Contains("Successful=False", File.ReadAllText(m_ini))
+    End Sub
+
+    <Fact>
+    Public Sub EveryEtextIsWrittenWhenTheNodeCountIsNotAMultipleOf1000()
+        Dim rdf As New StringBuilder
+        rdf.Append("<?xml version=""1.0""?><rdf:RDF xmlns:rdf=""http://www.w3.org/1999/02/22-rdf-syntax-ns#"" xmlns:dc=""http://purl.org/dc/elements/1.1/"" xmlns:pgterms=""http://www.gutenberg.org/rdfterms/"">")
+        rdf.Append("<rdf:Description rdf:about=""""><dc:created>2010-03-14</dc:created></rdf:Description>")
+        For i As Integer = 1 To 1204
+            rdf.Append("<pgterms:etext rdf:ID=""etext" & i & """><dc:title>Book " & i & "</dc:title></pgterms:etext>")
+        Next
+        rdf.Append("</rdf:RDF>")
+        Dim feed As String = Path.GetTempFileName()
+        File.WriteAllText(feed, rdf.ToString)
+
+        Assert.True(RdfReader.GetAndProcessFeed(feed, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "bin", "Template2.rrs"), m_db))
+        File.Delete(feed)
+        Assert.Equal(1204, Count("eTextTBL"))
+    End Sub
+End Class
