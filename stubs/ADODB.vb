@@ -35,9 +35,7 @@ Namespace ADODB
     End Enum
 
     Public Enum BookmarkEnum
-        adBookmarkCurrent = 0
         adBookmarkFirst = 1
-        adBookmarkLast = 2
     End Enum
 
     Public Enum MarshalOptionsEnum
@@ -120,6 +118,9 @@ Namespace ADODB
             Dim b As New SqliteConnectionStringBuilder
             b.DataSource = DataSource(jet)
             b.FailIfMissing = True
+            ' Each of the programs' statements is its own transaction; not waiting for the disk
+            ' after each keeps a catalog of thousands of rows from taking hours.
+            b.SyncMode = SynchronizationModes.Off
             Return b.ToString()
         End Function
 
@@ -344,17 +345,11 @@ Namespace ADODB
         End Property
 
         ''' <summary>
-        ''' Moves NumRecords rows from the current row, or from the first or last row when Start
-        ''' is adBookmarkFirst or adBookmarkLast. Moving past either end leaves BOF or EOF.
+        ''' Moves NumRecords rows from the current row, or from the first row when Start is
+        ''' adBookmarkFirst. Moving past either end leaves BOF or EOF.
         ''' </summary>
         Public Sub Move(ByVal NumRecords As Integer, Optional ByVal Start As Object = Nothing)
-            Dim from As Integer = m_pos
-            If Start IsNot Nothing Then
-                Select Case CInt(Start)
-                    Case BookmarkEnum.adBookmarkFirst : from = 0
-                    Case BookmarkEnum.adBookmarkLast : from = m_view.Count - 1
-                End Select
-            End If
+            Dim from As Integer = If(Start IsNot Nothing AndAlso CInt(Start) = BookmarkEnum.adBookmarkFirst, 0, m_pos)
             m_pos = Math.Max(-1, Math.Min(m_view.Count, from + NumRecords))
         End Sub
 
@@ -655,8 +650,9 @@ Namespace ADODB
         ''' <summary>
         ''' Double-quoted strings become single-quoted, #m/d/yyyy# dates become 'yyyy-mm-dd',
         ''' "DELETE * FROM" loses its star, "UPDATE T SET T.Col" its table prefixes, and Jet type
-        ''' names in CREATE and ALTER TABLE become SQLite ones. ALTER COLUMN, which only retypes a
-        ''' column and has no SQLite form, gives Nothing: there is nothing to run.
+        ''' names in CREATE and ALTER TABLE become SQLite ones (a Jet BIT is never Null: it starts
+        ''' False). ALTER COLUMN, which only retypes a column and has no SQLite form, gives
+        ''' Nothing: there is nothing to run.
         ''' </summary>
         Function ToSqlite(ByVal sql As String) As String
             Dim s As String = sql.Trim()
@@ -704,6 +700,7 @@ Namespace ADODB
             If ddl Then
                 s = Regex.Replace(s, "\bNote\b", "TEXT", RegexOptions.IgnoreCase)
                 s = Regex.Replace(s, "\bLONG\b", "INTEGER", RegexOptions.IgnoreCase)
+                s = Regex.Replace(s, "\bBIT\b", "BIT NOT NULL DEFAULT 0", RegexOptions.IgnoreCase)
             End If
             Return s
         End Function
