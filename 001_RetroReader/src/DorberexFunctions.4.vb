@@ -24,7 +24,7 @@ Partial Module DorberexFunctions
         strPreviousLine = Nothing
         Dim reader As System.IO.StreamReader = Nothing
         reader = New StreamReader(strFilename, GetFileEncoding(strFilename))
-        strBuffer = reader.ReadToEnd()
+        strBuffer = reader.ReadToEnd().Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         reader.Close()
         Dim arrStrings As String() = Split(strBuffer, vbCrLf)
         If silent = False Then frmCreateNewDorberex.NotifyIcon1.Text = "Fixing Paragraph Amplification"
@@ -140,7 +140,7 @@ Partial Module DorberexFunctions
         strPreviousLine = Nothing
         Dim reader As System.IO.StreamReader = Nothing
         reader = New StreamReader(strFilename, GetFileEncoding(strFilename))
-        strTextfile = reader.ReadToEnd()
+        strTextfile = reader.ReadToEnd().Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         reader.Close()
         Dim strTempVar As String
         strTempVar = ""
@@ -303,7 +303,7 @@ Partial Module DorberexFunctions
         If silent = False Then frmCreateNewDorberex.NotifyIcon1.Text = frmCreateNewDorberex.lblSCHelp.Text
         Dim reader As System.IO.StreamReader = Nothing
         reader = New StreamReader(strFilename, GetFileEncoding(strFilename))
-        strBuffer = reader.ReadToEnd()
+        strBuffer = reader.ReadToEnd().Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         reader.Close()
         Dim arrStrings As String() = Split(strBuffer, vbCrLf)
         Dim strCurrentWord As String
@@ -390,7 +390,7 @@ Partial Module DorberexFunctions
         Dim strCodeContent As String = ""
         strTemp = Nothing
         reader = New StreamReader(filepathandname, GetFileEncoding(filepathandname))
-        strCodeContent = reader.ReadToEnd
+        strCodeContent = reader.ReadToEnd.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         reader.Close()
         Dim strLine() As String = Split(strCodeContent, vbCrLf)
         Dim counted As Integer
@@ -408,7 +408,7 @@ Partial Module DorberexFunctions
             End If
         Next counted
         Dim NewStrArray() As String
-        strCodeContent = sb.ToString
+        strCodeContent = sb.ToString.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         sb.Clear()
         NewStrArray = Split(strCodeContent, vbCrLf)
         For counted = 0 To NewStrArray.Length - 1
@@ -435,7 +435,7 @@ Partial Module DorberexFunctions
         Dim strCodeContent As String = ""
         fileStr = Nothing
         reader = New StreamReader(filepathandname, GetFileEncoding(filepathandname))
-        strCodeContent = reader.ReadToEnd
+        strCodeContent = reader.ReadToEnd.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         reader.Close()
         Dim strLine() As String = Split(strCodeContent, vbCrLf)
         With NewStrBuilder
@@ -464,7 +464,7 @@ Partial Module DorberexFunctions
         strPreviousLine = Nothing
         Dim reader As System.IO.StreamReader = Nothing
         reader = New StreamReader(strFilename, GetFileEncoding(strFilename))
-        strBuffer = reader.ReadToEnd()
+        strBuffer = reader.ReadToEnd().Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         reader.Close()
         Dim arrStrings As String() = Split(strBuffer, vbCrLf)
         Dim i As Short, j As Short, strTempvar As String

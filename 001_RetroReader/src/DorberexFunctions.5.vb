@@ -44,7 +44,7 @@ Partial Module DorberexFunctions
 
 
         'Read the raw text file into a big string
-        strBuffer = sReader.ReadToEnd()
+        strBuffer = sReader.ReadToEnd().Replace(vbCrLf, vbLf).Replace(vbLf, Environment.NewLine)
 
         ' The file is closed before the long database work, so it is not held open during it.
         sReader.Close()
@@ -54,8 +54,6 @@ Partial Module DorberexFunctions
 
         If blnCheckLineLengths Then
 
-            ' The text is split on CRLF only, so a file with bare LF endings is checked as one
-            ' long line.
             Dim arrLines() As String = Split(strBuffer, Environment.NewLine)
 
             Try
@@ -194,8 +192,7 @@ ENDOFSUB:
         If Len(Trim(sBigString)) > 0 Then
             strAString = Environment.NewLine
 
-            ' Splitting on two newlines in a row makes each element one paragraph. Files with bare
-            ' LF line endings come through as a single paragraph.
+            ' Splitting on two newlines in a row makes each element one paragraph.
             MyStrings = Split(sBigString, strAString & strAString, , vbTextCompare)
 
             If UBound(MyStrings) >= 0 Then

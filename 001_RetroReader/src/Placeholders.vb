@@ -18,17 +18,6 @@ Friend Class frmDorberexAbout
 End Class
 
 ''' <summary>
-''' Import of a folder of text files (library work).
-''' </summary>
-Friend Class frmImportEntireFolderOfTextFiles
-    Inherits System.Windows.Forms.Form
-
-    Public Function isName(ByVal tmp As String) As Boolean
-        Throw New NotImplementedException("frmImportEntireFolderOfTextFiles.isName")
-    End Function
-End Class
-
-''' <summary>
 ''' The download progress window of the Gutenberg catalog browser (catalog browser work).
 ''' </summary>
 Friend Class Progress

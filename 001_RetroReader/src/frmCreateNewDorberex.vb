@@ -92,7 +92,7 @@ Friend Class frmCreateNewDorberex
         Dim igf As Short
         Select Case Index
             Case "_cmdCreateBook_0" 'Create Now
-                If DorberexGlobals.blnSharewareOnly And DorberexGlobals.rsDorberexLibrary.RecordCount > 4 Then
+                If DorberexGlobals.blnSharewareOnly And GetCount("BooksTbl") > 4 Then
                     MsgBox("You seem to be enjoying the Demo, you would probably enjoy the full program, too!" & vbCrLf & "Shareware version limited to converting around five books.")
                     Exit Sub
                 End If

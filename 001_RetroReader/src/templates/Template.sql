@@ -8,7 +8,7 @@ CREATE TABLE BooksTbl (
     BookAuthor TEXT COLLATE NOCASE,
     BookComment TEXT COLLATE NOCASE,
     BookFontSize INTEGER,
-    BookMarkedAt INTEGER,
+    BookMarkedAt INTEGER DEFAULT 0,
     BookCategory TEXT COLLATE NOCASE,
     BookOriginalTextFileLocation TEXT COLLATE NOCASE,
     BookPageCount INTEGER,
