@@ -70,10 +70,20 @@ Public Class FontPicker
             reg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("software\Microsoft\Windows NT\CurrentVersion\Fonts", False)
 
 
-            Dim values() As String
-            values = reg.GetValueNames
+            Dim values() As String = {}
             Dim numberofvalues As Integer
-            numberofvalues = reg.ValueCount
+            If reg Is Nothing Then
+                ' Mono keeps no Windows font list: the TrueType files under the system's font
+                ' folder stand in for it, each by its full name ("DejaVu Sans Bold") with its path
+                ' within the folder, as the registry gives a file name within the Fonts folder.
+                For Each fontfile As String In IO.Directory.GetFiles(FontsFolder, "*.ttf", IO.SearchOption.AllDirectories)
+                    myfontnamearray.Add(iTextSharp.text.pdf.BaseFont.GetFullFontName(fontfile, iTextSharp.text.pdf.BaseFont.CP1252, Nothing)(0)(3))
+                    myfontfilenamearray.Add(fontfile.Substring(FontsFolder.Length + 1))
+                Next
+            Else
+                values = reg.GetValueNames
+                numberofvalues = reg.ValueCount
+            End If
 
             Dim i As Integer
             For i = 0 To numberofvalues - 1
@@ -117,15 +127,24 @@ Public Class FontPicker
     ''' Names match exactly and case-sensitively, and unknown names get Arial.
     ''' </summary>
     Public Function getFontFilenameAndPath(ByVal fontname As String) As String
-        ' Derives the Windows folder, e.g. "C:\Windows\System32" becomes "C:\WINDOWS".
-        Dim mysysdir As String = System.Environment.SystemDirectory.ToString.ToUpper.Replace("\SYSTEM32", "")
         If myfontnamearray.Contains(fontname) Then
-            Return mysysdir & "\Fonts\" & myfontfilenamearray.Item(myfontnamearray.IndexOf(fontname))
+            Return IO.Path.Combine(FontsFolder, myfontfilenamearray.Item(myfontnamearray.IndexOf(fontname)).ToString)
         Else
             'fallback on arial always
-            Return mysysdir + "\Fonts\arial.ttf"
+            Return IO.Path.Combine(FontsFolder, "arial.ttf")
         End If
     End Function
+
+    ''' <summary>
+    ''' The Fonts folder of Windows, e.g. "C:\Windows\System32" gives "C:\WINDOWS\Fonts"; Mono has no
+    ''' system directory, and there the system's font folder is taken.
+    ''' </summary>
+    Private ReadOnly Property FontsFolder() As String
+        Get
+            If System.Environment.SystemDirectory = "" Then Return "/usr/share/fonts"
+            Return System.Environment.SystemDirectory.ToString.ToUpper.Replace("\SYSTEM32", "") & "\Fonts"
+        End Get
+    End Property
 
 
     Public Class FontPickerFont

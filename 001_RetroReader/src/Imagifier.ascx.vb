@@ -213,4 +213,89 @@ Public Class Imagifier
         Return System.ComponentModel.TypeDescriptor.GetConverter(Color.Red.[GetType]()).ConvertFromString(s)
     End Function
 
+    ''' <summary>
+    ''' Writes the text of UCI_InputFileName as page pictures of UCI_Width by UCI_Height pixels, in
+    ''' the chosen font and colours, into a folder named like the PDF: "Book_320x240" in the export
+    ''' folder, holding Book_0001.jpg, Book_0002.jpg and so on. UCI_PageNum ends as the page count
+    ''' and UCI_TargetName as the last picture written. With a wrong key nothing is written.
+    ''' </summary>
+    Public Sub createGraphicBook()
+        If UCI_KeyLock.Equals(UCI_KeyGuess) Then 'Security needs check
+            Dim mypage As New Bitmap(UCI_Width, UCI_Height)
+            Dim gfx As Graphics = Graphics.FromImage(mypage)
+            Dim fnt As New Font(UCI_FontName, UCI_FontSize)
+            Dim fgbrush As New SolidBrush(StringToColor(UCI_ForeGround))
+            ' getMaxLinesCount leaves 9.1% of the height free; half of it is the margin on each side.
+            Dim margin As Integer = CType(UCI_Height * 0.0455, Integer)
+            m_uci_maxwidth = UCI_Width - 2 * margin
+            m_uci_maxline = Math.Max(1, getMaxLinesCount(gfx, fnt, UCI_Height))
+            ' A word wider than a line is cut after as many characters as widest ones would fit.
+            Dim maxchars As Integer = Math.Max(1, getWidthInWidestCharacters(gfx, fnt, m_uci_maxwidth))
+
+            Dim myreader As New StreamReader(UCI_InputFileName, DorberexFunctions.GetFileEncoding(UCI_InputFileName))
+            Dim mytext As String = myreader.ReadToEnd.Replace(vbCrLf, vbLf)
+            myreader.Close()
+
+            ' As in the PDF: only "False" reflows, blank lines part the paragraphs and single breaks
+            ' become spaces, a text with no blank line having a paragraph per line; any other value
+            ' keeps every line.
+            Dim paragraphs() As String
+            If UCI_KeepFormatting = "False" Then
+                If Not mytext.Contains(vbLf & vbLf) Then mytext = mytext.Replace(vbLf, vbLf & vbLf)
+                paragraphs = System.Text.RegularExpressions.Regex.Split(mytext, "\n *\n")
+            Else
+                paragraphs = mytext.Split(CChar(vbLf))
+            End If
+
+            Dim lines As New List(Of String)
+            For Each paragraph As String In paragraphs
+                Dim line As String = ""
+                For Each word As String In paragraph.Replace(vbLf, " ").Split(" "c)
+                    If word = "" Then Continue For
+                    Do While word.Length > maxchars AndAlso getWidth(gfx, fnt, word).Width > m_uci_maxwidth
+                        If line <> "" Then lines.Add(line)
+                        line = ""
+                        lines.Add(word.Substring(0, maxchars))
+                        word = word.Substring(maxchars)
+                    Loop
+                    If line = "" Then
+                        line = word
+                    ElseIf getWidth(gfx, fnt, line & " " & word).Width <= m_uci_maxwidth Then
+                        line = line & " " & word
+                    Else
+                        lines.Add(line)
+                        line = word
+                    End If
+                Next
+                lines.Add(line)
+                ' Reflowed paragraphs are parted by an empty line, like the PDF's spacer paragraph.
+                If UCI_KeepFormatting = "False" Then lines.Add("")
+            Next
+            Do While lines.Count > 0 AndAlso lines(lines.Count - 1).Trim = ""
+                lines.RemoveAt(lines.Count - 1)
+            Loop
+
+            Dim folder As String = UCI_ExportFolderPath & UCI_TitleText & "_" & UCI_Width.ToString & "x" & UCI_Height.ToString & "\"
+            createDirectoryForBook(folder)
+            UCI_PageNum = 0
+            For first As Integer = 0 To lines.Count - 1 Step m_uci_maxline
+                gfx.Clear(StringToColor(UCI_BackGround))
+                For i As Integer = 0 To Math.Min(m_uci_maxline, lines.Count - first) - 1
+                    gfx.DrawString(lines(first + i), fnt, fgbrush, margin, margin + i * (fnt.GetHeight() + 4))
+                Next
+                UCI_PageNum += 1
+                UCI_TargetName = folder & UCI_TitleText & "_" & UCI_PageNum.ToString("0000") & "." & UCI_Extension
+                ' Saved through a stream, so the path goes through the file system's own rules.
+                Using myFileStream As New FileStream(UCI_TargetName, FileMode.Create)
+                    mypage.Save(myFileStream, UCI_Format)
+                End Using
+            Next
+
+            fgbrush.Dispose()
+            fnt.Dispose()
+            gfx.Dispose()
+            mypage.Dispose()
+        End If
+    End Sub
+
 End Class

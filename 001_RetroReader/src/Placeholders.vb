@@ -55,21 +55,3 @@ Partial Friend Class frmLocateInLibrary
         Throw New NotImplementedException("frmLocateInLibrary.SearchContent")
     End Sub
 End Class
-
-Partial Public Class Imagifier
-    ''' <summary>
-    ''' Export of a book as page pictures (library work).
-    ''' </summary>
-    Public Sub createGraphicBook()
-        Throw New NotImplementedException("Imagifier.createGraphicBook")
-    End Sub
-End Class
-
-Partial Public Class WebColorPicker
-    ''' <summary>
-    ''' Builds the colour chips that WebColorPicker.vb declares (options work).
-    ''' </summary>
-    Private Sub InitializeComponent()
-        Throw New NotImplementedException("WebColorPicker.InitializeComponent")
-    End Sub
-End Class
