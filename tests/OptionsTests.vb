@@ -65,6 +65,11 @@ Public Class OptionsTests
                 f.DialogResult = m_answer
                 m_boxesAnswered += 1
             End If
+            If f.GetType().Name = "DialogForm" Then
+                ' The file name box is the list one can type into; Open takes it.
+                f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = m_pictureToOpen
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+            End If
         Next
     End Sub
 
@@ -155,6 +160,77 @@ Public Class OptionsTests
         Assert.False(opts._chbOptions_6.Checked)
         Assert.False(opts._chbOptions_3.Checked)
         Assert.Equal(Color.Blue.ToArgb(), opts.pbBookmarkColorChip.BackColor.ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub TheTabsAndTheSpeechButtonsDoTheirWork()
+        Dim opts As frmOptions = OpenOptions()
+        opts._cmdFrames_3.PerformClick()
+        Assert.True(opts._fraOptions_3.Visible)
+        Assert.False(opts._fraOptions_1.Visible)
+        Assert.False(opts._cmdFrames_3.Enabled)
+        Assert.True(opts._cmdFrames_1.Enabled)
+
+        opts._cmdFrames_0.PerformClick()
+        Dim voice As SpeechLib.SpVoice = GetField(opts, "_objVoice")
+        opts.VoiceCB.SelectedIndex = opts.VoiceCB.Items.Count - 1
+        Assert.Equal(opts.VoiceCB.Text, voice.Voice.GetDescription())
+        opts.SpeakBtn.PerformClick()
+        Assert.True(opts.StopBtn.Enabled)
+        opts.StopBtn.PerformClick()
+        Assert.False(opts.StopBtn.Enabled)
+        ' The sentence takes seconds; stopped, the voice is idle at once.
+        Assert.True(voice.WaitUntilDone(1000))
+
+        opts._optSpeechPlatform_0.Checked = True
+        opts.cmdTestVoice.PerformClick()
+        Dim character As AgentObjects.IAgentCtlCharacterEx = GetField(opts, "AgentChar")
+        Assert.True(character.Visible)
+        Assert.Equal(DorberexGlobals.pulledAgentVoice, character.TTSModeID)
+
+        Answering(Sub() opts.cmdInstallAgent.PerformClick())
+        Assert.Equal(2, m_boxesAnswered)
+    End Sub
+
+    <Fact>
+    Public Sub TheMobileListsAndThePicturesAreKept()
+        ' The font list sits behind FontPicker's lock, opened here as only a test can.
+        Dim opts As frmOptions = RetroReader.My.MyProject.Forms.frmOptions
+        OpenLock(opts.iuc_FontPicker1, "YOUR_FONTPICKER_KEY")
+        opts = OpenOptions()
+        opts.cmbMobileFontFace.SelectedItem = "DejaVu Serif"
+        opts.cmbMobileFontSize.SelectedItem = "12"
+        opts.cmbMobileScreenSize.SelectedItem = "800 By 600"
+        Assert.Equal("DejaVu Serif", opts.tbMobileSampleText.Font.Name)
+        Assert.Equal(12, opts.tbMobileSampleText.Font.Size)
+
+        opts._cmdFrames_2.PerformClick()
+        Dim pictures As New List(Of String)
+        For Each pic As KeyValuePair(Of RadioButton, Button) In {New KeyValuePair(Of RadioButton, Button)(opts._optPreviewPic_1, opts.cmdSetPreviewPic), New KeyValuePair(Of RadioButton, Button)(opts._optCommentPic_1, opts.cmdSetCommentPic), New KeyValuePair(Of RadioButton, Button)(opts._optCategoriesPic_1, opts.cmdSetCategoriesPic)}
+            m_pictureToOpen = Path.Combine(m_root, pic.Value.Name & ".png")
+            Using bmp As New Bitmap(32, 20)
+                bmp.Save(m_pictureToOpen)
+            End Using
+            pictures.Add(m_pictureToOpen)
+            pic.Key.Checked = True
+            Answering(Sub() pic.Value.PerformClick())
+        Next
+        Assert.Equal(20, opts._imgPreviewDefault_1.Image.Height)
+        Assert.Equal(20, opts._imgCommentDefault_1.Image.Height)
+        Assert.Equal(20, opts._imgCategoriesDefault_1.Image.Height)
+
+        m_boxesAnswered = 0
+        Answering(Sub() opts._cmdOptions_1.PerformClick())
+        Assert.Equal(1, m_boxesAnswered)
+        Assert.Equal("DejaVu Serif", DorberexGlobals.pulledMobileFontface)
+        Assert.Equal("/usr/share/fonts/truetype/dejavu/DejaVuSerif.ttf", DorberexGlobals.pulledMobileFontFileAndPath)
+        Assert.Equal("12", DorberexGlobals.pulledMobileFontSize)
+        Assert.Equal("800", DorberexGlobals.pulledMobilePageWidth)
+        Assert.Equal("600", DorberexGlobals.pulledMobilePageHeight)
+        Assert.Equal({"False", "False", "False"}, {DorberexGlobals.pulledUseDefPreviewPic, DorberexGlobals.pulledUseDefCommentPic, DorberexGlobals.pulledUseDefCategoriesPic})
+        Assert.Equal(pictures.ToArray(), {DorberexGlobals.pulledPreviewPicPath, DorberexGlobals.pulledCommentPicPath, DorberexGlobals.pulledCategoriesPicPath})
+        ' The library, shown again, has the custom preview picture.
+        Assert.True(m_library._Image1_1.Visible)
     End Sub
 
     <Fact>
