@@ -106,6 +106,31 @@ Public Class OptionsTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(chip, {EventArgs.Empty})
     End Sub
 
+    ' A book of the given pages in the open library, the way the library's tables hold one.
+    Private Sub AddBook(ByVal title As String, ByVal pages() As String)
+        Dim rs As New ADODB.Recordset
+        rs.Open("SELECT * FROM BooksTbl", DorberexGlobals.cnDorberexLibrary, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
+        rs.AddNew()
+        rs.Fields("BookID").Value = 1
+        rs.Fields("BookTitle").Value = title
+        rs.Fields("BookNormalizedTitle").Value = title
+        rs.Fields("BookAuthor").Value = "Ann Author"
+        rs.Fields("BookCategory").Value = "1"
+        rs.Fields("BookPageCount").Value = pages.Length
+        rs.UpdateBatch()
+        rs.Close()
+        rs.Open("SELECT * FROM PagesTbl", DorberexGlobals.cnDorberexLibrary, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
+        For i As Integer = 0 To pages.Length - 1
+            rs.AddNew()
+            rs.Fields("BookID").Value = 1
+            rs.Fields("PageNumber").Value = i + 1
+            rs.Fields("PageContent").Value = pages(i)
+        Next
+        rs.UpdateBatch()
+        rs.Close()
+        DorberexFunctions.OpenDorberexLibrary(True, True, False)
+    End Sub
+
     <Fact>
     Public Sub EachTabsValuesAreSavedAndReadBackAtTheNextStart()
         Dim opts As frmOptions = OpenOptions()
@@ -254,5 +279,46 @@ Public Class OptionsTests
         opts = OpenOptions()
         Assert.True(opts._optOptionsFontSize_1.Checked)
         Assert.True(opts._chbOptions_3.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub ThePdfAndTheImageSetAreWrittenFromASmallBookBehindTheLocks()
+        ' The export leaves out the first four pages (cover, title...).
+        Dim story As String = String.Join(" ", Enumerable.Repeat("The lamp was lit and the reader turned the page.", 40))
+        AddBook("Small Book", {"Cover", "Title", "Contents", "Preface", story & vbCrLf & vbCrLf, "The End." & vbCrLf})
+        Assert.Equal("Small Book by Ann Author", m_library.lstbxBooks.Text)
+        Dim mobile As String = DorberexGlobals.sUserDocPath & "/My eBooks/Mobile/"
+
+        ' The callers' guesses do not open the locks: nothing is written.
+        m_library.mnuExportPDFForDevice_Click(Nothing, EventArgs.Empty)
+        m_library.mnuExportImagesForDevice_Click(Nothing, EventArgs.Empty)
+        Assert.Empty(Directory.GetFileSystemEntries(mobile))
+
+        OpenLock(m_library.iuc_CreatePDF, "YOUR_PDFMAKER_KEY")
+        Answering(Sub() m_library.mnuExportPDFForDevice_Click(Nothing, EventArgs.Empty))
+        Dim pdf As New iTextSharp.text.pdf.PdfReader(mobile & "Small_Book_by_Ann_Author_240x320.pdf")
+        Assert.Equal(240, pdf.GetPageSize(1).Width)
+        Assert.Equal(320, pdf.GetPageSize(1).Height)
+        Assert.True(pdf.NumberOfPages > 1)
+        pdf.Close()
+        Assert.Contains("DejaVuSans", File.ReadAllText(mobile & "Small_Book_by_Ann_Author_240x320.pdf"))
+
+        OpenLock(m_library.iuc_CreateImageBook, "YOUR_IMAGIFIER_KEY")
+        m_library.mnuExportImagesForDevice_Click(Nothing, EventArgs.Empty)
+        Dim pictures() As String = Directory.GetFiles(mobile & "Small_Book_by_Ann_Author_240x320")
+        Assert.True(pictures.Length > 1)
+        Assert.Equal(mobile & "Small_Book_by_Ann_Author_240x320/Small_Book_by_Ann_Author_0001.jpg", pictures.Min())
+        Using page As New Bitmap(pictures.Min())
+            Assert.Equal(New Size(240, 320), page.Size)
+            ' White paper, black letters.
+            Assert.True(page.GetPixel(1, 1).GetBrightness() > 0.95)
+            Dim darkest As Single = 1
+            For x As Integer = 0 To 239
+                For y As Integer = 0 To 60
+                    darkest = Math.Min(darkest, page.GetPixel(x, y).GetBrightness())
+                Next
+            Next
+            Assert.True(darkest < 0.3)
+        End Using
     End Sub
 End Class
