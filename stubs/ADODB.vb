@@ -151,6 +151,7 @@ Namespace ADODB
                     rows.Names.Add(rd.GetName(i))
                     rows.Types.Add(JetSql.FieldType(rd.GetDataTypeName(i)))
                 Next
+                QualifyRepeatedNames(rows.Names, rd, first, s)
                 While rd.Read()
                     Dim r As New Row
                     ReDim r.Values(rows.Names.Count - 1)
@@ -164,6 +165,23 @@ Namespace ADODB
             End Using
             Return rows
         End Function
+
+        ''' <summary>
+        ''' A name that more than one table of a join gives (SELECT * FROM eTextTBL AS eT LEFT
+        ''' JOIN ...) is read, as Jet names it, with its table's alias in front: "eT.PG_EtextID".
+        ''' </summary>
+        Private Shared Sub QualifyRepeatedNames(ByVal names As List(Of String), ByVal rd As SqliteDataReader, ByVal first As Integer, ByVal sql As String)
+            Dim repeated As List(Of String) = names.FindAll(Function(n) names.FindAll(Function(o) String.Equals(o, n, StringComparison.OrdinalIgnoreCase)).Count > 1)
+            If repeated.Count = 0 Then Exit Sub
+            Dim schema As System.Data.DataTable = rd.GetSchemaTable()
+            For i As Integer = 0 To names.Count - 1
+                If repeated.Contains(names(i)) Then
+                    Dim table As String = CStr(schema.Rows(i + first)("BaseTableName"))
+                    Dim m As Match = Regex.Match(sql, "\b" & table & "\s+AS\s+(\w+)", RegexOptions.IgnoreCase)
+                    names(i) = If(m.Success, m.Groups(1).Value, table) & "." & names(i)
+                End If
+            Next
+        End Sub
     End Class
 
     Public Class ConnectionClass
@@ -593,6 +611,12 @@ Namespace ADODB
             m_rs = rs
             Index = i
         End Sub
+
+        Public ReadOnly Property Name As String
+            Get
+                Return m_rs.Data.Names(Index)
+            End Get
+        End Property
 
         Public ReadOnly Property Type As DataTypeEnum
             Get

@@ -28,25 +28,6 @@ Friend Class frmImportEntireFolderOfTextFiles
     End Function
 End Class
 
-''' <summary>
-''' The download progress window of the Gutenberg catalog browser (catalog browser work).
-''' </summary>
-Friend Class Progress
-    Inherits System.Windows.Forms.Form
-
-    Public ProgressBar1 As New System.Windows.Forms.ProgressBar
-    Public Label1 As New System.Windows.Forms.Label
-
-    Public Property IsFinished() As Boolean
-        Get
-            Return Not Me.Visible
-        End Get
-        Set(ByVal value As Boolean)
-            If value Then Me.Close()
-        End Set
-    End Property
-End Class
-
 Partial Friend Class frmLocateInLibrary
     ''' <summary>
     ''' Search in the pages of the books (library work).

@@ -1044,6 +1044,9 @@ Partial Class frmGutenbergCatalog
         Me.Label12.TabIndex = 19
         Me.Label12.Text = "Description:"
         '
+        'BackgroundWorker1
+        '
+        Me.BackgroundWorker1.WorkerSupportsCancellation = True        '
         'NotifyIcon1
         '
         Me.NotifyIcon1.Text = "NotifyIcon1"

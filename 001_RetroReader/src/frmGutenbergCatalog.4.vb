@@ -143,7 +143,12 @@ Partial Friend Class frmGutenbergCatalog
         Dim connfile As String = "Provider=Microsoft.Jet.OLEDB.4.0;Jet OLEDB:Database Password = <database-password>;Data Source=" & sCommonApplicationDataPath & sGutenbergCatalogPath
         Dim rec As ADODB.Recordset = GetRS(sql, connfile)
         dt = New DataTable("FilesTable")
-        da.Fill(dt, rec)
+        ' OleDbDataAdapter.Fill(dt, rec) is not in Mono: the table is filled from the recordset's fields.
+        For i As Integer = 0 To rec.Fields.Count - 1 : dt.Columns.Add(rec.Fields(i).Name, GetType(Object)) : Next
+        Do While Not rec.EOF
+            dt.Rows.Add(Enumerable.Range(0, rec.Fields.Count).Select(Function(i) rec.Fields(i).Value).ToArray())
+            rec.MoveNext()
+        Loop
         bs.DataSource = dt
         Me.DataRepeater1.DataSource = bs
     End Sub
