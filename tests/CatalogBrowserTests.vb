@@ -40,8 +40,14 @@ Public Class CatalogBrowserTests
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Hide()
         Next
-        ' The catalog form keeps its catalog's path from when it was made.
+        ' The catalog form keeps its catalog's path from when it was made; it goes (disposed, not
+        ' closed). So does the book maker, whose disposing would also end the program had its
+        ' terminate not run.
         RetroReader.My.MyProject.Forms.frmGutenbergCatalog = Nothing
+        For Each create As frmCreateNewDorberex In Application.OpenForms.OfType(Of frmCreateNewDorberex).ToList()
+            GetType(frmCreateNewDorberex).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).First(Function(x) x.Name.Contains("fTerminateCalled")).SetValue(create, True)
+            create.Dispose()
+        Next
         If DorberexGlobals.cnDorberexLibrary IsNot Nothing AndAlso DorberexGlobals.cnDorberexLibrary.State = ADODB.ObjectStateEnum.adStateOpen Then DorberexGlobals.cnDorberexLibrary.Close()
         Directory.Delete(m_root, True)
     End Sub
