@@ -258,6 +258,7 @@ Partial Friend Class frmGutenbergCatalog
                                     End If
                                     Me.Visible = True
                                 Case "text/plain"
+                                    If Not Progress Is Nothing Then Progress.IsFinished = True
                                     frmCreateNewDorberex.Show()
                                     frmCreateNewDorberex.calledfromgutenbergbrowser = True
                                     frmCreateNewDorberex.initialProcessOfTextFile(savedlocation.Substring(0, savedlocation.Length - 3) & "txt")
