@@ -87,10 +87,6 @@ Namespace Microsoft.Office.Interop.Word
         wdGoToPrevious = 3
     End Enum
 
-    ' A recordset bookmark held in a variable of this type (frmAgentDorberexViewer.4.vb).
-    Public Class Bookmark
-    End Class
-
     <ProgId("Word.Application")>
     Public Class Application
         ' The instance that was made last stands for "the running Word" (see [Global]).

@@ -128,7 +128,7 @@ Partial Friend Class frmAgentDorberexViewer
     End Sub
 	
 
-    Private Sub MSAgent_Command(ByVal input As Object)
+    Private Sub MSAgent_Command(ByVal input As Object) Handles MSAgent.Command
 
         On Error Resume Next
 
@@ -178,7 +178,7 @@ Partial Friend Class frmAgentDorberexViewer
 	''' <summary>
 	''' Hiding the character also stops any reading in progress.
 	''' </summary>
-	Private Sub MSAgent_Hide(ByVal agentID As String, ByVal eventCause As Short)
+	Private Sub MSAgent_Hide(ByVal agentID As String, ByVal eventCause As Short) Handles MSAgent.Hide
 		Me.timerBoring.Enabled = False
 		If Me.mnuStartStopReading.Text = "Stop Reading" Then
             Call Me.mnuStartStopReading_Click(Me.mnuStartStopReading, New System.EventArgs())
@@ -208,7 +208,7 @@ Partial Friend Class frmAgentDorberexViewer
 		AgentChar.Commands.Add("UPDATES",  "Check for Retro Reader Updates", "[Check] [for] Updates")
     End Sub
 	
-	Private Sub MSAgent_Show(ByVal agentID As String, ByVal eventCause As Short)
+	Private Sub MSAgent_Show(ByVal agentID As String, ByVal eventCause As Short) Handles MSAgent.Show
 		AgentChar.Play("lda1")
 		AgentChar.Play("show1")
         ' The handler starts after the Play calls, so only a failed voice assignment takes the

@@ -39,7 +39,7 @@ Partial Friend Class frmAgentDorberexViewer
                 GC.Collect()
             End If
             If MSAgent Is Nothing = False Then
-                MSAgent.Characters.Unload("BellarexCharacter")
+                MSAgent.Characters.Unload("MitchCharacter")
                 MSAgent = Nothing
                 GC.Collect()
 
@@ -264,7 +264,7 @@ Partial Friend Class frmAgentDorberexViewer
         ' carries on with the next line.
         On Error Resume Next
 		
-		Dim bkDorberexBookBM As Microsoft.Office.Interop.Word.Bookmark
+		Dim bkDorberexBookBM As Object
 
         If MSAgent Is Nothing = True Then
 
@@ -535,7 +535,7 @@ Partial Friend Class frmAgentDorberexViewer
             End If
 
             If MSAgent Is Nothing = False Then
-                MSAgent.Characters.Unload("BellarexCharacter")
+                MSAgent.Characters.Unload("MitchCharacter")
                 MSAgent = Nothing
                 GC.Collect()
 
@@ -585,7 +585,7 @@ Partial Friend Class frmAgentDorberexViewer
         End If
 
         If MSAgent Is Nothing = False Then
-            MSAgent.Characters.Unload("BellarexCharacter")
+            MSAgent.Characters.Unload("MitchCharacter")
             MSAgent = Nothing
             GC.Collect()
 
@@ -731,7 +731,7 @@ Partial Friend Class frmAgentDorberexViewer
         End If
 
         If MSAgent Is Nothing = False Then
-            MSAgent.Characters.Unload("BellarexCharacter")
+            MSAgent.Characters.Unload("MitchCharacter")
             MSAgent = Nothing
             GC.Collect()
 

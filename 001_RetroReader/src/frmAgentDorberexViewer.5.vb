@@ -273,7 +273,7 @@ Partial Friend Class frmAgentDorberexViewer
 		
 		If Not MSAgent Is Nothing Then
 			' The name must match the one the character was loaded under.
-			MSAgent.Characters.Unload("BellarexCharacter")
+			MSAgent.Characters.Unload("MitchCharacter")
 			MSAgent = Nothing
 			System.GC.Collect()
 		End If
@@ -537,7 +537,7 @@ Partial Friend Class frmAgentDorberexViewer
 		End If
 		
 		If Not MSAgent Is Nothing Then
-			MSAgent.Characters.Unload("BellarexCharacter")
+			MSAgent.Characters.Unload("MitchCharacter")
 			MSAgent = Nothing
 			System.GC.Collect()
 		End If

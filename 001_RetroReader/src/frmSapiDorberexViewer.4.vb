@@ -167,7 +167,7 @@ Partial Friend Class frmSapiDorberexViewer
     ''' Pages are read as Text1 then Text2. Each EndStream either stops or moves to the next box,
     ''' turning the page after Text2 and restarting speech.
     ''' </summary>
-    Private Sub Voice_EndStream(ByVal StreamNum As Integer, ByVal StreamPos As Object)
+    Private Sub Voice_EndStream(ByVal StreamNum As Integer, ByVal StreamPos As Object) Handles Voice.EndStream
         ' Stops after Text2 is finished on page RecordCount - 2, or after any selection has been
         ' read. Selection reading never carries on to the next box.
         If (nCurrentPage = rsReaderDB.RecordCount - 2 And tbWhichBox.Name = "Text2") Or m_bReadingSelection Then
@@ -206,7 +206,7 @@ Partial Friend Class frmSapiDorberexViewer
         End If
     End Sub
 
-    Private Sub Voice_StartStream(ByVal StreamNum As Integer, ByVal StreamPos As Object)
+    Private Sub Voice_StartStream(ByVal StreamNum As Integer, ByVal StreamPos As Object) Handles Voice.StartStream
         If m_bReadingSelection Or m_bReadingFromCursor Then
             ' Focus is skipped while the window is hidden in the tray.
             If Me.Visible Then tbSelectionBox.Focus()
@@ -217,7 +217,7 @@ Partial Friend Class frmSapiDorberexViewer
         SetSpeakingState(True, m_bPaused)
     End Sub
 
-    Private Sub Voice_VoiceChange(ByVal StreamNum As Integer, ByVal StreamPos As Object, ByVal Token As SpeechLib.ISpeechObjectToken)
+    Private Sub Voice_VoiceChange(ByVal StreamNum As Integer, ByVal StreamPos As Object, ByVal Token As SpeechLib.ISpeechObjectToken) Handles Voice.VoiceChange
         Dim i As Integer
         For i = 0 To VoiceCB.Items.Count - 1
             ' The first voice whose description matches is selected. With no match the combo box
@@ -229,7 +229,7 @@ Partial Friend Class frmSapiDorberexViewer
         Next
     End Sub
 
-    Private Sub Voice_Word(ByVal StreamNum As Integer, ByVal StreamPos As Object, ByVal Pos As Integer, ByVal Length As Integer)
+    Private Sub Voice_Word(ByVal StreamNum As Integer, ByVal StreamPos As Object, ByVal Pos As Integer, ByVal Length As Integer) Handles Voice.Word
         If m_bHighlightWords Or chkHighlightWordsPreference.CheckState = CheckState.Checked Then
             ' Pos counts from where speech began, so the cursor offset is added. A start at 120
             ' with a word at Pos 5 highlights from 125.
@@ -237,6 +237,6 @@ Partial Friend Class frmSapiDorberexViewer
         End If
     End Sub
 
-    Private Sub Voice_Sentence(ByVal StreamNum As Integer, ByVal StreamPos As Object, ByVal Pos As Integer, ByVal Length As Integer)
+    Private Sub Voice_Sentence(ByVal StreamNum As Integer, ByVal StreamPos As Object, ByVal Pos As Integer, ByVal Length As Integer) Handles Voice.Sentence
     End Sub
 End Class
