@@ -498,6 +498,7 @@ ErrhHandler:
         fsObj = New IWshRuntimeLibrary.FileSystemObject
 
         MonLecteur = New String(CType(" ", Char), 4000)
+        On Error Resume Next
         'Récupère la liste des lecteurs logiques
         GetLogicalDriveStrings(Len(MonLecteur), MonLecteur)
         MonLecteur = Trim(MonLecteur)
@@ -506,7 +507,6 @@ ErrhHandler:
         arDrivesArr = Split(MonLecteur, Chr(0))
         Erreur = True
         NbLecteur = 0
-        On Error Resume Next
         ' Pour chaque lecteur, si c'est un disque dur (3) alors
         ' on récupère l'espace disque
         For i = 0 To UBound(arDrivesArr)

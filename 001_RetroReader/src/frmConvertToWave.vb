@@ -324,14 +324,14 @@ ERROR_CONVERTIN:
         ' The stream format must be set before Open, so every track uses the format chosen in step
         ' 2.
         objFileStream.Format.Type = CType(FormatCB.Items(FormatCB.SelectedIndex), SapiFormatListItem).SapiFormatID
-        ' Everything after the last backslash is taken. Mid$ returns at most the rest of the
+        ' Everything after the last path separator is taken. Mid$ returns at most the rest of the
         ' string, so the length only has to be large enough. For C:\Docs\Book.wav this gives
         ' Book.wav.
-        Dim sFile As String = Mid$(ComDlgSave.FileName, InStrRev(ComDlgSave.FileName, "\") + 1, Len(ComDlgSave.FileName) - InStrRev(ComDlgSave.FileName, "/"))
+        Dim sFile As String = Mid$(ComDlgSave.FileName, InStrRev(ComDlgSave.FileName, System.IO.Path.DirectorySeparatorChar) + 1, Len(ComDlgSave.FileName) - InStrRev(ComDlgSave.FileName, "/"))
         ' The name is cut at the first dot, so My.Book.wav gives My. A name without a dot gives a
         ' negative length, which raises an error and goes to ERROR_WAVING.
         sFile = Mid(sFile, 1, InStr(1, sFile, ".") - 1)
-        Dim sDirPart As String = Mid(ComDlgSave.FileName, 1, InStrRev(ComDlgSave.FileName, "\"))
+        Dim sDirPart As String = Mid(ComDlgSave.FileName, 1, InStrRev(ComDlgSave.FileName, System.IO.Path.DirectorySeparatorChar))
         Dim oFsysTempObj As IWshRuntimeLibrary.FileSystemObject
         oFsysTempObj = CreateObject("Scripting.FileSystemObject")
         ' All tracks go into a subfolder named after the chosen file, created beside it.

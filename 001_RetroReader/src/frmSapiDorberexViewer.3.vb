@@ -513,10 +513,10 @@ SpeakBtn_Click_Error:
         m_nPositionReadingFromCursor = 0
 
 
-        ' Finds the first character that is not a space, tab or CRLF start. That offset is stored
-        ' for mapping spoken positions back to the box.
+        ' Finds the first character that is not a space, tab or line break start. That offset is
+        ' stored for mapping spoken positions back to the box.
         For ix = nPosToStart To tbWhichBox.TextLength - 1
-            If tbWhichBox.Text.Substring(ix, 1) <> " " And tbWhichBox.Text.Substring(ix, 1) <> VB.Chr(9) And tbWhichBox.Text.Substring(ix, 2) <> VB.Chr(13) + VB.Chr(10) Then
+            If tbWhichBox.Text.Substring(ix, 1) <> " " And tbWhichBox.Text.Substring(ix, 1) <> VB.Chr(9) And tbWhichBox.Text.Substring(ix, System.Environment.NewLine.Length) <> System.Environment.NewLine Then
                 'Need to back up one for speaking.
                 If Not m_bReadingFromCursor Then
                     m_nPositionReadingFromCursor = ix - 1
