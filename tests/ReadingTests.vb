@@ -1,0 +1,216 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports RetroReader
+
+''' <summary>
+''' Reading a book in frmDorberexViewer: turning, going to a page, finding, bookmarks, chapters
+''' (frmChapters) and printing as a bound book. Each test opens a book of twenty pages, written
+''' into a copy of the built Template.rrs, through the library's Open Book button.
+''' </summary>
+Public Class ReadingTests
+    Implements IDisposable
+
+    Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "ReadingTests" & Guid.NewGuid().ToString("N"))
+    Private WithEvents m_boxAnswerer As New Timer With {.Interval = 100}
+    ' The button the answerer presses on a message box or input box, and the text it types first.
+    Private m_answer As String = "OK"
+    Private m_typed As String = ""
+    Private m_boxes As New List(Of String)
+
+    Private ReadOnly Property Viewer As frmDorberexViewer
+        Get
+            Return RetroReader.My.MyProject.Forms.frmDorberexViewer
+        End Get
+    End Property
+
+    Public Sub New()
+        DorberexGlobals.sApplicationDataPath = Path.Combine(m_root, "appdata")
+        DorberexGlobals.sUserDocPath = Path.Combine(m_root, "docs")
+        Directory.CreateDirectory(DorberexGlobals.sApplicationDataPath & "/RetroReader/Settings")
+        Directory.CreateDirectory(DorberexGlobals.sUserDocPath)
+        DorberexGlobals.strLibraryPath = Path.Combine(m_root, "Reading.rrl")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "bin", "Template.rrs"), DorberexGlobals.strLibraryPath)
+        DorberexGlobals.blnSharewareOnly = True
+        DorberexGlobals.pulledAutoBookmark = "True"
+        DorberexGlobals.pulledSingleClickPageTurning = False
+        DorberexGlobals.lngCurrentCategory = 1
+        Assert.True(DorberexFunctions.OpenDorberexLibrary(False, True, False))
+
+        ' Pages 0 to 3 are the title and blank pages; the text starts at 4. "needle" is on 9 and
+        ' 14, chapter headings on 4 and 12.
+        With DorberexGlobals.rsDorberexLibrary
+            .AddNew()
+            .Fields("BookID").Value = 7
+            .Fields("BookTitle").Value = "The Test Book"
+            .Fields("BookNormalizedTitle").Value = "Test Book, The"
+            .Fields("BookAuthor").Value = "Ann Author"
+            .Fields("BookComment").Value = "Kept for Sam."
+            .Fields("BookFontSize").Value = 10
+            .Fields("BookMarkedAt").Value = 4
+            .Fields("BookPageCount").Value = 20
+            .Fields("BookCategory").Value = "1"
+            .Fields("BookCreationDate").Value = Today
+            .Fields("BookEditedFromOriginal").Value = False
+            ' The other particulars are left blank, as a book made from a plain text file has them.
+            For i As Integer = 0 To .Fields.Count - 1
+                If IsDBNull(.Fields(i).Value) Then .Fields(i).Value = ""
+            Next
+            .UpdateBatch()
+        End With
+        Dim rs As New ADODB.Recordset
+        rs.Open("SELECT * FROM PagesTbl WHERE BookID=7", DorberexGlobals.cnDorberexLibrary, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
+        For n As Integer = 0 To 19
+            rs.AddNew()
+            rs.Fields("BookID").Value = 7
+            rs.Fields("PageNumber").Value = n
+            rs.Fields("PageContent").Value = PageText(n)
+            rs.UpdateBatch()
+        Next
+        rs.Close()
+        Dim ok As Boolean
+        Answering("OK", "", Sub() ok = DorberexFunctions.OpenDorberexLibrary(True, False, False))
+        Assert.True(m_boxes.Count = 0, String.Join(";", m_boxes))
+
+        DorberexGlobals.lngCurrentBookID = 7
+        Invoke(RetroReader.My.MyProject.Forms.frmDorberexLibrary, "cmdOpenBook_Click", Nothing, EventArgs.Empty)
+        Pump()
+    End Sub
+
+    Private Shared Function PageText(ByVal n As Integer) As String
+        Select Case n
+            Case 0 : Return "The Test Book"
+            Case 1, 2, 3 : Return ""
+            Case 4 : Return "CHAPTER 1" & vbNewLine & vbNewLine & "The Start" & vbNewLine & "Text of page 4."
+            Case 12 : Return "II" & vbNewLine & vbNewLine & "The Middle" & vbNewLine & "Text of page 12."
+            Case 9, 14 : Return "Text of page " & n & " with a needle in it."
+            Case Else : Return "Text of page " & n & "."
+        End Select
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_boxAnswerer.Stop()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            ' Closing the viewer or the library ends the program, so they are only hidden.
+            If TypeOf f Is frmDorberexLibrary OrElse TypeOf f Is frmDorberexViewer Then f.Hide() Else f.Close()
+        Next
+        Viewer.NotifyIcon1.Visible = False
+        If DorberexGlobals.cnDorberexLibrary IsNot Nothing AndAlso DorberexGlobals.cnDorberexLibrary.State = ADODB.ObjectStateEnum.adStateOpen Then DorberexGlobals.cnDorberexLibrary.Close()
+        DorberexGlobals.rsDorberexBook = Nothing
+        Directory.Delete(m_root, True)
+    End Sub
+
+    ' Answers each message box or input box the program shows: types m_typed into its text box
+    ' and presses the button named m_answer.
+    Private Sub m_boxAnswerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_boxAnswerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Modal AndAlso f.GetType().Assembly IsNot GetType(frmDorberexViewer).Assembly Then
+                Dim fi = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                m_boxes.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                For Each c As Control In AllControls(f)
+                    If TypeOf c Is TextBox Then c.Text = m_typed
+                Next
+                For Each c As Control In AllControls(f)
+                    If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = m_answer Then
+                        DirectCast(c, Button).PerformClick()
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Sub Answering(ByVal answer As String, ByVal typed As String, ByVal act As Action)
+        m_answer = answer
+        m_typed = typed
+        m_boxes.Clear()
+        m_boxAnswerer.Start()
+        act()
+        Pump()
+        m_boxAnswerer.Stop()
+    End Sub
+
+    Private Shared Sub Pump()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+        Next
+    End Sub
+
+    Private Shared Sub Invoke(ByVal target As Object, ByVal name As String, ByVal sender As Object, ByVal e As EventArgs)
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(target, {sender, e})
+    End Sub
+
+    Private Shared Function StoredBookmark() As Integer
+        Return CInt(DorberexFunctions.GetRS("SELECT BookMarkedAt FROM BooksTbl WHERE BookID=7", "").Fields(0).Value)
+    End Function
+
+    Private Sub Nav(ByVal index As Integer)
+        Viewer.cmdNav_Click(Viewer.Controls.Find("_cmdNav_" & index, True)(0), EventArgs.Empty)
+    End Sub
+
+    Private Sub Key(ByVal k As Keys)
+        Invoke(Viewer, "frmDorberexViewer_KeyUp", Viewer, New KeyEventArgs(k))
+    End Sub
+
+    <Fact>
+    Public Sub AnOpenedBookTurnsGoesToAPageAndFinds()
+        Assert.True(Viewer.Visible)
+        Assert.Equal(4, DorberexGlobals.nCurrentPage)
+        Assert.Contains("Text of page 4.", Viewer.Text1.Text)
+        Assert.Contains("Text of page 5.", Viewer.Text2.Text)
+        Assert.Equal("Page 1 of 16", Viewer.mnuPagePosition.Text)
+
+        ' Turning: >, the arrow keys, >|, |<; a click on a page turns only when single-click
+        ' turning is on.
+        Nav(3)
+        Assert.Equal(6, DorberexGlobals.nCurrentPage)
+        Key(Keys.Right)
+        Assert.Equal(8, DorberexGlobals.nCurrentPage)
+        Key(Keys.Left)
+        Assert.Equal(6, DorberexGlobals.nCurrentPage)
+        Invoke(Viewer, "Text2_Click", Viewer.Text2, EventArgs.Empty)
+        Assert.Equal(6, DorberexGlobals.nCurrentPage)
+        Viewer.mnuUIpageturn_Click(Viewer.mnuUIpageturn, EventArgs.Empty)
+        Invoke(Viewer, "Text2_Click", Viewer.Text2, EventArgs.Empty)
+        Assert.Equal(8, DorberexGlobals.nCurrentPage)
+        Invoke(Viewer, "Text1_Click", Viewer.Text1, EventArgs.Empty)
+        Assert.Equal(6, DorberexGlobals.nCurrentPage)
+        Nav(5)
+        Assert.Equal(18, DorberexGlobals.nCurrentPage)
+        Assert.Equal("Page 15 of 16", Viewer.mnuPagePosition.Text)
+        Nav(0)
+        Assert.Equal(4, DorberexGlobals.nCurrentPage)
+
+        ' Holding >> for two seconds jumps 4 pages and 4 more for each second.
+        Invoke(Viewer, "cmdNav_MouseDown", Viewer.Controls.Find("_cmdNav_4", True)(0), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Invoke(Viewer, "timerSecondsDown_Tick", Nothing, EventArgs.Empty)
+        Invoke(Viewer, "timerSecondsDown_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal("Moving to page 9", Viewer.mnuPagePosition.Text)
+        Nav(4)
+        Assert.Equal(16, DorberexGlobals.nCurrentPage)
+
+        ' Go to page 7: the spread of stored pages 10 and 11.
+        Answering("OK", "7", Sub() Viewer.mnuGoToPage_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(10, DorberexGlobals.nCurrentPage)
+
+        ' Find "needle" (pages 9 and 14) from page 4; Enter in the search box runs it.
+        Nav(0)
+        Viewer.mnuFindinText_Click(Nothing, EventArgs.Empty)
+        Viewer.tbToSearchFor.Text = "needle"
+        Key(Keys.Return)
+        Assert.False(Viewer.fraToSearchFor.Visible)
+        Assert.Equal(8, DorberexGlobals.nCurrentPage)
+        Assert.Equal("needle", Viewer.Text2.SelectedText)
+        Assert.True(Viewer.mnuFindNext.Enabled)
+        Viewer.mnuFindNext_Click(Nothing, EventArgs.Empty)
+        Assert.Equal(14, DorberexGlobals.nCurrentPage)
+        Assert.Equal("needle", Viewer.Text1.SelectedText)
+        ' Past the last hit the search starts again from the first, and says so.
+        Answering("OK", "", Sub() Viewer.mnuFindNext_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(8, DorberexGlobals.nCurrentPage)
+        Assert.Equal({"End of book reached. Searched from beginning."}, m_boxes)
+    End Sub
+End Class
