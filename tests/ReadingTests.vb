@@ -12,7 +12,8 @@ Public Class ReadingTests
 
     Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "ReadingTests" & Guid.NewGuid().ToString("N"))
     Private WithEvents m_boxAnswerer As New Timer With {.Interval = 100}
-    ' The button the answerer presses on a message box or input box, and the text it types first.
+    ' The buttons the answerer may press on a message box or input box ("Yes|OK"), and the text it
+    ' types first.
     Private m_answer As String = "OK"
     Private m_typed As String = ""
     Private m_boxes As New List(Of String)
@@ -110,7 +111,7 @@ Public Class ReadingTests
                     If TypeOf c Is TextBox Then c.Text = m_typed
                 Next
                 For Each c As Control In AllControls(f)
-                    If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = m_answer Then
+                    If TypeOf c Is Button AndAlso m_answer.Split("|"c).Contains(c.Text.Replace("&", "")) Then
                         DirectCast(c, Button).PerformClick()
                         Exit For
                     End If
@@ -212,5 +213,30 @@ Public Class ReadingTests
         Answering("OK", "", Sub() Viewer.mnuFindNext_Click(Nothing, EventArgs.Empty))
         Assert.Equal(8, DorberexGlobals.nCurrentPage)
         Assert.Equal({"End of book reached. Searched from beginning."}, m_boxes)
+    End Sub
+
+    <Fact>
+    Public Sub PrintingIsRefusedInTheTrialAndOtherwiseWritesTheFrontAndBackDocuments()
+        Dim front As String = Path.Combine(DorberexGlobals.sUserDocPath, "The_Test_Book_FrontPrint.doc")
+        Dim back As String = Path.Combine(DorberexGlobals.sUserDocPath, "The_Test_Book_BackPrint.doc")
+
+        Answering("OK", "", Sub() Viewer.mnuPrint_Click(Nothing, EventArgs.Empty))
+        Assert.Equal({"Printing only allowed from the registered version of Retro Reader"}, m_boxes)
+        Assert.False(File.Exists(front))
+
+        DorberexGlobals.blnSharewareOnly = False
+        Answering("Yes|OK", "", Sub() Viewer.mnuPrint_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(2, m_boxes.Count)
+        Assert.StartsWith("Your Book has been created as two Word Documents", m_boxes(1))
+        ' The front holds pages 0, 3, 4, 7, 8 ... and the back 1, 2, 5, 6 ..., with the comment
+        ' on the inside cover (page 1).
+        Dim frontText As String = File.ReadAllText(front)
+        Dim backText As String = File.ReadAllText(back)
+        Assert.Contains("Text of page 4.", frontText)
+        Assert.Contains("Text of page 7.", frontText)
+        Assert.DoesNotContain("Text of page 5.", frontText)
+        Assert.Contains("Text of page 5.", backText)
+        Assert.Contains("Kept for Sam.", backText)
+        Assert.DoesNotContain("Kept for Sam.", frontText)
     End Sub
 End Class

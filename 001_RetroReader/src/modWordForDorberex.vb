@@ -43,12 +43,12 @@ Module modWordForDorberex
 		
 		'First, initiate an instance of Word . . .
 		On Error Resume Next
-		' Error 429 means no running Word instance could be attached, so a new one is created. On
+		' When no running Word instance could be attached, a new one is created. On
 		' Error Resume Next stays active to the end of the function, so later Word or save
 		' failures are skipped and True is still returned.
 		MyWord = GetObject(, "Word.application")
 		
-		If Err.Number = 429 Then
+		If MyWord Is Nothing Then
 			Err.Clear()
 			MyWord = Nothing
 			GC.Collect()
@@ -141,13 +141,13 @@ Module modWordForDorberex
 		WordGlobal_definst.Application.WindowState = Microsoft.Office.Interop.Word.WdWindowState.wdWindowStateMinimize
 		' An existing file of the same name goes to the Recycle Bin first, so the old copy can be
 		' recovered and SaveAs writes a new file.
-		If System.IO.File.Exists(sUserDocPath & sReturn & "_FrontPrint.doc") Then
-			My.Computer.FileSystem.DeleteFile(sUserDocPath & sReturn & "_FrontPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+		If System.IO.File.Exists(sUserDocPath & "\" & sReturn & "_FrontPrint.doc") Then
+			My.Computer.FileSystem.DeleteFile(sUserDocPath & "\" & sReturn & "_FrontPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
 		End If
 		
 		' Saves through the active document, so this relies on the newly added document still
 		' being the active one.
-		WordGlobal_definst.ActiveDocument.SaveAs(sUserDocPath & sReturn & "_FrontPrint.doc")
+		WordGlobal_definst.ActiveDocument.SaveAs(sUserDocPath & "\" & sReturn & "_FrontPrint.doc")
 		System.Windows.Forms.Application.DoEvents()
 		' Releasing the references leaves Word running, visible and minimized, with the document
 		' still open.
@@ -194,7 +194,7 @@ Module modWordForDorberex
 		On Error Resume Next
 		MyWord = GetObject(, "Word.application")
 		
-		If Err.Number = 429 Then
+		If MyWord Is Nothing Then
 			Err.Clear()
 			MyWord = Nothing
 			GC.Collect()
@@ -292,10 +292,10 @@ Module modWordForDorberex
 		MyWord.Visible = True
 		WordGlobal_definst.Application.WindowState = Microsoft.Office.Interop.Word.WdWindowState.wdWindowStateMinimize
 		System.Windows.Forms.Application.DoEvents()
-		If System.IO.File.Exists(sUserDocPath & sReturn & "_BackPrint.doc") Then
-			My.Computer.FileSystem.DeleteFile(sUserDocPath & sReturn & "_BackPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+		If System.IO.File.Exists(sUserDocPath & "\" & sReturn & "_BackPrint.doc") Then
+			My.Computer.FileSystem.DeleteFile(sUserDocPath & "\" & sReturn & "_BackPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
 		End If
-		WordGlobal_definst.ActiveDocument.SaveAs(sUserDocPath & sReturn & "_BackPrint.doc")
+		WordGlobal_definst.ActiveDocument.SaveAs(sUserDocPath & "\" & sReturn & "_BackPrint.doc")
 		System.Windows.Forms.Application.DoEvents()
 		MyWord = Nothing
 		GC.Collect()
