@@ -239,4 +239,109 @@ Public Class ReadingTests
         Assert.Contains("Kept for Sam.", backText)
         Assert.DoesNotContain("Kept for Sam.", frontText)
     End Sub
+
+    <Fact>
+    Public Sub ABookmarkIsStoredInBooksTblAndSetByItselfOnLeavingWhenAutoBookmarkIsOn()
+        Key(Keys.Right)
+        Key(Keys.Right)
+        Key(Keys.Right)
+        Viewer.mnuBookmark_Click(Nothing, EventArgs.Empty)
+        Assert.Equal(10, StoredBookmark())
+        Assert.True(Viewer.lnBookmark.Visible)
+        Key(Keys.Right)
+        Assert.False(Viewer.lnBookmark.Visible)
+
+        ' Without the automatic bookmark, Close leaves it where it was; the book opens there again.
+        DorberexGlobals.pulledAutoBookmark = "False"
+        Answering("OK", "", Sub() Viewer.mnuClose_Click(Nothing, EventArgs.Empty))
+        Assert.False(Viewer.Visible)
+        Assert.True(RetroReader.My.MyProject.Forms.frmDorberexLibrary.Visible)
+        Assert.Equal(10, StoredBookmark())
+        Invoke(RetroReader.My.MyProject.Forms.frmDorberexLibrary, "cmdOpenBook_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(10, DorberexGlobals.nCurrentPage)
+        Assert.True(Viewer.lnBookmark.Visible)
+
+        DorberexGlobals.pulledAutoBookmark = "True"
+        Key(Keys.Right)
+        Answering("OK", "", Sub() Viewer.mnuOpenBook_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(12, StoredBookmark())
+    End Sub
+
+    <Fact>
+    Public Sub TheViewerMinimisesToTheTrayAndComesBack()
+        Viewer.mnuMinimize_Click(Nothing, EventArgs.Empty)
+        Assert.False(Viewer.Visible)
+        Assert.True(Viewer.NotifyIcon1.Visible)
+        Invoke(Viewer, "TrayRestore_Click", Nothing, EventArgs.Empty)
+        Assert.True(Viewer.Visible)
+        Assert.False(Viewer.NotifyIcon1.Visible)
+    End Sub
+
+    Private ReadOnly Property Chapters As frmChapters
+        Get
+            Return RetroReader.My.MyProject.Forms.frmChapters
+        End Get
+    End Property
+
+    Private Shared Function StoredChapters() As String
+        Dim rs As ADODB.Recordset = DorberexFunctions.GetRS("SELECT PageNum, ChapName FROM CHAPSTBL WHERE BookID=7 ORDER BY PageNum", "")
+        Dim l As New List(Of String)
+        Do While Not rs.EOF
+            l.Add(rs.Fields(0).Value & " " & rs.Fields(1).Value)
+            rs.MoveNext()
+        Loop
+        Return String.Join(";", l)
+    End Function
+
+    <Fact>
+    Public Sub AChapterIsSetFromTheSelectedTextEditedAndDeleted()
+        DorberexFunctions.PresentAPage(12)
+        Viewer.Text1.Select(Viewer.Text1.Text.IndexOf("The Middle"), 10)
+        Invoke(Viewer, "Text1_Leave", Viewer.Text1, EventArgs.Empty)
+        Viewer.mnuManageChapters_Click(Nothing, EventArgs.Empty)
+        Pump()
+        Assert.True(Chapters.Visible)
+        Assert.False(Viewer.Visible)
+
+        Invoke(Chapters, "cmdChapters_SetNew_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("The Middle", Chapters.tbEditChap.Text)
+        Invoke(Chapters, "cmdEditChap_Okay_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("12 The Middle", StoredChapters())
+        Assert.Equal("Chapter 1- Page 9 - The Middle", Chapters.lstbxChapters.Items(0).ToString())
+
+        Invoke(Chapters, "cmdChapters_Edit_Click", Nothing, EventArgs.Empty)
+        Chapters.tbEditChap.Text = "  The Middle Part "
+        Invoke(Chapters, "cmdEditChap_Okay_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("12 The Middle Part", StoredChapters())
+
+        Invoke(Chapters, "cmdChapters_Delete_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("", StoredChapters())
+        Assert.Equal(0, Chapters.lstbxChapters.Items.Count)
+        Assert.False(Chapters.cmdChapters_Edit.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub AutoChapterizeFindsTheHeadingsAndTheViewerGoesToThemAndBetweenThem()
+        Viewer.mnuManageChapters_Click(Nothing, EventArgs.Empty)
+        Pump()
+        Answering("Yes", "", Sub() Invoke(Chapters, "cmdChapters_AutoCreate_Click", Nothing, EventArgs.Empty))
+        Assert.Equal("4 The Start;12 The Middle", StoredChapters())
+        Assert.Equal(2, Chapters.lstbxChapters.Items.Count)
+
+        Chapters.lstbxChapters.SelectedIndex = 1
+        Invoke(Chapters, "cmdChapters_GoTo_Click", Nothing, EventArgs.Empty)
+        Pump()
+        Assert.False(Chapters.Visible)
+        Assert.True(Viewer.Visible)
+        Assert.Equal(12, DorberexGlobals.nCurrentPage)
+
+        ' The chapter menu offers only the directions that have a chapter.
+        Viewer.mnuChapters_Click(Nothing, EventArgs.Empty)
+        Assert.True(Viewer.mnuPreviousChapter.Enabled)
+        Assert.False(Viewer.mnuNextChapter.Enabled)
+        Viewer.mnuPreviousChapter_Click(Nothing, EventArgs.Empty)
+        Assert.Equal(4, DorberexGlobals.nCurrentPage)
+        Viewer.mnuNextChapter_Click(Nothing, EventArgs.Empty)
+        Assert.Equal(12, DorberexGlobals.nCurrentPage)
+    End Sub
 End Class

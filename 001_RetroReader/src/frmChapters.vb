@@ -471,6 +471,8 @@ Friend Class frmChapters
         End If
         If tmpCallingChapterForm = "frmDorberexViewer" Then
             frmDorberexViewer.Show()
+            ' Reloads the viewer's chapter list, so Next and Previous Chapter know the changes.
+            frmDorberexViewer.myInitialize()
             frmDorberexViewer.tbFocus.Focus()
         ElseIf tmpCallingChapterForm = "frmSapiDorberexViewer" Then
             frmSapiDorberexViewer.Show()
