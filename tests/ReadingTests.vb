@@ -90,11 +90,12 @@ Public Class ReadingTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_boxAnswerer.Stop()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            ' Closing the viewer or the library ends the program, so they are only hidden.
-            If TypeOf f Is frmDorberexLibrary OrElse TypeOf f Is frmDorberexViewer Then f.Hide() Else f.Close()
-        Next
+        ' Closing the viewers, the library or the search window ends the program, so the windows
+        ' are disposed without closing; the library is kept, as the other tests do.
         Viewer.NotifyIcon1.Visible = False
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf f Is frmDorberexLibrary Then f.Hide() Else f.Dispose()
+        Next
         If DorberexGlobals.cnDorberexLibrary IsNot Nothing AndAlso DorberexGlobals.cnDorberexLibrary.State = ADODB.ObjectStateEnum.adStateOpen Then DorberexGlobals.cnDorberexLibrary.Close()
         DorberexGlobals.rsDorberexBook = Nothing
         Directory.Delete(m_root, True)
@@ -343,5 +344,26 @@ Public Class ReadingTests
         Assert.Equal(4, DorberexGlobals.nCurrentPage)
         Viewer.mnuNextChapter_Click(Nothing, EventArgs.Empty)
         Assert.Equal(12, DorberexGlobals.nCurrentPage)
+    End Sub
+
+    <Fact>
+    Public Sub TheMenusOpenHelpTheSpeakingViewerAndLocate()
+        Dim f = RetroReader.My.MyProject.Forms
+        Viewer.mnuHelpForm_Click(Nothing, EventArgs.Empty)
+        Assert.True(f.frmHelpThem.Visible)
+
+        ' Enable Speech opens the speaking viewer that the settings name.
+        DorberexGlobals.pulledTTSType = "Sapi"
+        Invoke(Viewer, "mnuSpeechEnabler_Click", Nothing, EventArgs.Empty)
+        Assert.False(Viewer.Visible)
+        Assert.True(f.frmSapiDorberexViewer.Visible)
+        f.frmSapiDorberexViewer.Hide()
+
+        Viewer.Show()
+        Key(Keys.Right)
+        Answering("OK", "", Sub() Viewer.mnuLocateInLibrary_Click(Nothing, EventArgs.Empty))
+        Assert.False(Viewer.Visible)
+        Assert.True(f.frmLocateInLibrary.Visible)
+        Assert.Equal(6, StoredBookmark())
     End Sub
 End Class
