@@ -18,17 +18,6 @@ Friend Class frmDorberexAbout
 End Class
 
 ''' <summary>
-''' Import of a folder of text files (library work).
-''' </summary>
-Friend Class frmImportEntireFolderOfTextFiles
-    Inherits System.Windows.Forms.Form
-
-    Public Function isName(ByVal tmp As String) As Boolean
-        Throw New NotImplementedException("frmImportEntireFolderOfTextFiles.isName")
-    End Function
-End Class
-
-''' <summary>
 ''' The download progress window of the Gutenberg catalog browser (catalog browser work).
 ''' </summary>
 Friend Class Progress
@@ -53,23 +42,5 @@ Partial Friend Class frmLocateInLibrary
     ''' </summary>
     Private Sub SearchContent()
         Throw New NotImplementedException("frmLocateInLibrary.SearchContent")
-    End Sub
-End Class
-
-Partial Public Class Imagifier
-    ''' <summary>
-    ''' Export of a book as page pictures (library work).
-    ''' </summary>
-    Public Sub createGraphicBook()
-        Throw New NotImplementedException("Imagifier.createGraphicBook")
-    End Sub
-End Class
-
-Partial Public Class WebColorPicker
-    ''' <summary>
-    ''' Builds the colour chips that WebColorPicker.vb declares (options work).
-    ''' </summary>
-    Private Sub InitializeComponent()
-        Throw New NotImplementedException("WebColorPicker.InitializeComponent")
     End Sub
 End Class
