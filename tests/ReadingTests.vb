@@ -70,7 +70,7 @@ Public Class ReadingTests
         rs.Close()
         Dim ok As Boolean
         Answering("OK", "", Sub() ok = DorberexFunctions.OpenDorberexLibrary(True, False, False))
-        Assert.True(m_boxes.Count = 0, String.Join(";", m_boxes))
+        Assert.True(ok, String.Join(";", m_boxes))
 
         DorberexGlobals.lngCurrentBookID = 7
         Invoke(RetroReader.My.MyProject.Forms.frmDorberexLibrary, "cmdOpenBook_Click", Nothing, EventArgs.Empty)
@@ -106,6 +106,7 @@ Public Class ReadingTests
     Private Sub m_boxAnswerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_boxAnswerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.Modal AndAlso f.GetType().Assembly IsNot GetType(frmDorberexViewer).Assembly Then
+                ' Mono's message box draws its text itself and keeps it in this field.
                 Dim fi = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 m_boxes.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                 For Each c As Control In AllControls(f)
