@@ -72,7 +72,7 @@ Partial Module DorberexFunctions
 
         ' The connection stays open while the same library is in use, so recordsets opened on it
         ' (rsDorberexBook) keep working.
-        If cnDorberexLibrary Is Nothing OrElse Not (cnDorberexLibrary.State And ADODB.ObjectStateEnum.adStateOpen) OrElse strOpenLibraryPath <> strLibraryPath Then
+        If cnDorberexLibrary Is Nothing OrElse Not CBool(cnDorberexLibrary.State And ADODB.ObjectStateEnum.adStateOpen) OrElse strOpenLibraryPath <> strLibraryPath Then
             If Not cnDorberexLibrary Is Nothing Then
                 If cnDorberexLibrary.State And ADODB.ObjectStateEnum.adStateOpen Then cnDorberexLibrary.Close()
             End If
@@ -121,6 +121,7 @@ Partial Module DorberexFunctions
                 If i = frmDorberexLibrary.lstbxBooks.Items.Count Then i = 0
                 frmDorberexLibrary.lstbxBooks.SelectedIndex = i
             End If
+            frmDorberexLibrary.cmdOpenBook.Enabled = frmDorberexLibrary.lstbxBooks.Items.Count > 0
         End If
 
         OpenDorberexLibrary = True

@@ -1,0 +1,280 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports RetroReader
+
+''' <summary>
+''' The library window and its forms (organize, locate, help, about) on a library made from
+''' bin\Template.rrs in a temporary folder, with three books: Emma and Persuasion by Jane Austen,
+''' Walden by Henry Thoreau. Each job runs through the form's own handlers, in trial mode.
+''' </summary>
+Public Class LibraryTests
+    Implements IDisposable
+
+    Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "LibraryTests" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_lib As frmDorberexLibrary
+    Private WithEvents m_answerer As New Timer With {.Interval = 100}
+    ' The button each message box gets ("Yes", "No", "OK"...), and the boxes' texts in order.
+    Private m_answer As String = "OK"
+    Private ReadOnly m_boxes As New List(Of String)
+    ' The file dialog to answer next, and the path to give it.
+    Private m_dialog As FileDialog
+    Private m_dialogPath As String
+    ' What the program raised inside a window's event, where WinForms catches it.
+    Private ReadOnly m_errors As New List(Of String)
+    Private ReadOnly m_onError As Threading.ThreadExceptionEventHandler = Sub(o, e) m_errors.Add(e.Exception.ToString())
+
+    Public Sub New()
+        DorberexGlobals.sCommonApplicationDataPath = Path.Combine(m_root, "common")
+        DorberexGlobals.sApplicationDataPath = Path.Combine(m_root, "appdata")
+        DorberexGlobals.sUserDocPath = Path.Combine(m_root, "docs")
+        DorberexFunctions.BookFolderExists()
+        DorberexGlobals.strLibraryPath = MakeLibrary(Path.Combine(m_root, "Test.rrl"))
+        DorberexGlobals.blnSharewareOnly = True
+        DorberexGlobals.lngCurrentCategory = 1
+        DorberexGlobals.lngCurrentBook_IDAmongViewers = 0
+        DorberexGlobals.blnMyPos = False
+        m_lib = RetroReader.My.MyProject.Forms.frmDorberexLibrary
+        m_lib.Show()
+        m_lib.myInitialize()
+        AddHandler Application.ThreadException, m_onError
+        m_answerer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_answerer.Stop()
+        RemoveHandler Application.ThreadException, m_onError
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            ' Closing the library or the locate form ends the program: they are hidden and let go.
+            If TypeOf f Is frmDorberexLibrary Then f.Hide() Else f.Dispose()
+        Next
+        DorberexFunctions.FlushTwice()
+        Directory.Delete(m_root, True)
+        Assert.Empty(m_errors)
+    End Sub
+
+    ' Answers the message boxes and the file dialog that the program shows.
+    Private Sub m_answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name.Contains("MessageBox") Then
+                m_boxes.Add(CStr(Field(f, "msgbox_text")))
+                Dim b As Button = AllControls(f).OfType(Of Button).FirstOrDefault(Function(x) x.Text.Replace("&", "") = m_answer)
+                If b IsNot Nothing Then b.PerformClick() Else f.Close()
+            End If
+        Next
+        If m_dialog IsNot Nothing Then
+            Dim d As FileDialog = m_dialog
+            Dim f As Form = CType(Field(d, "form"), Form)
+            If f IsNot Nothing AndAlso f.Visible Then
+                m_dialog = Nothing
+                CType(Field(d, "fileNameComboBox"), ComboBox).Text = m_dialogPath
+                CType(Field(d, "openSaveButton"), Button).PerformClick()
+            End If
+        End If
+    End Sub
+
+    Private Shared Function Field(ByVal o As Object, ByVal name As String) As Object
+        Dim t As Type = o.GetType()
+        Do Until t Is Nothing
+            Dim fi As FieldInfo = t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If fi IsNot Nothing Then Return fi.GetValue(o)
+            t = t.BaseType
+        Loop
+        Return Nothing
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Private Shared Sub Pump()
+        For i As Integer = 1 To 30
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Next
+    End Sub
+
+    Private Shared Sub Click(ByVal frm As Form, ByVal handler As String, ByVal sender As Object)
+        frm.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(frm, {sender, EventArgs.Empty})
+        Pump()
+    End Sub
+
+    Private Sub AnswerFileDialog(ByVal dialog As FileDialog, ByVal filePath As String)
+        m_dialog = dialog
+        m_dialogPath = filePath
+    End Sub
+
+    ''' <summary>
+    ''' A copy of bin\Template.rrs with three books in three categories (General, Novels, Essays).
+    ''' </summary>
+    Private Function MakeLibrary(ByVal file As String) As String
+        IO.File.Copy(Path.Combine(My.Application.Info.DirectoryPath, "bin", "Template.rrs"), file)
+        Dim cn As New ADODB.Connection
+        cn.Open("Data Source=" & file & ";")
+        AddRow(cn, "CategoriesTbl", {"CategoryID", 2, "CategoryName", "Novels"})
+        AddRow(cn, "CategoriesTbl", {"CategoryID", 3, "CategoryName", "Essays"})
+        AddBook(cn, 1, "Emma", "Jane Austen", "1.2", "A matchmaker in Highbury.", "Highbury")
+        AddBook(cn, 2, "Walden", "Henry Thoreau", "3", "Two years by a pond.", "Concord")
+        AddBook(cn, 3, "Persuasion", "Jane Austen", "2", "Anne Elliot, eight years on.", "Kellynch")
+        cn.Close()
+        Return file
+    End Function
+
+    Private Shared Sub AddBook(ByVal cn As ADODB.Connection, ByVal id As Integer, ByVal title As String, ByVal author As String, ByVal categories As String, ByVal comment As String, ByVal place As String)
+        AddRow(cn, "BooksTbl", {"BookID", id, "BookTitle", title, "BookAuthor", author, "BookComment", comment, "BookFontSize", 12, "BookMarkedAt", 3,
+               "BookCategory", categories, "BookOriginalTextFileLocation", "", "BookPageCount", 8, "BookNormalizedTitle", title, "BookFullTitle", title,
+               "BookFullAuthor", author, "BookOriginalPublisher", title & " Press", "BookCreationDate", #1/2/2020#})
+        For p As Integer = 1 To 8
+            AddRow(cn, "PagesTbl", {"BookID", id, "PageNumber", p, "PageContent", title & " page " & p & ", in " & place & ". "})
+        Next
+        AddRow(cn, "ChapsTbl", {"BookID", id, "ChapID", 1, "PageNum", 4, "ChapName", "Chapter I"})
+        For Each c As String In categories.Split("."c)
+            AddRow(cn, "BooksCategoriesTbl", {"BookID", id, "CategoryID", CInt(c)})
+        Next
+    End Sub
+
+    Private Shared Sub AddRow(ByVal cn As ADODB.Connection, ByVal table As String, ByVal values() As Object)
+        Dim rs As New ADODB.Recordset
+        rs.Open("SELECT * FROM " & table, cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        rs.AddNew()
+        For i As Integer = 0 To values.Length - 1 Step 2
+            rs.Fields(values(i)).Value = values(i + 1)
+        Next
+        rs.Update()
+        rs.Close()
+    End Sub
+
+    Private Function Titles() As String()
+        Return m_lib.lstbxBooks.Items.Cast(Of Object).Select(Function(b) b.ToString()).ToArray()
+    End Function
+
+    Private Shared Function Scalar(ByVal sql As String) As Object
+        Dim rs As ADODB.Recordset = DorberexFunctions.GetRS(sql, "")
+        Return If(rs.RecordCount = 0, Nothing, rs.Fields(0).Value)
+    End Function
+
+    Private Sub SelectBook(ByVal title As String)
+        m_lib.lstbxBooks.SelectedIndex = Array.FindIndex(Titles(), Function(t) t.StartsWith(title))
+        Pump()
+    End Sub
+
+    <Fact>
+    Public Sub TheBooksAreListedAndFilteredByCategoryAndByAuthor()
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+        Assert.Equal({"", "Essays", "General", "Novels"}, m_lib.cbCategoryPicker.Items.Cast(Of Object).Select(Function(c) c.ToString()))
+
+        m_lib.cbCategoryPicker.SelectedIndex = 3
+        Pump()
+        Assert.Equal(2, m_lib.lstbxBooks.Items.Count)
+        Assert.Equal("Available Books - List Filtered", m_lib._LibraryUILabels_1.Text)
+
+        m_lib._cmdCategory_1.PerformClick()
+        Pump()
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+
+        m_lib.cmdCatAutToggle.PerformClick()
+        m_lib.cbAuthorPicker.SelectedItem = "Henry Thoreau"
+        Pump()
+        Assert.Equal(1, m_lib.lstbxBooks.Items.Count)
+        Assert.StartsWith("Walden", Titles()(0))
+    End Sub
+
+    <Fact>
+    Public Sub SelectingABookShowsItsPreviewDetailsAndComment()
+        SelectBook("Walden")
+
+        Assert.Equal("Walden page 5, in Concord. ", m_lib.tbPreview.Text)
+        Assert.Equal("Two years by a pond.", m_lib.tbBookComment.Text)
+        Assert.Equal("Henry Thoreau", m_lib._tbMetaData_2.Text)
+        Assert.Equal("Walden Press", m_lib._tbMetaData_7.Text)
+        Assert.Equal("Essays" & vbCrLf, m_lib.tbMetaCategories.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EditedDetailsAndCommentAreSaved()
+        SelectBook("Walden")
+        m_lib.fraMetaData.Visible = True
+        m_lib._tbMetaData_2.Text = "Henry David Thoreau"
+        m_lib._tbMetaData_8.Text = "1854"
+        m_lib._cmdEditMeta_0.Enabled = True
+        m_lib._cmdEditMeta_0.PerformClick()
+        Pump()
+
+        ' The comment button steps through show, edit and hide.
+        Do Until m_lib.fraEditComment.Visible
+            Click(m_lib, "pbToggle_Click", m_lib._pbToggle_2)
+        Loop
+        m_lib.tbEditComment.Text = "Simplicity, simplicity."
+        m_lib._cmdEditDetails_0.PerformClick()
+        Pump()
+
+        Assert.Equal("Henry David Thoreau", Scalar("SELECT BookAuthor FROM BooksTbl WHERE BookID=2"))
+        Assert.Equal("1854", Scalar("SELECT BookOriginalPublishYear FROM BooksTbl WHERE BookID=2"))
+        Assert.Equal("Simplicity, simplicity.", Scalar("SELECT BookComment FROM BooksTbl WHERE BookID=2"))
+        Assert.Equal("Simplicity, simplicity.", m_lib.tbBookComment.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ABookIsDeletedAfterYes()
+        SelectBook("Walden")
+        m_answer = "Yes"
+        Click(m_lib, "mnuDelete_Click", m_lib.mnuDelete)
+
+        Assert.StartsWith("Are you sure you would like to delete the book, Walden", m_boxes.Single())
+        Assert.Equal({"Emma", "Persuasion"}, Titles().Select(Function(t) t.Split(" "c)(0)))
+        Assert.Equal(0, DorberexFunctions.GetCount("PagesTbl", "WHERE BookID=2", ""))
+        Assert.Equal(0, DorberexFunctions.GetCount("BooksCategoriesTbl", "WHERE BookID=2", ""))
+    End Sub
+
+    <Fact>
+    Public Sub OpenBookShowsItInTheReader()
+        SelectBook("Persuasion")
+        m_lib.cmdOpenBook.PerformClick()
+        Pump()
+
+        Dim viewer As frmDorberexViewer = RetroReader.My.MyProject.Forms.frmDorberexViewer
+        Assert.Empty(m_boxes)
+        Assert.True(viewer.Visible)
+        Assert.False(m_lib.Visible)
+        Assert.Equal("Retro Reader - Persuasion by Jane Austen", viewer.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OrganizeMakesEditsAssignsUnassignsAndDeletesCategories()
+        SelectBook("Walden")
+        m_lib.cmdOrganize.PerformClick()
+        Pump()
+        Dim org As frmOrganize = RetroReader.My.MyProject.Forms.frmOrganize
+        Assert.Empty(m_boxes)
+        Assert.True(org.Visible)
+        Assert.Equal("Essays", org.lstbxAssignedCategories.Items(0).ToString())
+
+        org._cmdOrganize_1.PerformClick()
+        org.tbCategoryMaintenance.Text = "Nature"
+        Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_0)
+        Assert.Equal(1, DorberexFunctions.GetCount("CategoriesTbl", "WHERE CategoryName='Nature'", ""))
+
+        org.cbAvailableCategories.Text = "Nature"
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_2)
+        org.tbCategoryMaintenance.Text = "Nature Writing"
+        Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_0)
+        Dim id As Integer = CInt(Scalar("SELECT CategoryID FROM CategoriesTbl WHERE CategoryName='Nature Writing'"))
+
+        org.cbAvailableCategories.SelectedIndex = org.cbAvailableCategories.Items.Cast(Of CategoriesListItem).ToList().FindIndex(Function(c) c.CategoryID = id)
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_0)
+        Assert.Equal("3." & id, Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=2"))
+        Assert.Equal(2, DorberexFunctions.GetCount("BooksCategoriesTbl", "WHERE BookID=2", ""))
+
+        org.lstbxAssignedCategories.SelectedIndex = 0
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_5)
+        Assert.Equal(CStr(id), Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=2"))
+
+        m_answer = "Yes"
+        org.cbAvailableCategories.Text = "Essays"
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_3)
+        Assert.Equal(0, DorberexFunctions.GetCount("CategoriesTbl", "WHERE CategoryName='Essays'", ""))
+
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_4)
+        Assert.True(m_lib.Visible)
+    End Sub
+
+End Class
