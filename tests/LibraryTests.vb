@@ -277,4 +277,39 @@ Public Class LibraryTests
         Assert.True(m_lib.Visible)
     End Sub
 
+    Private Function Search(ByVal loc As frmLocateInLibrary, ByVal searchType As RadioButton, ByVal term As String) As Integer()
+        searchType.Checked = True
+        loc.tbCriteria.Text = term
+        loc._cmdSearch_0.PerformClick()
+        Pump()
+        Return loc.lstvwResults.Items.Cast(Of ListViewItem).Select(Function(i) CInt(i.Text)).OrderBy(Function(i) i).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub LocateFindsByTitleAuthorCommentDetailsAndContentThenOpensTheBook()
+        Click(m_lib, "mnuLocateInLibrary_Click", m_lib.mnuLocateInLibrary)
+        Dim loc As frmLocateInLibrary = RetroReader.My.MyProject.Forms.frmLocateInLibrary
+        Assert.True(loc.Visible)
+        Assert.True(loc._optSearchType_3.Checked)
+
+        Assert.Equal({3}, Search(loc, loc._optSearchType_0, "persu"))
+        Assert.Equal({1, 3}, Search(loc, loc._optSearchType_1, "austen"))
+        Assert.Equal({2}, Search(loc, loc._optSearchType_2, "POND"))
+        Assert.Equal({2}, Search(loc, loc._optSearchType_4, "walden press"))
+        Assert.Equal({1, 2, 3}, Search(loc, loc._optSearchType_3, "PAGE 8"))
+        loc.chkMatchCase.CheckState = CheckState.Checked
+        Assert.Empty(Search(loc, loc._optSearchType_3, "HIGHBURY"))
+        Assert.Equal("I'm sorry, the search revealed no matching records.", m_boxes.Single())
+        Assert.Equal({1}, Search(loc, loc._optSearchType_3, "Highbury"))
+        Assert.Equal("Total count of books found : 1", loc.lblResults.Text)
+
+        loc.lstvwResults.Items(0).Selected = True
+        loc._cmdSearch_3.PerformClick()
+        Pump()
+        Dim viewer As frmDorberexViewer = RetroReader.My.MyProject.Forms.frmDorberexViewer
+        Assert.True(viewer.Visible)
+        Assert.Equal("Retro Reader - Emma by Jane Austen", viewer.Text)
+        Assert.False(loc.Visible)
+    End Sub
+
 End Class

@@ -47,15 +47,6 @@ Friend Class Progress
     End Property
 End Class
 
-Partial Friend Class frmLocateInLibrary
-    ''' <summary>
-    ''' Search in the pages of the books (library work).
-    ''' </summary>
-    Private Sub SearchContent()
-        Throw New NotImplementedException("frmLocateInLibrary.SearchContent")
-    End Sub
-End Class
-
 Partial Public Class Imagifier
     ''' <summary>
     ''' Export of a book as page pictures (library work).

@@ -498,6 +498,87 @@ Friend Class frmLocateInLibrary
             lblResults.Visible = False
         End If
     End Sub
+    ''' <summary>
+    ''' Searches the pages of every book for the term, with Match Case as for the comments. The pages
+    ''' are read in book order; a book is listed once, at its first matching page. The progress bar
+    ''' moves per book, and Clear stops the search through CheckForContinue.
+    ''' </summary>
+    Private Sub SearchContent()
+        If Not rsResultSet Is Nothing Then
+            If rsResultSet.State And ADODB.ObjectStateEnum.adStateOpen Then
+                rsResultSet.Close()
+            End If
+            rsResultSet = Nothing
+            GC.Collect()
+        End If
+
+        Dim lngBookID As Integer = -1
+        Dim lngFoundID As Integer = -1
+        Dim strTextToSearch As String
+        Dim strHolder As String
+        Dim rsBooks, rsPages As ADODB.Recordset
+
+        rsBooks = GetRS("SELECT BookID, BookAuthor, BookTitle FROM BooksTbl", "")
+        rsPages = GetRS("SELECT BookID, PageContent FROM PagesTbl ORDER BY BookID ASC, PageNumber ASC", "")
+
+        rsResultSet = New ADODB.Recordset
+        rsResultSet.CursorLocation = ADODB.CursorLocationEnum.adUseClient
+        With rsResultSet.Fields
+            .Append("BookID", ADODB.DataTypeEnum.adInteger, , ADODB.FieldAttributeEnum.adFldUpdatable)
+            .Append("BookAuthor", ADODB.DataTypeEnum.adVarChar, 50, ADODB.FieldAttributeEnum.adFldUpdatable)
+            .Append("BookTitle", ADODB.DataTypeEnum.adVarChar, 50, ADODB.FieldAttributeEnum.adFldUpdatable)
+        End With
+        rsResultSet.Open()
+
+        If m_matchcase Then
+            strTextToSearch = tbCriteria.Text
+        Else
+            strTextToSearch = UCase(tbCriteria.Text)
+        End If
+
+        If Not rsBooks Is Nothing And Not rsPages Is Nothing Then
+            m_continuelongsearch = True
+            progbarContentSearch.Maximum = rsBooks.RecordCount + 1
+            progbarContentSearch.Value = 0
+            progbarContentSearch.Visible = True
+            Do While Not rsPages.EOF And CheckForContinue()
+                If rsPages.Fields("BookID").Value <> lngBookID Then
+                    lngBookID = rsPages.Fields("BookID").Value
+                    If progbarContentSearch.Value < progbarContentSearch.Maximum Then progbarContentSearch.Value = progbarContentSearch.Value + 1
+                    System.Windows.Forms.Application.DoEvents()
+                End If
+                If lngFoundID <> lngBookID Then
+                    strHolder = rsPages.Fields("PageContent").Value & ""
+                    If Not m_matchcase Then strHolder = UCase(strHolder)
+                    If InStr(1, strHolder, strTextToSearch) > 0 Then
+                        lngFoundID = lngBookID
+                        rsBooks.Filter = "BookID = " & lngBookID
+                        If rsBooks.RecordCount > 0 Then
+                            rsResultSet.AddNew()
+                            rsResultSet.Fields("BookID").Value = rsBooks.Fields("BookID").Value
+                            rsResultSet.Fields("BookAuthor").Value = rsBooks.Fields("BookAuthor").Value
+                            rsResultSet.Fields("BookTitle").Value = rsBooks.Fields("BookTitle").Value
+                            rsResultSet.Update()
+                        End If
+                    End If
+                End If
+                rsPages.MoveNext()
+            Loop
+            m_continuelongsearch = False
+        End If
+        progbarContentSearch.Visible = False
+
+        If rsResultSet.RecordCount > 0 Then
+            m_booResultsFound = True
+            lblResults.Text = "Total count of books found : " & CStr(rsResultSet.RecordCount)
+            lblResults.Visible = True
+            Call DisplaySimple(rsResultSet)
+        Else
+            m_booResultsFound = False
+            lblResults.Text = ""
+            lblResults.Visible = False
+        End If
+    End Sub
     Private Sub DisplaySimple(ByRef rsResults As ADODB.Recordset)
         Dim i As Short
         Dim viewline As System.Windows.Forms.ListViewItem
