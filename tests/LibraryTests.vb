@@ -312,4 +312,89 @@ Public Class LibraryTests
         Assert.False(loc.Visible)
     End Sub
 
+    Private Shared Function Rows(ByVal sql As String) As String()
+        Dim rs As ADODB.Recordset = DorberexFunctions.GetRS(sql, "")
+        Dim all As New List(Of String)
+        Do Until rs.EOF
+            all.Add(String.Join("|", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) CStr(rs.Fields(i).Value))))
+            rs.MoveNext()
+        Loop
+        Return all.ToArray()
+    End Function
+
+    Private ReadOnly Property Exports As String
+        Get
+            Return Path.Combine(DorberexGlobals.sUserDocPath, "My eBooks", "Exports")
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub AnExportedBookImportsWithItsPagesChaptersAndCategoriesUnderANewBookID()
+        SelectBook("Emma")
+        Click(m_lib, "mnuExportABook_Click", m_lib.mnuExportABook)
+        Assert.Equal("Your book has been exported.", m_boxes.Single())
+        Dim rre As String = Directory.GetFiles(Exports, "*.rre").Single()
+
+        AnswerFileDialog(m_lib.comdiagImporttBookOpen, rre)
+        Click(m_lib, "mnuImportABook_Click", m_lib.mnuImportABook)
+        Assert.Equal(4, m_lib.lstbxBooks.Items.Count)
+        Assert.Equal(Rows("SELECT PageNumber, PageContent FROM PagesTbl WHERE BookID=1 ORDER BY PageNumber"), Rows("SELECT PageNumber, PageContent FROM PagesTbl WHERE BookID=4 ORDER BY PageNumber"))
+        Assert.Equal({"1|Chapter I|4"}, Rows("SELECT ChapID, ChapName, PageNum FROM ChapsTbl WHERE BookID=4"))
+        Assert.Equal("1.2", Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=4"))
+        Assert.Equal({"1", "2"}, Rows("SELECT CategoryID FROM BooksCategoriesTbl WHERE BookID=4 ORDER BY CategoryID"))
+        Assert.Equal(3, DorberexFunctions.GetCount("CategoriesTbl", "", ""))
+
+        ' In a library that has no Novels, the category comes along under the next free ID.
+        Dim other As String = Path.Combine(m_root, "Other.rrl")
+        File.Copy(Path.Combine(My.Application.Info.DirectoryPath, "bin", "Template.rrs"), other)
+        Dim cn As New ADODB.Connection
+        cn.Open("Data Source=" & other & ";")
+        AddRow(cn, "CategoriesTbl", {"CategoryID", 2, "CategoryName", "Poems"})
+        cn.Close()
+        AnswerFileDialog(m_lib.comdiagLibrariesOpen, other)
+        Click(m_lib, "mnuOpenLibraryFile_Click", m_lib.mnuOpenLibraryFile)
+        AnswerFileDialog(m_lib.comdiagImporttBookOpen, rre)
+        Click(m_lib, "mnuImportABook_Click", m_lib.mnuImportABook)
+
+        Assert.Equal(other, DorberexGlobals.strLibraryPath)
+        Assert.Equal({"Emma"}, Titles().Select(Function(t) t.Split(" "c)(0)))
+        Assert.Equal(8, DorberexFunctions.GetCount("PagesTbl", "WHERE BookID=1", ""))
+        Assert.Equal("1.3", Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=1"))
+        Assert.Equal("Novels", Scalar("SELECT CategoryName FROM CategoriesTbl WHERE CategoryID=3"))
+    End Sub
+
+    <Fact>
+    Public Sub AllBooksExportAndAFolderOfThemImportsUpToTheShareware()
+        m_answer = "Yes"
+        Click(m_lib, "mnuExportAllBooks_Click", m_lib.mnuExportAllBooks)
+        Assert.Equal(3, Directory.GetFiles(Exports, "*.rre").Length)
+
+        AnswerFileDialog(m_lib.comdiagTextExportsSave, Path.Combine(Exports, "Just open the folder you want to use."))
+        Click(m_lib, "mnuImportFolderOfBooks_Click", m_lib.mnuImportFolderOfBooks)
+        Assert.Equal(6, m_lib.lstbxBooks.Items.Count)
+        Assert.True(m_lib.Visible)
+
+        ' Six books are more than the five that the shareware version imports to.
+        m_boxes.Clear()
+        Click(m_lib, "mnuImportFolderOfBooks_Click", m_lib.mnuImportFolderOfBooks)
+        Click(m_lib, "mnuImportABook_Click", m_lib.mnuImportABook)
+        Assert.Equal({"Shareware version limited to five books", "Shareware version limited to five books"}, m_boxes)
+        Assert.Equal(6, DorberexFunctions.GetCount("BooksTbl", "", ""))
+    End Sub
+
+    <Fact>
+    Public Sub ABookAndAllBooksExportAsText()
+        SelectBook("Walden")
+        Click(m_lib, "mnuSaveAsText_Click", m_lib.mnuSaveAsText)
+        Dim text As String = Path.Combine(DorberexGlobals.sUserDocPath, "My eBooks", "Texts", "Walden by Henry Thoreau.txt")
+        Assert.StartsWith("You book has been exported as", m_boxes.Single())
+        Assert.Contains("Title: Walden", File.ReadAllText(text))
+        Assert.Contains("Walden page 5, in Concord. Walden page 6", File.ReadAllText(text))
+        Assert.DoesNotContain("page 4,", File.ReadAllText(text))
+
+        Click(m_lib, "mnuSaveAllAsText_Click", m_lib.mnuSaveAllAsText)
+        Assert.Equal(3, Directory.GetFiles(Exports, "*.txt").Length)
+        Assert.Equal("You books have been exported suceesfully to your ...My Documents\My eBooks\Exports\ folder.", m_boxes.Last())
+    End Sub
+
 End Class

@@ -6,18 +6,6 @@ Option Explicit On
 ' ones that would need real work raise NotImplementedException until then.
 
 ''' <summary>
-''' The About box (library work).
-''' </summary>
-Friend Class frmDorberexAbout
-    Inherits System.Windows.Forms.Form
-
-    Public Sub New()
-        MyBase.New()
-        Me.Text = "About Retro Reader"
-    End Sub
-End Class
-
-''' <summary>
 ''' Import of a folder of text files (library work).
 ''' </summary>
 Friend Class frmImportEntireFolderOfTextFiles

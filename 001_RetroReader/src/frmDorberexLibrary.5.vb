@@ -353,8 +353,8 @@ CorruptError:
             End If
 
             ' NotifyIcon.Text accepts at most 63 characters, so the text is cut to that length.
-            ' The substring keeps the leading backslash, as in "Importing \Book.rre".
-            NotifyIcon1.Text = Mid("Importing " & strImportThisFile_fullFilePath.Substring(strImportThisFile_fullFilePath.LastIndexOf("\")), 1, 63)
+            ' The substring keeps the leading folder separator, as in "Importing \Book.rre".
+            NotifyIcon1.Text = Mid("Importing " & strImportThisFile_fullFilePath.Substring(strImportThisFile_fullFilePath.LastIndexOf(IO.Path.DirectorySeparatorChar)), 1, 63)
             ' A failed import ends the application, so the rest of the folder is not processed.
             ImportABook(strImportThisFile_fullFilePath)
             System.Windows.Forms.Application.DoEvents()
@@ -390,7 +390,7 @@ CorruptError:
         End If
         comdiagTextExportsSave.Title = "Please choose a folder to get your files from."
         comdiagTextExportsSave.Filter = "Retro reader export files|*.rre"
-        ' The placeholder name contains no backslash. If the dialog is cancelled the name is
+        ' The placeholder name contains no folder separator. If the dialog is cancelled the name is
         ' unchanged, InStrRev returns 0, and Left with -1 raises an error that the handler turns
         ' into "".
         comdiagTextExportsSave.FileName = "Just open the folder you want to use."
@@ -401,7 +401,7 @@ CorruptError:
         End If
 
         ' For example, "C:\Exports\Just open the folder you want to use." becomes "C:\Exports".
-        comdiagTextExportsSave.FileName = Strings.Left(comdiagTextExportsSave.FileName, InStrRev(comdiagTextExportsSave.FileName, "\") - 1)
+        comdiagTextExportsSave.FileName = Strings.Left(comdiagTextExportsSave.FileName, InStrRev(comdiagTextExportsSave.FileName, IO.Path.DirectorySeparatorChar) - 1)
 
         Return comdiagTextExportsSave.FileName
 ErrronosOnusCorrusicus:
