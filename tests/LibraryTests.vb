@@ -16,9 +16,8 @@ Public Class LibraryTests
     ' The button each message box gets ("Yes", "No", "OK"...), and the boxes' texts in order.
     Private m_answer As String = "OK"
     Private ReadOnly m_boxes As New List(Of String)
-    ' The file dialog to answer next, and the path to give it.
-    Private m_dialog As FileDialog
-    Private m_dialogPath As String
+    ' The file dialogs to answer, in turn, and the path to give each.
+    Private ReadOnly m_dialogs As New Queue(Of KeyValuePair(Of FileDialog, String))
     ' What the program raised inside a window's event, where WinForms catches it.
     Private ReadOnly m_errors As New List(Of String)
     Private ReadOnly m_onError As Threading.ThreadExceptionEventHandler = Sub(o, e) m_errors.Add(e.Exception.ToString())
@@ -61,12 +60,15 @@ Public Class LibraryTests
                 If b IsNot Nothing Then b.PerformClick() Else f.Close()
             End If
         Next
-        If m_dialog IsNot Nothing Then
-            Dim d As FileDialog = m_dialog
+        If m_dialogs.Count > 0 Then
+            Dim d As FileDialog = m_dialogs.Peek().Key
             Dim f As Form = CType(Field(d, "form"), Form)
             If f IsNot Nothing AndAlso f.Visible Then
-                m_dialog = Nothing
-                CType(Field(d, "fileNameComboBox"), ComboBox).Text = m_dialogPath
+                ' As a user would: go to the folder first, then give the file's name.
+                Dim answer As String = m_dialogs.Dequeue().Value
+                Dim view As Object = Field(d, "mwfFileView")
+                view.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)}).Invoke(view, {Nothing, Path.GetDirectoryName(answer)})
+                CType(Field(d, "fileNameComboBox"), ComboBox).Text = answer
                 CType(Field(d, "openSaveButton"), Button).PerformClick()
             End If
         End If
@@ -99,14 +101,13 @@ Public Class LibraryTests
     End Sub
 
     Private Sub AnswerFileDialog(ByVal dialog As FileDialog, ByVal filePath As String)
-        m_dialog = dialog
-        m_dialogPath = filePath
+        m_dialogs.Enqueue(New KeyValuePair(Of FileDialog, String)(dialog, filePath))
     End Sub
 
     ''' <summary>
     ''' A copy of bin\Template.rrs with three books in three categories (General, Novels, Essays).
     ''' </summary>
-    Private Function MakeLibrary(ByVal file As String) As String
+    Private Function MakeLibrary(ByVal file As String, Optional ByVal moreBooks As Integer = 0) As String
         IO.File.Copy(Path.Combine(My.Application.Info.DirectoryPath, "bin", "Template.rrs"), file)
         Dim cn As New ADODB.Connection
         cn.Open("Data Source=" & file & ";")
@@ -115,6 +116,9 @@ Public Class LibraryTests
         AddBook(cn, 1, "Emma", "Jane Austen", "1.2", "A matchmaker in Highbury.", "Highbury")
         AddBook(cn, 2, "Walden", "Henry Thoreau", "3", "Two years by a pond.", "Concord")
         AddBook(cn, 3, "Persuasion", "Jane Austen", "2", "Anne Elliot, eight years on.", "Kellynch")
+        For i As Integer = 1 To moreBooks
+            AddBook(cn, 3 + i, "Volume " & i, "Anon", "1", "", "")
+        Next
         cn.Close()
         Return file
     End Function
@@ -395,6 +399,53 @@ Public Class LibraryTests
         Click(m_lib, "mnuSaveAllAsText_Click", m_lib.mnuSaveAllAsText)
         Assert.Equal(3, Directory.GetFiles(Exports, "*.txt").Length)
         Assert.Equal("You books have been exported suceesfully to your ...My Documents\My eBooks\Exports\ folder.", m_boxes.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ALibrarySavesAsAnotherFileANewOneStartsEmptyAndOneOpens()
+        Dim first As String = DorberexGlobals.strLibraryPath
+        Dim saved As String = Path.Combine(m_root, "Saved.rrl")
+        AnswerFileDialog(m_lib.comdiagLibrariesSave, saved)
+        Click(m_lib, "mnuSaveALibrary_Click", m_lib.mnuSaveALibrary)
+        Assert.Equal(saved, DorberexGlobals.strLibraryPath)
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+
+        Dim made As String = Path.Combine(m_root, "New.rrl")
+        AnswerFileDialog(m_lib.comdiagLibrariesSave, made)
+        Click(m_lib, "mnuCreateNewLibrary_Click", m_lib.mnuCreateNewLibrary)
+        Assert.Equal(made, DorberexGlobals.strLibraryPath)
+        Assert.Empty(m_lib.lstbxBooks.Items)
+        Assert.False(m_lib.cmdOpenBook.Enabled)
+
+        AnswerFileDialog(m_lib.comdiagLibrariesOpen, first)
+        Click(m_lib, "mnuOpenLibraryFile_Click", m_lib.mnuOpenLibraryFile)
+        Assert.Equal(first, DorberexGlobals.strLibraryPath)
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+        Assert.True(m_lib.cmdOpenBook.Enabled)
+        Assert.Equal(first, modINI.ReadIni(DorberexGlobals.sApplicationDataPath & DorberexGlobals.sIniPath, "Settings", "UserSetting00", "", "2wAtadOusIhTaeyr"))
+        Assert.Empty(m_boxes)
+    End Sub
+
+    <Fact>
+    Public Sub TheSharewareVersionOpensNoLibraryOfMoreThanSixBooks()
+        Dim first As String = DorberexGlobals.strLibraryPath
+        AnswerFileDialog(m_lib.comdiagLibrariesOpen, MakeLibrary(Path.Combine(m_root, "Big.rrl"), 4))
+        AnswerFileDialog(m_lib.comdiagLibrariesOpen, first)
+        Click(m_lib, "mnuOpenLibraryFile_Click", m_lib.mnuOpenLibraryFile)
+
+        Assert.StartsWith("I'm sorry." & Environment.NewLine & "Only libraries containing six books or less", m_boxes.Single())
+        Assert.Equal(first, DorberexGlobals.strLibraryPath)
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub CompactAndRepairKeepsTheBooks()
+        Click(m_lib, "mnuCompact_Click", m_lib.mnuCompact)
+
+        Assert.Equal("Your library has been encrypted, compacted and repaired", m_boxes.Single())
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+        Assert.Equal(24, DorberexFunctions.GetCount("PagesTbl", "", ""))
+        Assert.False(File.Exists(Path.Combine(DorberexGlobals.sAppPath, "Compacting.rrl")))
     End Sub
 
 End Class
