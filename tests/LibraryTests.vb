@@ -448,4 +448,114 @@ Public Class LibraryTests
         Assert.False(File.Exists(Path.Combine(DorberexGlobals.sAppPath, "Compacting.rrl")))
     End Sub
 
+    <Fact>
+    Public Sub ProgramSettingsOpenTheOptions()
+        Click(m_lib, "mnuSettings_Click", m_lib.mnuSettings)
+
+        Assert.True(RetroReader.My.MyProject.Forms.frmOptions.Visible)
+        Assert.False(m_lib.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsItsPagesAndTheBasicUsePage()
+        Click(m_lib, "mnuHelpForm_Click", m_lib.mnuHelpForm)
+        Dim help As frmHelpThem = RetroReader.My.MyProject.Forms.frmHelpThem
+        Assert.True(help.Visible)
+        Assert.StartsWith("The RetroReader program was created", help.tbIntroduction.Text)
+
+        help._cmdHelp_1.PerformClick()
+        Pump()
+        Assert.True(help.WebBrowser1.Visible)
+        Assert.False(help._fraHelp_0.Visible)
+
+        help._cmdHelp_5.PerformClick()
+        Pump()
+        Assert.False(help.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndTheTrial()
+        Click(m_lib, "mnuAbout_Click", m_lib.mnuAbout)
+        Dim about As frmDorberexAbout = RetroReader.My.MyProject.Forms.frmDorberexAbout
+        Assert.True(about.Visible)
+        Assert.Equal("Version " & GetType(frmDorberexAbout).Assembly.GetName().Version.ToString(), about.lblVersion.Text)
+        Assert.Equal("Shareware version (trial)", about.lblLicence.Text)
+
+        about.cmdOK.PerformClick()
+        Pump()
+        Assert.False(about.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TheWindowMinimizesToTheTrayWhoseMenuRestoresItAndShowsAbout()
+        Click(m_lib, "mnuMinimize_Click", m_lib.mnuMinimize)
+        Assert.False(m_lib.Visible)
+        Assert.True(m_lib.NotifyIcon1.Visible)
+
+        m_lib.TrayAbout.PerformClick()
+        Pump()
+        Assert.True(RetroReader.My.MyProject.Forms.frmDorberexAbout.Visible)
+        m_lib.TrayRestore.PerformClick()
+        Pump()
+        Assert.True(m_lib.Visible)
+        Assert.False(m_lib.NotifyIcon1.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub MoreStartsTheGutenbergCatalogUtility()
+        Dim before As Integer() = Process.GetProcesses().Select(Function(p) p.Id).ToArray()
+        Click(m_lib, "mnuMore_Click", m_lib.mnuMore)
+        Assert.True(m_lib.mnuGutenbergUtility.Enabled)
+
+        Click(m_lib, "mnuGutenbergUtility_Click", m_lib.mnuGutenbergUtility)
+        Dim started As Process = Nothing
+        For i As Integer = 1 To 100
+            started = Process.GetProcesses().FirstOrDefault(Function(p) Not before.Contains(p.Id) AndAlso File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("RRRDF_Utility.exe"))
+            If started IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.NotNull(started)
+        started.Kill()
+    End Sub
+
+    <Fact>
+    Public Sub ABookHasAtMostSevenCategoriesInItsDottedListAndGeneralStays()
+        Dim cn As New ADODB.Connection
+        cn.Open(DorberexGlobals.strDorberexConnectionString)
+        For i As Integer = 4 To 8
+            AddRow(cn, "CategoriesTbl", {"CategoryID", i, "CategoryName", "Shelf " & i})
+        Next
+        cn.Close()
+        SelectBook("Emma")
+        m_lib.cmdOrganize.PerformClick()
+        Pump()
+        Dim org As frmOrganize = RetroReader.My.MyProject.Forms.frmOrganize
+
+        ' Emma has General and Novels; the first category offered is assigned six times over.
+        For i As Integer = 1 To 6
+            org.cbAvailableCategories.SelectedIndex = 1
+            Click(org, "cmdOrganize_Click", org._cmdOrganize_0)
+        Next
+        Assert.Equal("A book may be assigned to a maximum of seven categories.", m_boxes.Single())
+        Assert.Equal("1.2.3.4.5.6.7", Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=1"))
+        Assert.Equal(7, DorberexFunctions.GetCount("BooksCategoriesTbl", "WHERE BookID=1", ""))
+
+        ' General can be neither renamed nor deleted.
+        m_boxes.Clear()
+        org.lstbxBooks.SelectedIndex = org.lstbxBooks.Items.Cast(Of BookListItem).ToList().FindIndex(Function(b) b.BookID = 2)
+        Pump()
+        org.cbAvailableCategories.Text = "General"
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_2)
+        org.cbAvailableCategories.Text = "General"
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_3)
+        Assert.Equal({"You cannot edit the General category", "You must keep the General category"}, m_boxes)
+        Assert.Equal("General", Scalar("SELECT CategoryName FROM CategoriesTbl WHERE CategoryID=1"))
+
+        ' A book left with no category is in General.
+        org.lstbxAssignedCategories.SelectedIndex = 0
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_5)
+        Assert.Equal("1", Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=2"))
+        Assert.Equal({"2|1"}, Rows("SELECT BookID, CategoryID FROM BooksCategoriesTbl WHERE BookID=2"))
+    End Sub
+
 End Class
