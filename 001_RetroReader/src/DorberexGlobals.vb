@@ -62,7 +62,8 @@ Module DorberexGlobals
     Public SQLDorberexBook As String = ""
     Public lngCurrentBookID As Integer
     Public lngCurrentBook_IDAmongViewers As Integer
-    Public lngCurrentCategory As Integer
+    ' 1 (General) until a category is picked: the library window lists every book.
+    Public lngCurrentCategory As Integer = 1
     Public strCurrentAuthor As String = ""
     Public strCurrentBookTitle As String = ""
     Public strCurrentBookAuthor As String = ""
