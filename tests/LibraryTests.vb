@@ -515,6 +515,8 @@ Public Class LibraryTests
             Threading.Thread.Sleep(50)
         Next
         Assert.NotNull(started)
+        ' It runs (finds its dlls beside it) until it is closed.
+        Assert.False(started.WaitForExit(4000))
         started.Kill()
     End Sub
 

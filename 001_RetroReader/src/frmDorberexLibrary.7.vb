@@ -260,7 +260,7 @@ NoLuck:
     End Sub
 
     Private Sub mnuGutenbergUtility_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGutenbergUtility.Click
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\RRRDF_Utility.exe")
+        System.Diagnostics.Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "RRRDF_Utility.exe"))
     End Sub
 
     Private Sub mnuLocateInGutenberg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLocateInGutenberg.Click
