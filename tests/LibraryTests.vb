@@ -463,9 +463,11 @@ Public Class LibraryTests
         Assert.True(help.Visible)
         Assert.StartsWith("The RetroReader program was created", help.tbIntroduction.Text)
 
+        ' Basic use: with no browser engine here, its steps show as text.
         help._cmdHelp_1.PerformClick()
         Pump()
-        Assert.True(help.WebBrowser1.Visible)
+        Assert.True(help._fraHelp_1.Visible)
+        Assert.StartsWith("1. Make a book", help.tbBasicUse.Text)
         Assert.False(help._fraHelp_0.Visible)
 
         help._cmdHelp_5.PerformClick()

@@ -27,6 +27,12 @@ Friend Class frmHelpThem
                 ' The basic-use page loads from a bin folder under the program's install folder,
                 ' in this control rather than a new window.
                 WebBrowser1.Navigate(My.Application.Info.DirectoryPath & "\bin\BasicUse.html", False)
+                ' With no browser engine (as under Mono) the page stays blank, so the same steps
+                ' show in the text panel instead.
+                If WebBrowser1.ReadyState = WebBrowserReadyState.Uninitialized Then
+                    WebBrowser1.Visible = False
+                    _fraHelp_1.Visible = True
+                End If
 
             Case 2
                 _fraHelp_2.Visible = True
