@@ -51,7 +51,7 @@ Public Class LibraryTests
         Assert.Empty(m_errors)
     End Sub
 
-    ' Answers the message boxes and the file dialog that the program shows.
+    ' Answers the message boxes and the file dialogs that the program shows.
     Private Sub m_answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name.Contains("MessageBox") Then
