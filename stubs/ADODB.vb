@@ -74,6 +74,46 @@ Namespace ADODB
         adExecuteNoRecords = 128
     End Enum
 
+    Public Enum ParameterDirectionEnum
+        adParamInput = 1
+    End Enum
+
+    Public Class Parameter
+        Public Property Name As String
+        Public Property Value As Object
+    End Class
+
+    Public Class Parameters
+        Inherits List(Of Parameter)
+
+        Public Sub Append(ByVal Item As Parameter)
+            Add(Item)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' A statement whose ? marks take the values of its parameters, in order, as SQLite
+    ''' parameters.
+    ''' </summary>
+    Public Class Command
+        Public Property ActiveConnection As Connection
+        Public Property CommandText As String
+        Public ReadOnly Property Parameters As New Parameters
+
+        Public Function CreateParameter(Optional ByVal Name As String = "", Optional ByVal Type As DataTypeEnum = DataTypeEnum.adVariant, Optional ByVal Direction As ParameterDirectionEnum = ParameterDirectionEnum.adParamInput, Optional ByVal Size As Integer = 0, Optional ByVal Value As Object = Nothing) As Parameter
+            Return New Parameter With {.Name = Name, .Value = Value}
+        End Function
+
+        Public Function Execute() As Integer
+            Using cmd As New SqliteCommand(JetSql.ToSqlite(CommandText), ActiveConnection.Db)
+                For Each p As Parameter In Parameters
+                    cmd.Parameters.Add(New SqliteParameter(System.Data.DbType.Object, p.Value))
+                Next
+                Return cmd.ExecuteNonQuery()
+            End Using
+        End Function
+    End Class
+
     Public Class Connection
         Friend Db As SqliteConnection
 

@@ -295,10 +295,13 @@ ErrHandler:
     ''' </summary>
     Public Function DeleteABook(ByVal lngID As Integer) As Boolean
         On Error GoTo ErrHandler
-        cnDorberexLibrary.Execute("DELETE * FROM PagesTbl WHERE BookID=" & lngID)
-        cnDorberexLibrary.Execute("DELETE * FROM CHAPSTBL WHERE BookID=" & lngID)
-        cnDorberexLibrary.Execute("DELETE * FROM BooksCategoriesTbl WHERE BookID=" & lngID)
-        cnDorberexLibrary.Execute("DELETE * FROM BooksTbl WHERE BookID=" & lngID)
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = cnDorberexLibrary
+        cmd.Parameters.Append(cmd.CreateParameter("BookID", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, , lngID))
+        For Each strTable As String In New String() {"PagesTbl", "CHAPSTBL", "BooksCategoriesTbl", "BooksTbl"}
+            cmd.CommandText = "DELETE * FROM " & strTable & " WHERE BookID = ?"
+            cmd.Execute()
+        Next
         DeleteABook = True
         Exit Function
 ErrHandler:
@@ -385,6 +388,17 @@ ErrHandler:
             Return p.ExitCode
         Catch ex As Exception
             Return -1
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' True when Word, through which a book is printed for binding, can be started.
+    ''' </summary>
+    Public Function WordIsAvailable() As Boolean
+        Try
+            Return CreateObject("Word.Application") IsNot Nothing
+        Catch
+            Return False
         End Try
     End Function
 

@@ -84,7 +84,7 @@ Module DorberexGlobals
     Public tmpCallingChapterForm As String = ""
     Public tmpProposedMarkOrChapterName As String = ""
     Public strToSearchFor As String = ""
-    Public blnWordAvailable As Boolean
+    Public blnWordAvailable As Boolean = WordIsAvailable()
     Public blnPrintComment As Boolean
     Public WordGlobal_definst As New Microsoft.Office.Interop.Word.Global
 #End Region
