@@ -66,9 +66,14 @@ Public Class OptionsTests
                 m_boxesAnswered += 1
             End If
             If f.GetType().Name = "DialogForm" Then
-                ' The file name box is the list one can type into; Open takes it.
-                f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = m_pictureToOpen
-                f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                ' The file name box is the list one can type into; Open takes it. As a user would: the
+                ' picture's folder first (the dialog may start in a folder that is not there), then its name.
+                Dim fileName As ComboBox = f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                Dim open As Button = f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open")
+                fileName.Text = Path.GetDirectoryName(m_pictureToOpen)
+                open.PerformClick()
+                fileName.Text = m_pictureToOpen
+                open.PerformClick()
             End If
         Next
     End Sub
