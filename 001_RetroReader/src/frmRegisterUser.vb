@@ -131,6 +131,8 @@ ErrorCode:
 			strTempManager = Rnd(1000) & Rnd(750) & Rnd(985)
 			strTempManager = Replace(strTempManager, "0", "")
 			strTempManager = Replace(strTempManager, ".", "")
+			' Setting02 must come out 20 long: the digits that dropping the zeros took away are made up.
+			Do While Len(strTempManager) < 18 : strTempManager = strTempManager & Int(Rnd() * 9 + 1) : Loop
 			strTempManager = Mid(strTempManager, 1, 11) & "1" & Mid(strTempManager, 11, 8)
 			blnOkay = WriteIni(sCommonApplicationDataPath & sIniPath, "Settings", "Setting02", strTempManager, m_CryptoKey)
 			DemoRunKount = 8
@@ -168,6 +170,8 @@ ErrorCode:
 					strTempManager = Rnd(1000) & Rnd(750) & Rnd(985)
 					strTempManager = Replace(strTempManager, "0", "")
 					strTempManager = Replace(strTempManager, ".", "")
+					' Setting02 must come out 20 long: the digits that dropping the zeros took away are made up.
+					Do While Len(strTempManager) < 18 : strTempManager = strTempManager & Int(Rnd() * 9 + 1) : Loop
 					strTempManager = Mid(strTempManager, 1, 11) & "1" & Mid(strTempManager, 11, 8)
 					blnOkay = WriteIni(sCommonApplicationDataPath & sIniPath, "Settings", "Setting02", strTempManager, m_CryptoKey)
 					blnIsVista = False
