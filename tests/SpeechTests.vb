@@ -70,6 +70,9 @@ Public Class SpeechTests
         ' program too, is marked as done.
         Dim agent As frmAgentDorberexViewer = RetroReader.My.MyProject.Forms.frmAgentDorberexViewer
         agent.GetType().GetField("blnTerminated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).SetValue(agent, True)
+        ' The SAPI reader goes on reading after a Save to wave (its end of stream starts the next box):
+        ' it is stopped as its Stop button does, so its voice turns no pages in the next test.
+        RetroReader.My.MyProject.Forms.frmSapiDorberexViewer.StopBtnAction()
         RetroReader.My.MyProject.Forms.frmSapiDorberexViewer = Nothing
         RetroReader.My.MyProject.Forms.frmAgentDorberexViewer = Nothing
         RetroReader.My.MyProject.Forms.frmDorberexViewer = Nothing
