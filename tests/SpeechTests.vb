@@ -13,6 +13,8 @@ Public Class SpeechTests
     Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "SpeechTests" & Guid.NewGuid().ToString("N"))
     Private WithEvents m_boxCloser As New Timer With {.Interval = 100}
     Private m_boxes As New List(Of String)
+    ' The wave format setting as a fresh install has it, put back when the test ends.
+    Private ReadOnly m_sapiFormat As String = DorberexGlobals.pulledSapiFormat
 
     ' Pages 0 to 3 are the book's front pages; the reading starts at 4.
     Private ReadOnly m_pages As String() = {"Title", "Blank", "Notice", "Contents",
@@ -30,7 +32,6 @@ Public Class SpeechTests
         DorberexGlobals.blnSharewareOnly = True
         DorberexGlobals.pulledTTSType = "Sapi"
         DorberexGlobals.pulledAutoBookmark = "False"
-        DorberexGlobals.pulledSapiFormat = ""
         DorberexGlobals.FreeSpaceAvailable = Nothing
 
         Assert.True(DorberexFunctions.OpenDorberexLibrary(False, True, False))
@@ -81,7 +82,7 @@ Public Class SpeechTests
         DorberexGlobals.cnDorberexLibrary.Close()
         DorberexGlobals.pulledTTSType = "Sapi"
         DorberexGlobals.pulledAutoBookmark = "True"
-        DorberexGlobals.pulledSapiFormat = ""
+        DorberexGlobals.pulledSapiFormat = m_sapiFormat
         DorberexGlobals.FreeSpaceAvailable = Nothing
         Directory.Delete(m_root, True)
     End Sub
@@ -148,9 +149,9 @@ Public Class SpeechTests
         Assert.True(sapi.SpeakBtn.Enabled)
     End Sub
 
+    ' On a fresh install: the format is the one Program Settings saves untouched.
     <Fact>
     Public Sub SaveToWaveWritesBothPagesAsSound()
-        DorberexGlobals.pulledSapiFormat = "SAFT16kHz16BitMono"
         Dim sapi As frmSapiDorberexViewer = OpenAndEnableSpeech()
         Dim wav As String = Path.Combine(m_root, "pages.wav")
         sapi.ComDlgSave.FileName = wav
@@ -159,7 +160,7 @@ Public Class SpeechTests
         m_boxCloser.Stop()
 
         Assert.Equal({"File Saved"}, m_boxes)
-        AssertSpokenWave(wav, 16000, 1)
+        AssertSpokenWave(wav, 22050, 1)
     End Sub
 
     ' A 16-bit WAV file of the rate and channels given holding at least a second of sound.
@@ -200,22 +201,18 @@ Public Class SpeechTests
         Assert.Equal("Start Reading", agent.mnuStartStopReading.Text)
     End Sub
 
-    ' The library's Export to audio, steps one and two of the wizard, then step three's Save with
-    ' the name it proposes. The conversion begins behind the disk check: GetDisk's drive table
-    ' comes from kernel32, which is not here, so it is given the root drive with the free space
-    ' named.
-    Private Function ConvertToWave(ByVal freeBytes As Decimal) As frmConvertToWave
+    ' The library's Export to audio, steps one and two of the wizard (with the format given, if
+    ' any), then step three's Save with the name it proposes; GetDisk reads the drives' free space.
+    Private Function ConvertToWave(Optional ByVal format As String = "") As frmConvertToWave
         Dim library As frmDorberexLibrary = RetroReader.My.MyProject.Forms.frmDorberexLibrary
         m_boxCloser.Start()
         library.mnuAudioBook_Click(library.mnuAudioBook, EventArgs.Empty)
         Dim wave As frmConvertToWave = RetroReader.My.MyProject.Forms.frmConvertToWave
         Assert.Equal("Short Days_by_Ann Lee", wave.lstbxCreateAnAudioBook.Text)
         wave._cmdCreateAnAudioBook_0.PerformClick()
+        If format <> "" Then wave.FormatCB.Text = format
         wave._cmdCreateAnAudioBook_2.PerformClick()
         Assert.True(wave.fraStepThree.Visible)
-        DorberexGlobals.FreeSpaceAvailable = New DorberexFunctions.DriveFreeSpace(1) {}
-        DorberexGlobals.FreeSpaceAvailable(0).HD_M_DriveLetter = "/"
-        DorberexGlobals.FreeSpaceAvailable(0).HD_M_FreeSpaceInBytes = freeBytes
         wave.cmdFileSaveToWave.PerformClick()
         m_boxCloser.Stop()
         Return wave
@@ -223,7 +220,7 @@ Public Class SpeechTests
 
     <Fact>
     Public Sub TheTrialSplitsTheBookIntoTracksAndWritesTheFirst()
-        Dim wave As frmConvertToWave = ConvertToWave(10000000000D)
+        Dim wave As frmConvertToWave = ConvertToWave()
         Assert.Equal({"Audio Book Created"}, m_boxes)
         Assert.False(wave.Visible)
 
@@ -246,14 +243,18 @@ Public Class SpeechTests
         ' The trial writes the first track only, with the spoken title before it.
         Dim folder As String = DorberexGlobals.sUserDocPath & "/My eBooks/Audio/ShortDays_by_AnnLee"
         Assert.Equal({folder & "/CD01_1_ShortDays_by_AnnLee.wav"}, Directory.GetFiles(folder))
-        AssertSpokenWave(folder & "/CD01_1_ShortDays_by_AnnLee.wav", 24000, 2)
+        AssertSpokenWave(folder & "/CD01_1_ShortDays_by_AnnLee.wav", 22050, 1)
     End Sub
 
     <Fact>
     Public Sub TooLittleFreeSpaceCancelsTheAudioBook()
-        ' The estimate for this short book in the default format is about 250 MB, and another
-        ' 250 MB must stay free.
-        Dim wave As frmConvertToWave = ConvertToWave(400000000D)
+        ' The estimate is 250 MB and 12904 bytes a character in this format, and another 250 MB
+        ' must stay free: the last page is made as long as the drive's free space allows for.
+        Dim pages As New ADODB.Recordset
+        pages.Open("SELECT BookID, PageNumber, PageContent FROM PagesTbl WHERE BookID=7 AND PageNumber=7", DorberexGlobals.cnDorberexLibrary, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
+        pages.Fields("PageContent").Value = New String("a"c, CInt(New DriveInfo("/").AvailableFreeSpace \ 12904))
+        pages.UpdateBatch()
+        Dim wave As frmConvertToWave = ConvertToWave("SAFT48kHz16BitStereo")
         Assert.Equal(1, m_boxes.Count)
         Assert.True(wave.Visible)
         Assert.False(Directory.Exists(DorberexGlobals.sUserDocPath & "/My eBooks/Audio/ShortDays_by_AnnLee"))

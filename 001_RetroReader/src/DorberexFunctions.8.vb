@@ -501,6 +501,18 @@ ErrhHandler:
         On Error Resume Next
         'Récupère la liste des lecteurs logiques
         GetLogicalDriveStrings(Len(MonLecteur), MonLecteur)
+        ' Where kernel32 is not there (Mono), the fixed, ready drives come from DriveInfo instead.
+        If Err.Number <> 0 Then
+            For Each dInfo As DriveInfo In DriveInfo.GetDrives()
+                If dInfo.DriveType = System.IO.DriveType.Fixed AndAlso dInfo.IsReady Then
+                    NbLecteur = NbLecteur + 1
+                    ReDim Preserve FreeSpaceAvailable(NbLecteur)
+                    FreeSpaceAvailable(NbLecteur - 1).HD_M_DriveLetter = Left(dInfo.Name, 1)
+                    FreeSpaceAvailable(NbLecteur - 1).HD_M_FreeSpaceInBytes = dInfo.AvailableFreeSpace
+                End If
+            Next
+            Exit Sub
+        End If
         MonLecteur = Trim(MonLecteur)
         Dim arDrivesArr() As String
         ' Splitting on NUL leaves empty and all-space pieces. The Len check skips the empty ones.

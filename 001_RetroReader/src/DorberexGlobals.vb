@@ -173,7 +173,7 @@ Module DorberexGlobals
     Public pulledSapiVoice As String = ""
     Public pulledSapiRate As String = ""
     Public pulledSapiVolume As String = ""
-    Public pulledSapiFormat As String = ""
+    Public pulledSapiFormat As String = "SAFT22kHz16BitMono"
     Public pulledSapiAudioOutput As String = ""
     Public pulledSapiHighlightWordsPreference As String = "True"
     Public pulledShowComment As String = "True"
