@@ -35,10 +35,11 @@ Public Class ReadingTests
         DorberexGlobals.pulledAutoBookmark = "True"
         DorberexGlobals.pulledSingleClickPageTurning = False
         DorberexGlobals.lngCurrentCategory = 1
+        DorberexGlobals.tmpProposedMarkOrChapterName = ""
         Assert.True(DorberexFunctions.OpenDorberexLibrary(False, True, False))
 
         ' Pages 0 to 3 are the title and blank pages; the text starts at 4. "needle" is on 9 and
-        ' 14, chapter headings on 4 and 12.
+        ' 14, chapter headings on 4 and 12; lines end in Environment.NewLine, as Create Now makes them.
         With DorberexGlobals.rsDorberexLibrary
             .AddNew()
             .Fields("BookID").Value = 7
@@ -81,8 +82,8 @@ Public Class ReadingTests
         Select Case n
             Case 0 : Return "The Test Book"
             Case 1, 2, 3 : Return ""
-            Case 4 : Return "CHAPTER 1" & vbNewLine & vbNewLine & "The Start" & vbNewLine & "Text of page 4."
-            Case 12 : Return "II" & vbNewLine & vbNewLine & "The Middle" & vbNewLine & "Text of page 12."
+            Case 4 : Return "CHAPTER 1" & Environment.NewLine & Environment.NewLine & "The Start" & Environment.NewLine & "Text of page 4."
+            Case 12 : Return "II" & Environment.NewLine & Environment.NewLine & "The Middle" & Environment.NewLine & "Text of page 12."
             Case 9, 14 : Return "Text of page " & n & " with a needle in it."
             Case Else : Return "Text of page " & n & "."
         End Select
@@ -320,6 +321,13 @@ Public Class ReadingTests
         Assert.Equal("", StoredChapters())
         Assert.Equal(0, Chapters.lstbxChapters.Items.Count)
         Assert.False(Chapters.cmdChapters_Edit.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub SetNewWithNothingSelectedProposesTheHeadingOnThePage()
+        Viewer.mnuManageChapters.PerformClick()
+        Chapters.cmdChapters_SetNew.PerformClick()
+        Assert.Equal("The Start", Chapters.tbEditChap.Text)
     End Sub
 
     <Fact>

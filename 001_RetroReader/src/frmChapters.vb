@@ -168,7 +168,7 @@ Friend Class frmChapters
                         For ii = 0 To CVTR
                             strStringToGetWordsFrom = Trim(rsBookPages.Fields("PageContent").Value)
 
-                            strWordsInPage = Split(strStringToGetWordsFrom, vbNewLine)
+                            strWordsInPage = Split(strStringToGetWordsFrom.Replace(vbCrLf, vbLf), vbLf)
                             Dim CVTR2 = UBound(strWordsInPage)
                             For iii = 0 To CVTR2
                                 strWordsInStringArr = Split(Trim(strWordsInPage(iii)), " ")
@@ -272,7 +272,7 @@ Friend Class frmChapters
         Else
             strPageContent = frmAgentDorberexViewer.Text1.Text
         End If
-        strWordsInPage = Split(strPageContent, vbNewLine, , CompareMethod.Text)
+        strWordsInPage = Split(strPageContent.Replace(vbCrLf, vbLf), vbLf, , CompareMethod.Text)
         Dim CVTR = UBound(strWordsInPage)
         For ii = 0 To CVTR
             strWordsInStringArr = Split(strWordsInPage(ii), " ", , CompareMethod.Text)
@@ -321,7 +321,7 @@ Friend Class frmChapters
             strPageContent = frmAgentDorberexViewer.Text2.Text
         End If
 
-        strWordsInPage = Split(strPageContent, vbNewLine, , CompareMethod.Text)
+        strWordsInPage = Split(strPageContent.Replace(vbCrLf, vbLf), vbLf, , CompareMethod.Text)
         Dim CVTR3 = UBound(strWordsInPage)
         For ii = 0 To CVTR3
 
