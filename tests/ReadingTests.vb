@@ -375,4 +375,13 @@ Public Class ReadingTests
         Assert.True(f.frmLocateInLibrary.Visible)
         Assert.Equal(6, StoredBookmark())
     End Sub
+
+    <Fact>
+    Public Sub GoToPageInTheSpeakingViewerTurnsItsPages()
+        Viewer.mnuSpeechEnabler.PerformClick()
+        Dim sapi As frmSapiDorberexViewer = RetroReader.My.MyProject.Forms.frmSapiDorberexViewer
+        Answering("OK", "7", Sub() sapi.mnuGoToPage.PerformClick())
+        Assert.Equal("Page 7 of 16", sapi.mnuPagePosition.Text)
+        Assert.Contains("Text of page 10.", sapi.Text1.Text)
+    End Sub
 End Class

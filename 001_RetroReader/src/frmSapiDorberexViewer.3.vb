@@ -174,9 +174,9 @@ Partial Friend Class frmSapiDorberexViewer
             ' 10 becomes 12 and 11 becomes 14. Fractional input is rounded by CShort first, and a
             ' value outside the Short range raises an error.
             If CShort(strPageNumber) Mod 2 = 0 Then
-                PresentAPage(CShort(strPageNumber) + 2)
+                PresentASpeakingPage(CShort(strPageNumber) + 2)
             Else
-                PresentAPage(CShort(strPageNumber) + 3)
+                PresentASpeakingPage(CShort(strPageNumber) + 3)
             End If
         Else
             MsgBox("Please enter a number.", MsgBoxStyle.OkOnly)
