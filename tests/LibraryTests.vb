@@ -387,6 +387,18 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub ExportingAllAgainWithOverwriteReplacesTheExports()
+        m_answer = "Yes"
+        m_lib.mnuExportAllBooks.PerformClick()
+        Pump()
+        Dim rre As String = Path.Combine(Exports, "Emma by Jane Austen.rre")
+        File.WriteAllText(rre, "old")
+        m_lib.mnuExportAllBooks.PerformClick()
+        Pump()
+        Assert.Equal(8, DorberexFunctions.GetCount("PagesTbl", "", "Data Source=" & rre & ";"))
+    End Sub
+
+    <Fact>
     Public Sub ABookAndAllBooksExportAsText()
         SelectBook("Walden")
         Click(m_lib, "mnuSaveAsText_Click", m_lib.mnuSaveAsText)
@@ -399,6 +411,29 @@ Public Class LibraryTests
         Click(m_lib, "mnuSaveAllAsText_Click", m_lib.mnuSaveAllAsText)
         Assert.Equal(3, Directory.GetFiles(Exports, "*.txt").Length)
         Assert.Equal("You books have been exported suceesfully to your ...My Documents\My eBooks\Exports\ folder.", m_boxes.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ExportingABookAsTextAgainReplacesTheText()
+        ' The first two exports make the book's source text; the next two, declining to make them
+        ' the source, go to Exports.
+        m_answer = "No"
+        SelectBook("Walden")
+        For i As Integer = 1 To 4
+            m_lib.mnuSaveAsText.PerformClick()
+            Pump()
+        Next
+        Assert.Equal(6, m_boxes.Count)
+        Assert.StartsWith("You book has been exported as", m_boxes(5))
+    End Sub
+
+    <Fact>
+    Public Sub ExportingAllAsTextAgainReplacesTheTexts()
+        m_lib.mnuSaveAllAsText.PerformClick()
+        m_lib.mnuSaveAllAsText.PerformClick()
+        Pump()
+        Assert.Equal("You books have been exported suceesfully to your ...My Documents\My eBooks\Exports\ folder.", m_boxes.Last())
+        Assert.Equal(2, m_boxes.Count)
     End Sub
 
     <Fact>

@@ -51,7 +51,7 @@ Partial Friend Class frmDorberexLibrary
             Else
                 ' An overwritten export is sent to the Recycle Bin rather than deleted
                 ' permanently.
-                My.Computer.FileSystem.DeleteFile(sNewFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                FileIO.FileSystem.DeleteFile(sNewFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
             End If
         End If
 

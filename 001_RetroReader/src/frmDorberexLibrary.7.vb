@@ -58,7 +58,7 @@ Partial Friend Class frmDorberexLibrary
                 sFile = sUserDocPath & "\My eBooks\Exports\" & sOriginalTextName & ".txt"
                 ' An existing export of the same name goes to the Recycle Bin rather than being
                 ' overwritten in place.
-                If File.Exists(sFile) Then My.Computer.FileSystem.DeleteFile(sFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+                If File.Exists(sFile) Then FileIO.FileSystem.DeleteFile(sFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
             Else
                 ' The Tag holds the book's current source text path. The user is asked only when
                 ' that file still exists. A Tag that is set but points at a missing file is
@@ -81,7 +81,7 @@ Partial Friend Class frmDorberexLibrary
                             ' Declining writes a plain export and leaves the stored source path
                             ' unchanged.
                             sFile = sUserDocPath & "\My eBooks\Exports\" & sOriginalTextName & ".txt"
-                            If File.Exists(sFile) Then My.Computer.FileSystem.DeleteFile(sFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+                            If File.Exists(sFile) Then FileIO.FileSystem.DeleteFile(sFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
                         End If
                     Else
                         sFile = sUserDocPath & "\My eBooks\Texts\" & sOriginalTextName & ".txt"

@@ -142,7 +142,7 @@ Module modWordForDorberex
 		' An existing file of the same name goes to the Recycle Bin first, so the old copy can be
 		' recovered and SaveAs writes a new file.
 		If System.IO.File.Exists(sUserDocPath & "\" & sReturn & "_FrontPrint.doc") Then
-			My.Computer.FileSystem.DeleteFile(sUserDocPath & "\" & sReturn & "_FrontPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+			FileIO.FileSystem.DeleteFile(sUserDocPath & "\" & sReturn & "_FrontPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
 		End If
 		
 		' Saves through the active document, so this relies on the newly added document still
@@ -293,7 +293,7 @@ Module modWordForDorberex
 		WordGlobal_definst.Application.WindowState = Microsoft.Office.Interop.Word.WdWindowState.wdWindowStateMinimize
 		System.Windows.Forms.Application.DoEvents()
 		If System.IO.File.Exists(sUserDocPath & "\" & sReturn & "_BackPrint.doc") Then
-			My.Computer.FileSystem.DeleteFile(sUserDocPath & "\" & sReturn & "_BackPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+			FileIO.FileSystem.DeleteFile(sUserDocPath & "\" & sReturn & "_BackPrint.doc", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
 		End If
 		WordGlobal_definst.ActiveDocument.SaveAs(sUserDocPath & "\" & sReturn & "_BackPrint.doc")
 		System.Windows.Forms.Application.DoEvents()
