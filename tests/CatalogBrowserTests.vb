@@ -62,7 +62,7 @@ Public Class CatalogBrowserTests
         Next
     End Sub
 
-    Private Sub Pump(ByVal until As Func(Of Boolean))
+    Friend Shared Sub Pump(ByVal until As Func(Of Boolean))
         Dim limit As Date = Now.AddSeconds(30)
         Do While Not until() AndAlso Now < limit
             Application.DoEvents()
@@ -153,9 +153,10 @@ Public Class CatalogBrowserTests
         Assert.False(f.Visible)
         create._tbParticulars_0.Text = "Alice's Adventures in Wonderland"
         create._tbParticulars_1.Text = "Lewis Carroll"
-        ' Create Now (its handler, since the button is enabled by the book maker's own timer).
+        ' Create Now, once the book maker's own timer offers it.
+        Pump(Function() create._cmdCreateBook_0.Enabled)
         m_boxCloser.Start()
-        GetType(frmCreateNewDorberex).GetMethod("cmdCreateBook_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(create, New Object() {create._cmdCreateBook_0, EventArgs.Empty})
+        create._cmdCreateBook_0.PerformClick()
         Pump(Function() f.Visible)
 
         ' The one box says the book was made; the browser shows again.

@@ -9,7 +9,8 @@ Imports RRRDF_Utility
 
 ''' <summary>
 ''' 002's jobs as its main window runs them: Run (download from the INI's DownloadFrom, unzip,
-''' build PGDB.pgd) against the Gutenberg stand-in server, Reset, and the RDF batches.
+''' build PGDB.pgd) against the Gutenberg stand-in server, a failed download, a catalog that can't
+''' be read, Reset, and the RDF batches.
 ''' </summary>
 Public Class CatalogUtilityTests
     Implements IDisposable
@@ -18,6 +19,9 @@ Public Class CatalogUtilityTests
     Private ReadOnly m_ini As String = m_common & "/Settings/RetroReaderDownloadUtility.ini"
     Private ReadOnly m_db As String = m_common & "/Gutenberg/PGDB.pgd"
     Private m_server As Process
+    Private WithEvents m_answerer As New Timer With {.Interval = 100}
+    ' The message boxes answered.
+    Private ReadOnly m_boxes As New List(Of Form)
 
     Public Sub New()
         Directory.CreateDirectory(m_common & "/Settings")
@@ -27,6 +31,20 @@ Public Class CatalogUtilityTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_server IsNot Nothing Then m_server.Kill()
+        m_answerer.Stop()
+    End Sub
+
+    ' Answers Yes to the run's question and OK to the other message boxes (on the box's own thread).
+    Private Sub m_answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_answerer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name.Contains("MessageBox") AndAlso Not m_boxes.Contains(f) Then
+                m_boxes.Add(f)
+                f.BeginInvoke(New Action(Sub()
+                                             Dim yes As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                             If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
+                                         End Sub))
+            End If
+        Next
     End Sub
 
     Private Function StartServer() As Integer
@@ -75,6 +93,43 @@ Public Class CatalogUtilityTests
         Assert.True(Count("CreatorTBL") > 0 AndAlso Count("ContributorTBL") > 0 AndAlso Count("SubjectTBL") > 0)
         Dim rs As ADODB.Recordset = Module1.GetRS("SELECT PGUpdateState FROM PGDescriptionTBL", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & m_db)
         Assert.Equal("Updated", rs.Fields(0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedDownloadShowsTheWindowAgain()
+        File.WriteAllText(m_ini, "DownloadFrom=http://127.0.0.1:1/feeds/catalog.rdf.zip" & vbCrLf & "Successful=False")
+        File.Delete(m_common & "/Gutenberg/catalog.rdf.zip")
+        Dim f As New frmGutenbergDownloadUtility
+        f.Show()
+        m_answerer.Start()
+        f.cmdRun.PerformClick()
+        ' The run's question, "An error occurred while downloading file", "Download aborted".
+        CatalogBrowserTests.Pump(Function() m_boxes.Count = 3 AndAlso f.Visible)
+        Dim visible As Boolean = f.Visible
+        f.Close()
+
+        Assert.True(visible)
+        Assert.Equal(3, m_boxes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ACatalogThatCannotBeReadIsAFailedExtraction()
+        File.WriteAllText(m_ini, "Successful=False")
+        Using zip As New Ionic.Zip.ZipFile(m_common & "/Gutenberg/catalog.rdf.zip")
+            zip.AddEntry("catalog.rdf", "not a catalog")
+            zip.Save()
+        End Using
+        Dim f As New frmGutenbergDownloadUtility
+        f.Show()
+        m_answerer.Start()
+        f.cmdRun.PerformClick()
+        CatalogBrowserTests.Pump(Function() m_boxes.Count = 2)
+        Dim ini As String = File.ReadAllText(m_ini)
+        f.Close()
+        File.Delete(m_common & "/Gutenberg/catalog.rdf.zip")
+
+        Assert.Contains("Successful=False", ini)
+        Assert.DoesNotContain("LastSuccessfulExtractDate=" & Format(Now, "MM/dd/yyyy"), ini)
     End Sub
 
     <Fact>

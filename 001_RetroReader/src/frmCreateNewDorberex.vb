@@ -611,6 +611,15 @@ Friend Class frmCreateNewDorberex
     End Sub
 
     ''' <summary>
+    ''' Runs while a loaded text waits to be made into a book, and offers Create Now and Pre-Edit
+    ''' for it.
+    ''' </summary>
+    Private Sub timerBrainwave_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles timerBrainwave.Tick
+        _cmdCreateBook_0.Enabled = True
+        cmdPreEdit.Enabled = True
+    End Sub
+
+    ''' <summary>
     ''' Builds the working copy that the rest of the dialog imports. There are three cases. If
     ''' Gutenberg start/end markers are found, the user may strip everything outside them. If a
     ''' RetroReader meta block is found, its fields go into mymeta and the block is dropped.

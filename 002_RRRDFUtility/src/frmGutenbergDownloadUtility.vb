@@ -306,6 +306,9 @@ L0:
 
         If cancelled = True Then
             MessageBox.Show("Download aborted", "Aborted", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            myInitialize()
+            Me.Show()
+            NotifyIcon1.Visible = False
         Else
             mySettings.LastSuccessfulDownloadDate = Format(Now, "MM/dd/yyyy")
             mySettings.LastSuccessfulDownloadDate = Format(Now, "MM/dd/yyyy")
@@ -536,6 +539,7 @@ L0:
             Dim pgLink As String = sCommonApplicationDataPath & sInflatePath & "\PGDB.pgd"
 
             success = RdfReader.GetAndProcessFeed(rdfLink, provider, templateLink, pgLink)
+            If Not success Then Throw New Exception("The catalog could not be read.")
 
             mySettings.LastSuccessfulExtractDate = Format(Now, "MM/dd/yyyy")
             mySettings.Successful = "True"
@@ -549,7 +553,6 @@ L0:
             mySettings.LastSuccessfulExtractDate = ""
             mySettings.Successful = "False"
 
-            Me.Close()
         Finally
             setIniData(mySettings)
             myInitialize()
