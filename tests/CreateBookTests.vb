@@ -162,5 +162,9 @@ Public Class CreateBookTests
         Assert.Equal("Title: First Tale Author: Ann Teller" & vbLf & vbLf & "The story of Mary began here." & vbLf & vbLf, Pages(1)(4))
         Assert.Equal("Just some text." & vbLf & vbLf, Pages(2)(4))
         Assert.Equal(0, m_boxesClosed)
+
+        ' Closed, it shows the library, whose category picker lists the books' General.
+        frm.cmdClose.PerformClick()
+        Assert.Contains("General", RetroReader.My.MyProject.Forms.frmDorberexLibrary.cbCategoryPicker.Items.Cast(Of Object).Select(Function(c) c.ToString()))
     End Sub
 End Class

@@ -281,6 +281,26 @@ Public Class LibraryTests
         Assert.True(m_lib.Visible)
     End Sub
 
+    <Fact>
+    Public Sub ACategoryAddedAfterADeleteGetsANewNumber()
+        m_lib.cmdOrganize.PerformClick()
+        Pump()
+        Dim org As frmOrganize = RetroReader.My.MyProject.Forms.frmOrganize
+        m_answer = "Yes"
+        org.cbAvailableCategories.Text = "Essays"
+        org._cmdOrganize_3.PerformClick()
+        org._cmdOrganize_1.PerformClick()
+        org.tbCategoryMaintenance.Text = "Drama"
+        ' Okay is offered by the form's timer, every two seconds.
+        Threading.Thread.Sleep(2100)
+        Pump()
+        org._cmdCategoryMaintenance_0.PerformClick()
+        Pump()
+
+        ' Essays had the top number, 3; Walden, in Essays only, still has it in its dotted list.
+        Assert.Equal({"1|General", "2|Novels", "4|Drama"}, Rows("SELECT CategoryID, CategoryName FROM CategoriesTbl ORDER BY CategoryID"))
+    End Sub
+
     Private Function Search(ByVal loc As frmLocateInLibrary, ByVal searchType As RadioButton, ByVal term As String) As Integer()
         searchType.Checked = True
         loc.tbCriteria.Text = term

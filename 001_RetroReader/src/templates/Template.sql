@@ -38,8 +38,9 @@ CREATE TABLE BooksTbl (
 CREATE TABLE PagesTbl (BookID INTEGER, PageNumber INTEGER, PageContent TEXT COLLATE NOCASE);
 CREATE INDEX PagesBook ON PagesTbl (BookID, PageNumber);
 CREATE TABLE ChapsTbl (BookID INTEGER, ChapID INTEGER, PageNum INTEGER, ChapName TEXT COLLATE NOCASE);
--- CategoryID numbers itself when a row is added without one (frmOrganize adds categories so).
-CREATE TABLE CategoriesTbl (CategoryID INTEGER PRIMARY KEY, CategoryName TEXT COLLATE NOCASE);
+-- CategoryID numbers itself when a row is added without one (frmOrganize adds categories so),
+-- as Jet's AutoNumber does: never with the number of a deleted row.
+CREATE TABLE CategoriesTbl (CategoryID INTEGER PRIMARY KEY AUTOINCREMENT, CategoryName TEXT COLLATE NOCASE);
 CREATE TABLE BooksCategoriesTbl (BookID INTEGER, CategoryID INTEGER, CONSTRAINT pkDually PRIMARY KEY (BookID, CategoryID));
 CREATE TABLE LinesTbl (LineNumber INTEGER, LineContent TEXT);
 CREATE TABLE FileVersionInfoTbl (Version_ID TEXT);
