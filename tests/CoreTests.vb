@@ -12,6 +12,7 @@ Public Class CoreTests
     Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "CoreTests" & Guid.NewGuid().ToString("N"))
     Private WithEvents m_boxCloser As New Timer With {.Interval = 100}
     Private m_boxesClosed As Integer
+    Private m_lastBox As String
 
     Public Sub New()
         DorberexGlobals.sCommonApplicationDataPath = Path.Combine(m_root, "common")
@@ -39,6 +40,7 @@ Public Class CoreTests
     Private Sub m_boxCloser_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_boxCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name.Contains("MessageBox") Then
+                m_lastBox = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                 f.Close()
                 m_boxesClosed += 1
             End If
@@ -105,6 +107,31 @@ Public Class CoreTests
         Assert.Equal(DorberexGlobals.sUserDocPath & "\My eBooks\Libraries\Library.rrl", DorberexGlobals.strLibraryPath)
         Assert.True(File.Exists(DorberexGlobals.strLibraryPath))
         Assert.Equal(0, DorberexFunctions.GetCount("BooksTbl", "", ""))
+    End Sub
+
+    <Fact>
+    Public Sub EightTrialStartsEndTheDemo()
+        Dim reg As frmRegisterUser = Start()
+        EnterName(reg, "Jo Smit")
+        Dim library As frmDorberexLibrary = RetroReader.My.MyProject.Forms.frmDorberexLibrary
+        For runs As Integer = 8 To 0 Step -1
+            Assert.Equal("Try out the program " & runs & " more times for free", reg.cmdCrippled.Text)
+            m_boxesClosed = 0
+            m_boxCloser.Start()
+            reg.cmdCrippled.PerformClick()
+            Pump()
+            m_boxCloser.Stop()
+            If runs = 0 Then Exit For
+            Assert.True(library.Visible)
+            library.Hide()
+            reg = Start()
+        Next
+
+        ' The one box says the demo is over; the library stays closed.
+        Assert.Equal(1, m_boxesClosed)
+        Assert.Contains("The Demo is over", m_lastBox)
+        Assert.False(library.Visible)
+        Assert.True(reg.Visible)
     End Sub
 
     <Fact>

@@ -40,6 +40,9 @@ Friend Class frmRegisterUser
 		End If
 		
 		If DemoRunKount > 0 Then
+			' This start takes one run off: Setting02 gets the next character of the table that frmRegisterUser_Load reads.
+			strTempManager = ReadIni(sCommonApplicationDataPath & sIniPath, "Settings", "Setting02", "", m_CryptoKey)
+			WriteIni(sCommonApplicationDataPath & sIniPath, "Settings", "Setting02", Mid(strTempManager, 1, 11) & Mid("025834791", DemoRunKount, 1) & Mid(strTempManager, 13), m_CryptoKey)
 			strMessage = "This Demo allows you to try the program before you buy it." & vbNewLine & "You can import up to five text or Retro Reader book files" & vbNewLine & "with the limitations that you may only start the program eight times with a maximum library size of five books, and no audio CDs or printing." & vbNewLine & "The registered version can store several hundred books per library file, create the files you need to make audio CD versions," & vbNewLine & "and print out the pages formatted correctly to create bound books." & vbNewLine & "Thanks for trying, Retro Reader Library"
 			
 			blnSharewareOnly = True
