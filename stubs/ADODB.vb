@@ -106,11 +106,17 @@ Namespace ADODB
 
         Public Function Execute() As Integer
             Using cmd As New SqliteCommand(JetSql.ToSqlite(CommandText), ActiveConnection.Db)
-                For Each p As Parameter In Parameters
+                Return Bind(cmd, Parameters).ExecuteNonQuery()
+            End Using
+        End Function
+
+        Friend Shared Function Bind(ByVal cmd As SqliteCommand, ByVal params As Parameters) As SqliteCommand
+            If params IsNot Nothing Then
+                For Each p As Parameter In params
                     cmd.Parameters.Add(New SqliteParameter(System.Data.DbType.Object, p.Value))
                 Next
-                Return cmd.ExecuteNonQuery()
-            End Using
+            End If
+            Return cmd
         End Function
     End Class
 
@@ -173,10 +179,10 @@ Namespace ADODB
         End Function
 
         ''' <summary>
-        ''' Reads every row of a SELECT. A SELECT of plain columns from one table also reads each
-        ''' row's rowid, so that its rows can be written back.
+        ''' Reads every row of a SELECT, whose ? marks take the values of params. A SELECT of plain
+        ''' columns from one table also reads each row's rowid, so that its rows can be written back.
         ''' </summary>
-        Friend Function Query(ByVal sql As String) As RowSet
+        Friend Function Query(ByVal sql As String, Optional ByVal params As Parameters = Nothing) As RowSet
             Dim s As String = JetSql.ToSqlite(sql)
             Dim rows As New RowSet
             Dim m As Match = Regex.Match(s, "^SELECT\s+(?!DISTINCT\b)[^(]*?\sFROM\s+(\[?\w+\]?)\s*((WHERE|ORDER)\b.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
@@ -186,7 +192,7 @@ Namespace ADODB
                 s = "SELECT rowid, " & s.Substring(6).TrimStart()
                 first = 1
             End If
-            Using cmd As New SqliteCommand(s, Db), rd As SqliteDataReader = cmd.ExecuteReader()
+            Using cmd As New SqliteCommand(s, Db), rd As SqliteDataReader = Command.Bind(cmd, params).ExecuteReader()
                 For i As Integer = first To rd.FieldCount - 1
                     rows.Names.Add(rd.GetName(i))
                     rows.Types.Add(JetSql.FieldType(rd.GetDataTypeName(i)))
@@ -259,6 +265,7 @@ Namespace ADODB
         Private m_open As Boolean
         Private m_filter As Object = FilterGroupEnum.adFilterNone
         Private m_sort As String = ""
+        Private m_params As Parameters
 
         Public Property CursorLocation As CursorLocationEnum = CursorLocationEnum.adUseClient
         Public Property CursorType As CursorTypeEnum = CursorTypeEnum.adOpenForwardOnly
@@ -311,9 +318,15 @@ Namespace ADODB
         ''' <summary>
         ''' A SELECT (or a table name) loads its rows; any other statement just runs, and the
         ''' recordset stays closed. With no source at all, the recordset is the one built with
-        ''' Fields.Append.
+        ''' Fields.Append. A Command as the source gives its text, its parameters and its connection.
         ''' </summary>
         Public Sub Open(Optional ByVal Source As Object = Nothing, Optional ByVal ActiveConnection As Object = Nothing, Optional ByVal CursorType As Integer = -1, Optional ByVal LockType As Integer = -1, Optional ByVal Options As Integer = -1)
+            Dim cmd As Command = TryCast(Source, Command)
+            If cmd IsNot Nothing Then
+                ActiveConnection = cmd.ActiveConnection
+                Source = cmd.CommandText
+            End If
+            m_params = If(cmd Is Nothing, Nothing, cmd.Parameters)
             If Source IsNot Nothing Then Me.Source = CStr(Source)
             If ActiveConnection IsNot Nothing Then let_ActiveConnection(ActiveConnection)
             If CursorType <> -1 Then Me.CursorType = CType(CursorType, CursorTypeEnum)
@@ -327,7 +340,7 @@ Namespace ADODB
                     m_conn.Exec(sql)
                     Return
                 End If
-                Data = m_conn.Query(sql)
+                Data = m_conn.Query(sql, m_params)
             End If
             m_open = True
             m_filter = FilterGroupEnum.adFilterNone
@@ -346,7 +359,7 @@ Namespace ADODB
         End Sub
 
         Public Sub Requery(Optional ByVal Options As Integer = -1)
-            Data = m_conn.Query(Source)
+            Data = m_conn.Query(Source, m_params)
             Refresh()
         End Sub
 

@@ -183,6 +183,19 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub EscapeShowsAllBooksAgainAfterAFilter()
+        m_lib.cbCategoryPicker.SelectedIndex = 3
+        Pump()
+        Assert.Equal(2, m_lib.lstbxBooks.Items.Count)
+
+        ' The Escape key, which the window sees first (KeyPreview).
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m_lib, {New KeyEventArgs(Keys.Escape)})
+        Pump()
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+        Assert.Equal("Available Books", m_lib._LibraryUILabels_1.Text)
+    End Sub
+
+    <Fact>
     Public Sub SelectingABookShowsItsPreviewDetailsAndComment()
         SelectBook("Walden")
 

@@ -53,7 +53,6 @@ Partial Module DorberexFunctions
     Public Function OpenDorberexLibrary(ByVal blnFillList As Boolean, ByVal blnQuiet As Boolean, ByVal blnByAuthor As Boolean) As Boolean
         Dim strDefaultLibrary As String = sUserDocPath & "\My eBooks\Libraries\Library.rrl"
         Dim BookData As BookListItem
-        Dim blnInList As Boolean
         Dim i As Integer
 
         On Error GoTo OpenError
@@ -86,28 +85,32 @@ Partial Module DorberexFunctions
         If Not rsDorberexLibrary Is Nothing Then
             If rsDorberexLibrary.State And ADODB.ObjectStateEnum.adStateOpen Then rsDorberexLibrary.Close()
         End If
-        SQLDorberexLibrary = "SELECT * FROM BooksTbl ORDER BY BookNormalizedTitle ASC, BookID ASC"
+        ' The list's filter is the query's, its values as parameters: the author by name, the
+        ' category through the dotted list in BookCategory ("1.4.9").
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = cnDorberexLibrary
+        If blnFillList And blnByAuthor Then
+            SQLDorberexLibrary = "SELECT * FROM BooksTbl WHERE BookAuthor = ? ORDER BY BookNormalizedTitle ASC, BookID ASC"
+            cmd.Parameters.Append(cmd.CreateParameter("BookAuthor", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, strCurrentAuthor))
+        ElseIf blnFillList And lngCurrentCategory > 1 Then
+            SQLDorberexLibrary = "SELECT * FROM BooksTbl WHERE BookCategory = ? OR BookCategory LIKE ? OR BookCategory LIKE ? OR BookCategory LIKE ? ORDER BY BookNormalizedTitle ASC, BookID ASC"
+            For Each strPattern As String In New String() {"#", "#.%", "%.#", "%.#.%"}
+                cmd.Parameters.Append(cmd.CreateParameter("BookCategory", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, Replace(strPattern, "#", CStr(lngCurrentCategory))))
+            Next
+        Else
+            SQLDorberexLibrary = "SELECT * FROM BooksTbl ORDER BY BookNormalizedTitle ASC, BookID ASC"
+        End If
+        cmd.CommandText = SQLDorberexLibrary
         rsDorberexLibrary = New ADODB.Recordset
-        rsDorberexLibrary.Open(SQLDorberexLibrary, cnDorberexLibrary, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
+        rsDorberexLibrary.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic)
 
         If blnFillList Then
             frmDorberexLibrary.lstbxBooks.Items.Clear()
             If rsDorberexLibrary.RecordCount > 0 Then
                 rsDorberexLibrary.MoveFirst()
                 Do While Not rsDorberexLibrary.EOF
-                    ' The filter is applied here, on the books read: the author by name, the
-                    ' category through the dotted list in BookCategory ("1.4.9").
-                    If blnByAuthor Then
-                        blnInList = (rsDorberexLibrary.Fields("BookAuthor").Value & "") = strCurrentAuthor
-                    ElseIf lngCurrentCategory > 1 Then
-                        blnInList = Array.IndexOf(Split(rsDorberexLibrary.Fields("BookCategory").Value & "", "."), CStr(lngCurrentCategory)) >= 0
-                    Else
-                        blnInList = True
-                    End If
-                    If blnInList Then
-                        BookData = New BookListItem(CInt(rsDorberexLibrary.Fields("BookID").Value), rsDorberexLibrary.Fields("BookNormalizedTitle").Value & "", rsDorberexLibrary.Fields("BookAuthor").Value & "", rsDorberexLibrary.Fields("BookCategory").Value & "", rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value & "")
-                        frmDorberexLibrary.lstbxBooks.Items.Add(BookData)
-                    End If
+                    BookData = New BookListItem(CInt(rsDorberexLibrary.Fields("BookID").Value), rsDorberexLibrary.Fields("BookNormalizedTitle").Value & "", rsDorberexLibrary.Fields("BookAuthor").Value & "", rsDorberexLibrary.Fields("BookCategory").Value & "", rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value & "")
+                    frmDorberexLibrary.lstbxBooks.Items.Add(BookData)
                     rsDorberexLibrary.MoveNext()
                 Loop
                 rsDorberexLibrary.MoveFirst()
