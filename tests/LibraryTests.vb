@@ -183,6 +183,19 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub EscapeShowsAllBooksAgainAfterAFilter()
+        m_lib.cbCategoryPicker.SelectedIndex = 3
+        Pump()
+        Assert.Equal(2, m_lib.lstbxBooks.Items.Count)
+
+        ' The Escape key, which the window sees first (KeyPreview).
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(m_lib, {New KeyEventArgs(Keys.Escape)})
+        Pump()
+        Assert.Equal(3, m_lib.lstbxBooks.Items.Count)
+        Assert.Equal("Available Books", m_lib._LibraryUILabels_1.Text)
+    End Sub
+
+    <Fact>
     Public Sub SelectingABookShowsItsPreviewDetailsAndComment()
         SelectBook("Walden")
 
@@ -279,6 +292,26 @@ Public Class LibraryTests
 
         Click(org, "cmdOrganize_Click", org._cmdOrganize_4)
         Assert.True(m_lib.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ACategoryAddedAfterADeleteGetsANewNumber()
+        m_lib.cmdOrganize.PerformClick()
+        Pump()
+        Dim org As frmOrganize = RetroReader.My.MyProject.Forms.frmOrganize
+        m_answer = "Yes"
+        org.cbAvailableCategories.Text = "Essays"
+        org._cmdOrganize_3.PerformClick()
+        org._cmdOrganize_1.PerformClick()
+        org.tbCategoryMaintenance.Text = "Drama"
+        ' Okay is offered by the form's timer, every two seconds.
+        Threading.Thread.Sleep(2100)
+        Pump()
+        org._cmdCategoryMaintenance_0.PerformClick()
+        Pump()
+
+        ' Essays had the top number, 3; Walden, in Essays only, still has it in its dotted list.
+        Assert.Equal({"1|General", "2|Novels", "4|Drama"}, Rows("SELECT CategoryID, CategoryName FROM CategoriesTbl ORDER BY CategoryID"))
     End Sub
 
     Private Function Search(ByVal loc As frmLocateInLibrary, ByVal searchType As RadioButton, ByVal term As String) As Integer()
