@@ -27,11 +27,12 @@ Public Class CreateBookTests
         m_boxCloser.Stop()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If TypeOf f Is frmCreateNewDorberex Then
-                ' Disposing the create form ends the program; its guard is set so it only closes.
+                ' Disposing the create form ends the program; its guard is set so it only goes.
                 f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).First(Function(x) x.Name.Contains("fTerminateCalled")).SetValue(f, True)
             End If
-            ' Closing the library ends the program, so it is only hidden.
-            If TypeOf f Is frmDorberexLibrary Then f.Hide() Else f.Close()
+            ' Closing the library or the reading window ends the program: the library is only
+            ' hidden, the others go without closing.
+            If TypeOf f Is frmDorberexLibrary Then f.Hide() Else f.Dispose()
         Next
         DorberexGlobals.cnDorberexLibrary.Close()
         Directory.Delete(m_root, True)
@@ -110,19 +111,28 @@ Public Class CreateBookTests
     <Fact>
     Public Sub TheTrialMakesNoSixthBook()
         For i As Integer = 1 To 5
-            DorberexGlobals.cnDorberexLibrary.Execute("INSERT INTO BooksTbl (BookID, BookTitle, BookFontSize) VALUES (" & i & ", 'Book', 8)")
+            DorberexGlobals.cnDorberexLibrary.Execute("INSERT INTO BooksTbl (BookID, BookTitle, BookNormalizedTitle, BookAuthor, BookComment, BookFontSize, BookMarkedAt, BookCategory, BookPageCount, BookCreationDate) VALUES (" & i & ", 'Book', 'Book', 'Ann Writer', '', 8, 4, '1', 1, #1/2/2020#)")
         Next
-        RetroReader.My.MyProject.Forms.frmCreateNewDorberex.Show()
-        ' The reading window narrows the library recordset to its book, and its Import goes to the
-        ' create form, loaded already.
-        DorberexGlobals.rsDorberexLibrary.Filter = "BookID=1"
+        DorberexGlobals.cnDorberexLibrary.Execute("INSERT INTO PagesTbl (BookID, PageNumber, PageContent) VALUES (1, 4, 'Text.')")
+        ' The create form is loaded already, as after an earlier book (its Load reads the library).
+        Dim create As frmCreateNewDorberex = RetroReader.My.MyProject.Forms.frmCreateNewDorberex
+        create.Show()
         DorberexGlobals.blnSharewareOnly = True
+        ' The reading window narrows the library recordset to its book; its Import goes to the
+        ' create form.
+        Dim library As frmDorberexLibrary = RetroReader.My.MyProject.Forms.frmDorberexLibrary
+        library.Show()
+        library.myInitialize()
+        library.cmdOpenBook.PerformClick()
+        RetroReader.My.MyProject.Forms.frmDorberexViewer.mnuImportText.PerformClick()
 
-        CreateNow(Sample("sixth.txt", "Title: Six", "Author: Ann Writer", "", "Text."))
+        create.initialProcessOfTextFile(Sample("sixth.txt", "Title: Six", "Author: Ann Writer", "", "Text."))
+        m_boxCloser.Start()
+        create._cmdCreateBook_0.PerformClick()
 
         Assert.Equal(1, m_boxesClosed)
         Assert.Equal(5, DorberexFunctions.GetCount("BooksTbl"))
-        Assert.Equal(0, DorberexFunctions.GetCount("PagesTbl"))
+        Assert.Equal(1, DorberexFunctions.GetCount("PagesTbl"))
     End Sub
 
     Private Function CleanUp(ByVal pass As Func(Of String, Boolean), ByVal ParamArray lines() As String) As String

@@ -215,6 +215,8 @@ Public Class LibraryTests
         Assert.Equal("1854", Scalar("SELECT BookOriginalPublishYear FROM BooksTbl WHERE BookID=2"))
         Assert.Equal("Simplicity, simplicity.", Scalar("SELECT BookComment FROM BooksTbl WHERE BookID=2"))
         Assert.Equal("Simplicity, simplicity.", m_lib.tbBookComment.Text)
+        ' The library recordset holds every book again (the trial counts it).
+        Assert.Equal(3, DorberexGlobals.rsDorberexLibrary.RecordCount)
     End Sub
 
     <Fact>

@@ -258,14 +258,16 @@ HandleErr:
     End Function
 
     ''' <summary>
-    ''' Saves the comment of a book through the library recordset, which then shows that book.
+    ''' Saves the comment of a book through the library recordset, whose filter is then put back.
     ''' </summary>
     Public Function SetMyComment(ByVal lngID As Integer, ByVal strComment As String) As Boolean
         On Error GoTo ErrHandler
+        Dim oFilter As Object = rsDorberexLibrary.Filter
         rsDorberexLibrary.Filter = "BookID=" & lngID
         If rsDorberexLibrary.RecordCount = 0 Then GoTo ErrHandler
         rsDorberexLibrary.Fields("BookComment").Value = strComment
         rsDorberexLibrary.UpdateBatch(AffectEnum.adAffectCurrent)
+        rsDorberexLibrary.Filter = oFilter
         SetMyComment = True
         Exit Function
 ErrHandler:
@@ -275,14 +277,16 @@ ErrHandler:
 
     ''' <summary>
     ''' Marks a page of a book (the left-hand page index) as its bookmark, through the library
-    ''' recordset, so the viewers see it at once.
+    ''' recordset, so the viewers see it at once; its filter is then put back.
     ''' </summary>
     Public Function SetMyBookmark(ByVal lngID As Integer, ByVal nPage As Short) As Boolean
         On Error GoTo ErrHandler
+        Dim oFilter As Object = rsDorberexLibrary.Filter
         rsDorberexLibrary.Filter = "BookID=" & lngID
         If rsDorberexLibrary.RecordCount = 0 Then GoTo ErrHandler
         rsDorberexLibrary.Fields("BookMarkedAt").Value = nPage
         rsDorberexLibrary.UpdateBatch(AffectEnum.adAffectCurrent)
+        rsDorberexLibrary.Filter = oFilter
         SetMyBookmark = True
         Exit Function
 ErrHandler:

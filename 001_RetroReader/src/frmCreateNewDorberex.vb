@@ -92,7 +92,10 @@ Friend Class frmCreateNewDorberex
         Dim igf As Short
         Select Case Index
             Case "_cmdCreateBook_0" 'Create Now
-                If DorberexGlobals.blnSharewareOnly And GetCount("BooksTbl") > 4 Then
+                ' A reading window leaves the library recordset narrowed to its book: the trial
+                ' counts the whole library.
+                DorberexGlobals.rsDorberexLibrary.Filter = ADODB.FilterGroupEnum.adFilterNone
+                If DorberexGlobals.blnSharewareOnly And DorberexGlobals.rsDorberexLibrary.RecordCount > 4 Then
                     MsgBox("You seem to be enjoying the Demo, you would probably enjoy the full program, too!" & vbCrLf & "Shareware version limited to converting around five books.")
                     Exit Sub
                 End If
