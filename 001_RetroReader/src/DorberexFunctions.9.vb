@@ -315,21 +315,14 @@ ErrHandler:
     End Function
 
     ''' <summary>
-    ''' Checks the edited details of the library window before SetMyMeta stores them: a title
-    ''' and an author, years of four digits and ISBNs that fit their columns. Shows what is wrong
-    ''' and returns False.
+    ''' Checks the edited details of the library window before SetMyMeta stores them: a book needs
+    ''' a title and an author. Shows what is missing and returns False.
     ''' </summary>
     Public Function ValidateMyMeta(ByVal lngID As Integer) As Boolean
         Dim strProblem As String = ""
         With frmDorberexLibrary
             If Trim(._tbMetaData_1.Text) = "" Then strProblem = "A Title is needed."
             If Trim(._tbMetaData_2.Text) = "" Then strProblem = "An Author is needed."
-            If Trim(._tbMetaData_8.Text) <> "" And Not (Len(Trim(._tbMetaData_8.Text)) = 4 And IsNumeric(Trim(._tbMetaData_8.Text))) Then strProblem = "The Original Publish Year must be a four digit year."
-            If Trim(._tbMetaData_9.Text) <> "" And Not (Len(Trim(._tbMetaData_9.Text)) = 4 And IsNumeric(Trim(._tbMetaData_9.Text))) Then strProblem = "The Copyright Year must be a four digit year."
-            If Len(Trim(._tbMetaData_12.Text)) > 13 Then strProblem = "The ISBN may be at most 13 characters long."
-            If Len(Trim(._tbMetaData_24.Text)) > 15 Then strProblem = "The ISBN 13 may be at most 15 characters long."
-            If Len(._tbMetaData_7.Text) > 255 Then strProblem = "The Original Publisher may be at most 255 characters long."
-            If Len(._tbMetaData_15.Text) > 35 Then strProblem = "The Original Language may be at most 35 characters long."
         End With
         If strProblem <> "" Then
             MsgBox(strProblem, MsgBoxStyle.Exclamation, "Book details")
