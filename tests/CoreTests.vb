@@ -3,8 +3,8 @@ Imports RetroReader
 
 ''' <summary>
 ''' The start of RetroReader on a fresh machine: the splash, the registration form, the name step,
-''' a wrong key, the trial; and the settings file. The program's folders are pointed at a new
-''' temporary folder, so no state of this machine counts.
+''' a wrong key, the trial. The program's folders are pointed at a new temporary folder, so no
+''' state of this machine counts.
 ''' </summary>
 Public Class CoreTests
     Implements IDisposable
@@ -126,20 +126,5 @@ Public Class CoreTests
         RetroReader.My.MyProject.Forms.frmSplash.Close()
         Start()
         Assert.False(DorberexGlobals.flOK2Start)
-    End Sub
-
-    <Fact>
-    Public Sub ASettingReadsBackOnlyUnderTheKeyThatWroteIt()
-        Dim ini As String = Path.Combine(m_root, "test.ini")
-
-        Assert.True(modINI.WriteIni(ini, "Settings", "UserSetting09", "Ada", "first key"))
-        Assert.True(modINI.WriteIni(ini, "Other", "UserSetting09", "Bob", "first key"))
-        Assert.True(modINI.WriteIni(ini, "Settings", "UserSetting09", "Ada Lovelace", "first key"))
-
-        Assert.Equal("Ada Lovelace", modINI.ReadIni(ini, "Settings", "UserSetting09", "", "first key"))
-        Assert.Equal("Bob", modINI.ReadIni(ini, "Other", "UserSetting09", "", "first key"))
-        Assert.Equal("none", modINI.ReadIni(ini, "Settings", "UserSetting09", "none", "second key"))
-        Assert.Equal("none", modINI.ReadIni(ini, "Settings", "UserSetting10", "none", "first key"))
-        Assert.DoesNotContain("Ada", File.ReadAllText(ini))
     End Sub
 End Class

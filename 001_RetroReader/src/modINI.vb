@@ -7,14 +7,14 @@ Imports System.Text
 
 ''' <summary>
 ''' The program's settings files: lines "key=value" under "[section]" headers. Each value is
-''' encrypted (AES) and sealed (HMAC-SHA256) with keys derived from the crypto key the caller
-''' passes, so a value reads back only under the key that wrote it.
+''' enciphered (AES) under a key made from the crypto key the caller passes, and deciphered under
+''' the same key.
 ''' </summary>
 Module modINI
 
     ''' <summary>
     ''' The value of the key in the section, or sDefault when the file, the section or the key is
-    ''' missing, or the value was written under another crypto key.
+    ''' missing, or the value does not decipher under the crypto key.
     ''' </summary>
     Public Function ReadIni(ByVal sIniFile As String, ByVal sSection As String, ByVal sKey As String, ByVal sDefault As String, ByVal sCryptoKey As String) As String
         Dim lines As List(Of String) = ReadIniLines(sIniFile)
@@ -85,72 +85,36 @@ Module modINI
     End Function
 
     ''' <summary>
-    ''' 32 bytes of AES key, then 32 bytes of HMAC key, derived from the caller's crypto key.
+    ''' AES under a key made from the caller's crypto key (its SHA-256).
     ''' </summary>
-    Private Function DeriveIniKeys(ByVal sCryptoKey As String) As Byte()
-        Using kdf As New Rfc2898DeriveBytes(sCryptoKey, Encoding.UTF8.GetBytes("RetroReader settings"), 1000)
-            Return kdf.GetBytes(64)
-        End Using
+    Private Function IniCipher(ByVal sCryptoKey As String) As Aes
+        IniCipher = Aes.Create()
+        IniCipher.Key = SHA256.Create().ComputeHash(Encoding.UTF8.GetBytes(sCryptoKey))
     End Function
 
     ''' <summary>
-    ''' Base64 of a random IV, the AES-CBC cipher text and the HMAC of both.
+    ''' Base64 of a random IV and the cipher text.
     ''' </summary>
     Private Function EncryptIniValue(ByVal sValue As String, ByVal sCryptoKey As String) As String
-        Dim keys() As Byte = DeriveIniKeys(sCryptoKey)
-        Dim aesKey(31) As Byte
-        Dim macKey(31) As Byte
-        Array.Copy(keys, 0, aesKey, 0, 32)
-        Array.Copy(keys, 32, macKey, 0, 32)
-        Using cipher As Aes = Aes.Create()
-            cipher.Key = aesKey
-            cipher.GenerateIV()
+        Using cipher As Aes = IniCipher(sCryptoKey)
             Dim plain() As Byte = Encoding.UTF8.GetBytes(sValue)
-            Dim encrypted() As Byte = cipher.CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length)
-            Dim sealedValue(cipher.IV.Length + encrypted.Length + 31) As Byte
-            Array.Copy(cipher.IV, 0, sealedValue, 0, cipher.IV.Length)
-            Array.Copy(encrypted, 0, sealedValue, cipher.IV.Length, encrypted.Length)
-            Using mac As New HMACSHA256(macKey)
-                Array.Copy(mac.ComputeHash(sealedValue, 0, cipher.IV.Length + encrypted.Length), 0, sealedValue, cipher.IV.Length + encrypted.Length, 32)
-            End Using
-            Return Convert.ToBase64String(sealedValue)
+            Return Convert.ToBase64String(cipher.IV.Concat(cipher.CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length)).ToArray())
         End Using
     End Function
 
     ''' <summary>
-    ''' The value, or Nothing when the text was not sealed with this crypto key.
+    ''' The value, or Nothing when the text does not decipher under this crypto key.
     ''' </summary>
     Private Function DecryptIniValue(ByVal sStored As String, ByVal sCryptoKey As String) As String
-        Dim sealedValue() As Byte
         Try
-            sealedValue = Convert.FromBase64String(sStored)
-        Catch ex As FormatException
+            Dim stored() As Byte = Convert.FromBase64String(sStored)
+            Using cipher As Aes = IniCipher(sCryptoKey)
+                cipher.IV = stored.Take(16).ToArray()
+                Return Encoding.UTF8.GetString(cipher.CreateDecryptor().TransformFinalBlock(stored, 16, stored.Length - 16))
+            End Using
+        Catch ex As Exception
             Return Nothing
         End Try
-        If sealedValue.Length < 16 + 16 + 32 Then Return Nothing
-        Dim keys() As Byte = DeriveIniKeys(sCryptoKey)
-        Dim aesKey(31) As Byte
-        Dim macKey(31) As Byte
-        Array.Copy(keys, 0, aesKey, 0, 32)
-        Array.Copy(keys, 32, macKey, 0, 32)
-        Dim dataLength As Integer = sealedValue.Length - 32
-        Dim expected() As Byte
-        Using mac As New HMACSHA256(macKey)
-            expected = mac.ComputeHash(sealedValue, 0, dataLength)
-        End Using
-        Dim difference As Integer = 0
-        For i As Integer = 0 To 31
-            difference = difference Or (expected(i) Xor sealedValue(dataLength + i))
-        Next
-        If difference <> 0 Then Return Nothing
-        Using cipher As Aes = Aes.Create()
-            cipher.Key = aesKey
-            Dim iv(15) As Byte
-            Array.Copy(sealedValue, 0, iv, 0, 16)
-            cipher.IV = iv
-            Dim plain() As Byte = cipher.CreateDecryptor().TransformFinalBlock(sealedValue, 16, dataLength - 16)
-            Return Encoding.UTF8.GetString(plain)
-        End Using
     End Function
 
 End Module
