@@ -9,12 +9,14 @@ Imports RRRDF_Utility
 
 ''' <summary>
 ''' 002's jobs as its main window runs them: Run (download from the INI's DownloadFrom, unzip,
-''' build PGDB.pgd) against the Gutenberg stand-in server, Reset, and the RDF batches.
+''' build PGDB.pgd) against the Gutenberg stand-in server, Reset, and the RDF batches. The window's
+''' CommonApplicationData folder is pointed at a new temporary folder.
 ''' </summary>
 Public Class CatalogUtilityTests
     Implements IDisposable
 
-    Private ReadOnly m_common As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "/RetroReader"
+    Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "CatalogUtilityTests" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_common As String = m_root & "/RetroReader"
     Private ReadOnly m_ini As String = m_common & "/Settings/RetroReaderDownloadUtility.ini"
     Private ReadOnly m_db As String = m_common & "/Gutenberg/PGDB.pgd"
     Private m_server As Process
@@ -22,12 +24,22 @@ Public Class CatalogUtilityTests
     Public Sub New()
         Directory.CreateDirectory(m_common & "/Settings")
         Directory.CreateDirectory(m_common & "/Gutenberg")
-        File.Delete(m_db)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_server IsNot Nothing Then m_server.Kill()
+        Directory.Delete(m_root, True)
     End Sub
+
+    ' The window as it is made, its folder fields (set from CommonApplicationData) pointed at m_root.
+    Private Function NewUtility() As frmGutenbergDownloadUtility
+        Dim f As New frmGutenbergDownloadUtility
+        For Each name As String In {"sCommonApplicationDataPath", "whereToSave"}
+            Dim fi As FieldInfo = GetType(frmGutenbergDownloadUtility).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+            fi.SetValue(f, CStr(fi.GetValue(f)).Replace(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), m_root))
+        Next
+        Return f
+    End Function
 
     Private Function StartServer() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
@@ -57,7 +69,7 @@ Public Class CatalogUtilityTests
         File.WriteAllText(m_ini, "DownloadFrom=http://127.0.0.1:" & port & "/feeds/catalog.rdf.zip" & vbCrLf & "Successful=False")
         File.Delete(m_common & "/Gutenberg/catalog.rdf.zip")
 
-        Dim f As New frmGutenbergDownloadUtility
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
         f.Show()
         f.BackgroundWorker1.RunWorkerAsync()
         Dim until As Date = Now.AddSeconds(60)
@@ -83,7 +95,7 @@ Public Class CatalogUtilityTests
         Directory.CreateDirectory(m_common & "/Gutenberg/catalog.rdf")
         File.WriteAllText(m_common & "/Gutenberg/catalog.rdf/catalog.rdf", "x")
         File.WriteAllText(m_db, "x")
-        Dim f As New frmGutenbergDownloadUtility
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
         f.Show()
         GetType(frmGutenbergDownloadUtility).GetMethod("ResetRoutine", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
         f.Close()

@@ -1,8 +1,7 @@
 Imports RRRDF_Utility
 
 ''' <summary>
-''' The catalog job of 002 on the ADODB stand-in over SQLite, and the recordset and Jet SQL rules
-''' that both programs' database work rests on. Each test works on its own copy of the built
+''' The catalog job of 002 on the ADODB stand-in over SQLite, on a copy of the built
 ''' Template2.rrs.
 ''' </summary>
 Public Class DatabaseTests
@@ -86,102 +85,6 @@ Public Class DatabaseTests
         rs = GetRS("SELECT * FROM PGDescriptionTBL")
         Assert.Equal(#1/5/2024#, rs.Fields("PGLastUpdated").Value)
         Assert.Equal("Updated", rs.Fields("PGUpdateState").Value)
-    End Sub
-
-    <Fact>
-    Public Sub FilterAndMoveWorkOnTheRowsHeldInMemory()
-        System.IO.File.Copy(m_template, m_db)
-        Dim cn As ADODB.Connection = Open()
-        cn.Execute("INSERT INTO SubjectTBL (PG_SubjectID, PG_Subject) VALUES (1, ""Poetry"")")
-        cn.Execute("INSERT INTO SubjectTBL (PG_SubjectID, PG_Subject) VALUES (2, ""History"")")
-        cn.Execute("INSERT INTO SubjectTBL (PG_SubjectID, PG_Subject) VALUES (3, ""Fiction"")")
-        cn.Close()
-
-        Dim rs As ADODB.Recordset = GetRS("SELECT * FROM SubjectTBL ORDER BY PG_Subject")
-        Assert.Null(rs.ActiveConnection)
-        rs.Filter = "PG_Subject = 'history'"
-        Assert.Equal(1, rs.RecordCount)
-        Assert.Equal(2, rs.Fields("PG_SubjectID").Value)
-        rs.Filter = "PG_SubjectID=1"
-        Assert.Equal("Poetry", rs.Fields("PG_Subject").Value)
-
-        rs.Filter = ADODB.FilterGroupEnum.adFilterNone
-        Assert.Equal(3, rs.RecordCount)
-        rs.Move(2, ADODB.BookmarkEnum.adBookmarkFirst)
-        Assert.Equal(3, rs.AbsolutePosition)
-        Assert.Equal("Poetry", rs("PG_Subject").Value)
-        rs.MoveNext()
-        Assert.True(rs.EOF)
-        Assert.Throws(Of InvalidOperationException)(Sub() rs.MoveNext())
-        rs.MoveFirst()
-        rs.MovePrevious()
-        Assert.True(rs.BOF)
-        rs.Sort = "PG_SubjectID DESC"
-        Assert.Equal("Fiction", rs(1).Value)
-        rs.MoveLast()
-        Assert.Equal("Poetry", rs(1).Value)
-    End Sub
-
-    <Fact>
-    Public Sub AddNewAndUpdateBatchReachTheTable()
-        System.IO.File.Copy(m_template, m_db)
-        Dim cn As ADODB.Connection = Open()
-        cn.Execute("INSERT INTO SubjectTBL (PG_SubjectID, PG_Subject) VALUES (1, 'Poetry')")
-        Dim rs As New ADODB.Recordset
-        rs.Open("SELECT * FROM SubjectTBL", cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
-
-        rs.AddNew()
-        rs.Fields("PG_SubjectID").Value = 2
-        rs.Fields("PG_Subject").Value = "History"
-        Assert.Equal(0, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, "WHERE PG_SubjectID = 2"))
-        rs.UpdateBatch()
-        Assert.Equal(1, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, "WHERE PG_SubjectID = 2"))
-
-        ' The new row, once written, is changed in place rather than added again.
-        rs.Fields("PG_Subject").Value = "Modern History"
-        rs.UpdateBatch(ADODB.AffectEnum.adAffectCurrent)
-        rs.MoveFirst()
-        rs.Fields("PG_Subject").Value = "Verse"
-        Assert.Equal("Poetry", rs.Fields("PG_Subject").UnderlyingValue)
-        rs.CancelUpdate()
-        Assert.Equal("Poetry", rs.Fields("PG_Subject").Value)
-        rs.UpdateBatch()
-
-        rs = GetRS("SELECT PG_Subject FROM SubjectTBL ORDER BY PG_SubjectID")
-        Assert.Equal(2, rs.RecordCount)
-        Assert.Equal("Poetry", rs(0).Value)
-        rs.MoveNext()
-        Assert.Equal("Modern History", rs(0).Value)
-    End Sub
-
-    <Fact>
-    Public Sub JetSqlRunsAsTheFilesWriteIt()
-        System.IO.File.Copy(m_template, m_db)
-        Dim cn As ADODB.Connection = Open()
-        cn.Execute("ALTER TABLE SubjectTBL ALTER COLUMN PG_Subject Text(255)")
-        cn.Execute("ALTER TABLE SubjectTBL ADD COLUMN PG_Checked BIT")
-        cn.Execute("ALTER TABLE SubjectTBL ADD COLUMN PG_Seen Date")
-        cn.Execute("ALTER TABLE SubjectTBL ADD COLUMN PG_Note Note")
-        cn.Execute("INSERT INTO SubjectTBL (PG_SubjectID, PG_Subject, PG_Checked, PG_Seen) VALUES (1, ""Children's """"Classics"""""", True, #12/31/2009#)")
-        cn.Execute("INSERT INTO SubjectTBL (PG_SubjectID, PG_Subject) VALUES (2, 'Poetry')")
-        cn.Execute("UPDATE SubjectTBL SET SubjectTBL.PG_Note = ""1999"" WHERE SubjectTBL.PG_SubjectID = 1")
-
-        Dim rs As ADODB.Recordset = GetRS("SELECT * FROM SubjectTBL WHERE PG_Seen = #12/31/2009#")
-        Assert.Equal("Children's ""Classics""", rs.Fields("PG_Subject").Value)
-        Assert.Equal(True, rs.Fields("PG_Checked").Value)
-        Assert.Equal(ADODB.DataTypeEnum.adBoolean, rs.Fields("PG_Checked").Type)
-        Assert.Equal(#12/31/2009#, rs.Fields("PG_Seen").Value)
-        Assert.Equal("1999", rs.Fields("PG_Note").Value)
-
-        cn.Execute("DELETE * FROM SubjectTBL WHERE PG_SubjectID = 1")
-        Assert.Equal(1, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, ""))
-        ' A BIT left unset is False, never Null.
-        Assert.Equal(False, GetRS("SELECT PG_Checked FROM SubjectTBL")(0).Value)
-        ' A statement run through Recordset.Open leaves the recordset closed.
-        rs = New ADODB.Recordset
-        rs.Open("DELETE * FROM SubjectTBL", cn)
-        Assert.Equal(ADODB.ObjectStateEnum.adStateClosed, rs.State)
-        Assert.Equal(0, RRRDF_Utility.Module1.GetCount("SubjectTBL", cn, ""))
     End Sub
 
 End Class

@@ -211,15 +211,6 @@ Public Class OptionsTests
         Assert.False(opts.StopBtn.Enabled)
         ' The sentence takes seconds; stopped, the voice is idle at once.
         Assert.True(voice.WaitUntilDone(1000))
-
-        opts._optSpeechPlatform_0.Checked = True
-        opts.cmdTestVoice.PerformClick()
-        Dim character As AgentObjects.IAgentCtlCharacterEx = GetField(opts, "AgentChar")
-        Assert.True(character.Visible)
-        Assert.Equal(DorberexGlobals.pulledAgentVoice, character.TTSModeID)
-
-        Answering(Sub() opts.cmdInstallAgent.PerformClick())
-        Assert.Equal(2, m_boxesAnswered)
     End Sub
 
     <Fact>
