@@ -1,7 +1,8 @@
 ' Stand-in for the Microsoft Agent control library (AgentObjects). Agent is a host program that is
-' not to be had here; this plain stand-in loads a character from its file, shows and hides it with
-' the Show and Hide events, and speaks through the SpeechLib stand-in (espeak-ng), completing each
-' request so the callers run on.
+' not to be had here; this plain stand-in takes a character's file (it must exist; nothing of it is
+' read, and bin\MitchCharacter.acs is a blank placeholder), keeps whether the character is shown
+' with the Show and Hide events, but draws no character, and speaks through the SpeechLib stand-in
+' (espeak-ng), completing each request so the callers run on.
 
 Namespace AgentObjects
 
@@ -177,7 +178,7 @@ Namespace AgentObjects
             End Get
         End Property
 
-        ''' <summary>Loads a character from its file, which must exist.</summary>
+        ''' <summary>Takes a character from its file, which must exist; nothing of it is read.</summary>
         Public Function Load(ByVal CharacterID As String, Optional ByVal LoadKey As Object = Nothing) As IAgentCtlRequest
             If Not File.Exists(CStr(LoadKey)) Then Throw New FileNotFoundException("Character file not found.", CStr(LoadKey))
             m_loaded(CharacterID) = New IAgentCtlCharacterEx(m_agent, CharacterID)

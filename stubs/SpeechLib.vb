@@ -1,10 +1,10 @@
 ' Stand-in for the SAPI speech automation library (SpeechLib). SAPI is not to be had here, so this
-' stand-in hands the speaking on to Debian's espeak-ng (and sox for the wave formats).
+' stand-in hands the speaking on to Debian's espeak-ng, and to sox for the wave formats and for
+' playing on the sound device.
 
 Namespace SpeechLib
 
     Public Enum SpeechVoiceSpeakFlags
-        SVSFDefault = 0
         SVSFlagsAsync = 1
         SVSFPurgeBeforeSpeak = 2
         SVSFIsFilename = 4
@@ -180,8 +180,8 @@ Namespace SpeechLib
     ''' <summary>
     ''' A voice. Each Speak becomes a stream on a queue worked by a background thread: espeak-ng
     ''' makes the sound of the text, which goes into an SpFileStream output or, for the sound
-    ''' device (none here), is timed as if played. Events are raised on the thread that made the
-    ''' voice.
+    ''' device, is played on it (sox's play) where there is one and timed as if played. Events are
+    ''' raised on the thread that made the voice.
     ''' </summary>
     Public Class SpVoice
         Public Event StartStream(ByVal StreamNumber As Integer, ByVal StreamPosition As Object)
@@ -194,6 +194,8 @@ Namespace SpeechLib
         Private Shared ReadOnly s_espeakFormat As New SpAudioFormat With {.Type = SpeechAudioFormatType.SAFT22kHz16BitMono}
         Private Shared s_voices As List(Of ISpeechObjectToken)
         Private Shared ReadOnly s_outputs As New List(Of ISpeechObjectToken) From {New ISpeechObjectToken("default", "Default sound device")}
+        ' There is a sound device when sox's play can play a hundredth of a second of silence on it.
+        Private Shared ReadOnly s_soundDevice As Boolean = CanPlay()
 
         Private ReadOnly m_context As Threading.SynchronizationContext
         Private ReadOnly m_lock As New Object
@@ -202,6 +204,7 @@ Namespace SpeechLib
         Private m_generation As Integer
         Private m_streamNumber As Integer
         Private m_paused As Boolean
+        ' The espeak-ng making a stream's sound, or the play playing it.
         Private m_process As Diagnostics.Process
         Private m_lastVoice As ISpeechObjectToken
         ' The sentence being played and the number of sentences of the playing stream (-1: none).
@@ -285,12 +288,7 @@ Namespace SpeechLib
                 If (Flags And SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak) <> 0 Then
                     m_queue.Clear()
                     m_generation += 1
-                    If m_process IsNot Nothing Then
-                        Try
-                            m_process.Kill()
-                        Catch
-                        End Try
-                    End If
+                    EndProcess()
                     Threading.Monitor.PulseAll(m_lock)
                 End If
                 If Not String.IsNullOrEmpty(Text) Then
@@ -483,12 +481,14 @@ Namespace SpeechLib
                 m_sentenceCount = If(fileOut Is Nothing, sentences.Count, -1)
                 m_skipTo = -1
             End SyncLock
+            Dim soundBytes As Byte() = sound.ToArray()
             Dim clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
             Dim offsetMs As Double = 0
             Dim index As Integer = 0
             Do
                 If fileOut Is Nothing Then
-                    ' Waits for the event's time, held while paused; a skip moves the clock.
+                    ' Waits for the event's time, held while paused; a skip moves the clock. The
+                    ' sound device plays from the clock's time, stopped by a pause or a skip.
                     SyncLock m_lock
                         Do
                             If item.Generation <> m_generation Then Exit Sub
@@ -499,13 +499,16 @@ Namespace SpeechLib
                                 m_curSentence = target
                                 m_skipTo = -1
                                 offsetMs = If(index < events.Count, events(index).Time, totalMs) - clock.ElapsedMilliseconds
+                                EndProcess()
                             End If
                             If m_paused Then
                                 clock.Stop()
+                                EndProcess()
                                 Threading.Monitor.Wait(m_lock)
                                 Continue Do
                             End If
                             clock.Start()
+                            If s_soundDevice And m_process Is Nothing Then m_process = Play(soundBytes, offsetMs + clock.ElapsedMilliseconds)
                             Dim leftMs As Double = If(index < events.Count, events(index).Time, totalMs) - (offsetMs + clock.ElapsedMilliseconds)
                             If leftMs <= 0 Then Exit Do
                             Threading.Monitor.Wait(m_lock, CInt(Math.Ceiling(leftMs)))
@@ -527,6 +530,45 @@ Namespace SpeechLib
             Loop
             Raise(item, Sub() RaiseEvent EndStream(item.Number, CDec(Math.Round(totalMs * bytesPerMs))))
         End Sub
+
+        ''' <summary>Ends the voice's espeak-ng or play, if one runs; under m_lock.</summary>
+        Private Sub EndProcess()
+            If m_process Is Nothing Then Exit Sub
+            Try
+                m_process.Kill()
+            Catch
+            End Try
+            m_process = Nothing
+        End Sub
+
+        Private Shared Function CanPlay() As Boolean
+            Try
+                RunTool("play", "-q -n trim 0 0.01")
+                Return True
+            Catch
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>Plays espeak-ng's samples from the time (ms) on, on the sound device.</summary>
+        Private Shared Function Play(ByVal pcm As Byte(), ByVal fromMs As Double) As Diagnostics.Process
+            Dim psi As New Diagnostics.ProcessStartInfo("play", "-q -t raw -r " & s_espeakFormat.SampleRate & " -e signed-integer -b 16 -c 1 -")
+            psi.UseShellExecute = False
+            psi.RedirectStandardInput = True
+            Dim proc As Diagnostics.Process = Diagnostics.Process.Start(psi)
+            Dim at As Integer = Math.Min(pcm.Length, CInt(fromMs * s_espeakFormat.BytesPerSecond / 1000) \ 2 * 2)
+            Dim feeder As New Threading.Thread(Sub()
+                                                   Try
+                                                       proc.StandardInput.BaseStream.Write(pcm, at, pcm.Length - at)
+                                                       proc.StandardInput.Close()
+                                                   Catch ex As IOException
+                                                       ' The player was ended by a pause, skip or purge.
+                                                   End Try
+                                               End Sub)
+            feeder.IsBackground = True
+            feeder.Start()
+            Return proc
+        End Function
 
         Private Shared Function WordEnd(ByVal w As TimedEvent) As Integer
             Return w.Position + w.Length

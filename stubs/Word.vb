@@ -7,13 +7,10 @@ Imports System.Runtime.InteropServices
 Namespace Microsoft.Office.Interop.Word
 
     Public Enum WdWindowState
-        wdWindowStateNormal = 0
-        wdWindowStateMaximize = 1
         wdWindowStateMinimize = 2
     End Enum
 
     Public Enum WdOrientation
-        wdOrientPortrait = 0
         wdOrientLandscape = 1
     End Enum
 
@@ -34,7 +31,6 @@ Namespace Microsoft.Office.Interop.Word
     End Enum
 
     Public Enum WdDefaultTableBehavior
-        wdWord8TableBehavior = 0
         wdWord9TableBehavior = 1
     End Enum
 
@@ -95,7 +91,7 @@ Namespace Microsoft.Office.Interop.Word
         Private ReadOnly m_Documents As Documents
         Private ReadOnly m_Options As New Options()
         Private m_Visible As Boolean
-        Private m_WindowState As WdWindowState = WdWindowState.wdWindowStateNormal
+        Private m_WindowState As WdWindowState
 
         Public Sub New()
             m_Documents = New Documents(Me)
@@ -223,7 +219,7 @@ Namespace Microsoft.Office.Interop.Word
 
     Public Class PageSetup
         Public ReadOnly LineNumbering As New LineNumbering()
-        Public Orientation As WdOrientation = WdOrientation.wdOrientPortrait
+        Public Orientation As WdOrientation
         Public TopMargin As Single = 72
         Public BottomMargin As Single = 72
         Public LeftMargin As Single = 90
