@@ -1046,7 +1046,8 @@ Partial Class frmGutenbergCatalog
         '
         'BackgroundWorker1
         '
-        Me.BackgroundWorker1.WorkerSupportsCancellation = True        '
+        Me.BackgroundWorker1.WorkerSupportsCancellation = True
+        '
         'NotifyIcon1
         '
         Me.NotifyIcon1.Text = "NotifyIcon1"
