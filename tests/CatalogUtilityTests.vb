@@ -10,12 +10,14 @@ Imports RRRDF_Utility
 ''' <summary>
 ''' 002's jobs as its main window runs them: Run (download from the INI's DownloadFrom, unzip,
 ''' build PGDB.pgd) against the Gutenberg stand-in server, a failed download, a catalog that can't
-''' be read, Reset, and the RDF batches.
+''' be read, Reset, and the RDF batches. The window's CommonApplicationData folder is pointed at a
+''' new temporary folder.
 ''' </summary>
 Public Class CatalogUtilityTests
     Implements IDisposable
 
-    Private ReadOnly m_common As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "/RetroReader"
+    Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "CatalogUtilityTests" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_common As String = m_root & "/RetroReader"
     Private ReadOnly m_ini As String = m_common & "/Settings/RetroReaderDownloadUtility.ini"
     Private ReadOnly m_db As String = m_common & "/Gutenberg/PGDB.pgd"
     Private m_server As Process
@@ -26,26 +28,36 @@ Public Class CatalogUtilityTests
     Public Sub New()
         Directory.CreateDirectory(m_common & "/Settings")
         Directory.CreateDirectory(m_common & "/Gutenberg")
-        File.Delete(m_db)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If m_server IsNot Nothing Then m_server.Kill()
         m_answerer.Stop()
+        Directory.Delete(m_root, True)
     End Sub
 
-    ' Answers Yes to the run's question and OK to the other message boxes (on the box's own thread).
+    ' Answers Yes or OK to each message box (on the box's own thread).
     Private Sub m_answerer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_answerer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name.Contains("MessageBox") AndAlso Not m_boxes.Contains(f) Then
                 m_boxes.Add(f)
                 f.BeginInvoke(New Action(Sub()
-                                             Dim yes As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                             Dim yes As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) {"Yes", "OK"}.Contains(b.Text.Replace("&", "")))
                                              If yes IsNot Nothing Then yes.PerformClick() Else f.Close()
                                          End Sub))
             End If
         Next
     End Sub
+
+    ' The window as it is made, its folder fields (set from CommonApplicationData) pointed at m_root.
+    Private Function NewUtility() As frmGutenbergDownloadUtility
+        Dim f As New frmGutenbergDownloadUtility
+        For Each name As String In {"sCommonApplicationDataPath", "whereToSave"}
+            Dim fi As FieldInfo = GetType(frmGutenbergDownloadUtility).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+            fi.SetValue(f, CStr(fi.GetValue(f)).Replace(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), m_root))
+        Next
+        Return f
+    End Function
 
     Private Function StartServer() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
@@ -75,9 +87,10 @@ Public Class CatalogUtilityTests
         File.WriteAllText(m_ini, "DownloadFrom=http://127.0.0.1:" & port & "/feeds/catalog.rdf.zip" & vbCrLf & "Successful=False")
         File.Delete(m_common & "/Gutenberg/catalog.rdf.zip")
 
-        Dim f As New frmGutenbergDownloadUtility
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
         f.Show()
-        f.BackgroundWorker1.RunWorkerAsync()
+        m_answerer.Start()
+        f.cmdRun.PerformClick()
         Dim until As Date = Now.AddSeconds(60)
         Do While Not File.ReadAllText(m_ini).Contains("LastSuccessfulExtractDate=" & Format(Now, "MM/dd/yyyy")) AndAlso Now < until
             Application.DoEvents()
@@ -99,7 +112,7 @@ Public Class CatalogUtilityTests
     Public Sub AFailedDownloadShowsTheWindowAgain()
         File.WriteAllText(m_ini, "DownloadFrom=http://127.0.0.1:1/feeds/catalog.rdf.zip" & vbCrLf & "Successful=False")
         File.Delete(m_common & "/Gutenberg/catalog.rdf.zip")
-        Dim f As New frmGutenbergDownloadUtility
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
         f.Show()
         m_answerer.Start()
         f.cmdRun.PerformClick()
@@ -119,7 +132,7 @@ Public Class CatalogUtilityTests
             zip.AddEntry("catalog.rdf", "not a catalog")
             zip.Save()
         End Using
-        Dim f As New frmGutenbergDownloadUtility
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
         f.Show()
         m_answerer.Start()
         f.cmdRun.PerformClick()
@@ -138,9 +151,13 @@ Public Class CatalogUtilityTests
         Directory.CreateDirectory(m_common & "/Gutenberg/catalog.rdf")
         File.WriteAllText(m_common & "/Gutenberg/catalog.rdf/catalog.rdf", "x")
         File.WriteAllText(m_db, "x")
-        Dim f As New frmGutenbergDownloadUtility
+        ' An up-to-date catalog, for which the window offers Reset.
+        File.WriteAllText(m_ini, "LastSuccessfulDownloadDate=" & Format(Now, "MM/dd/yyyy") & vbCrLf & "LastSuccessfulExtractDate=" & Format(Now, "MM/dd/yyyy") & vbCrLf & "Successful=True")
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
         f.Show()
-        GetType(frmGutenbergDownloadUtility).GetMethod("ResetRoutine", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        m_answerer.Start()
+        f.cmdReset.PerformClick()
+        CatalogBrowserTests.Pump(Function() m_boxes.Count = 1 AndAlso Not f.cmdReset.Enabled)
         f.Close()
         Assert.Empty(Directory.GetFileSystemEntries(m_common & "/Gutenberg"))
         Assert.Contains("Successful=False", File.ReadAllText(m_ini))

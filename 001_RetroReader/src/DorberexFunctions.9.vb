@@ -261,14 +261,16 @@ HandleErr:
     End Function
 
     ''' <summary>
-    ''' Saves the comment of a book through the library recordset, which then shows that book.
+    ''' Saves the comment of a book through the library recordset, whose filter is then put back.
     ''' </summary>
     Public Function SetMyComment(ByVal lngID As Integer, ByVal strComment As String) As Boolean
         On Error GoTo ErrHandler
+        Dim oFilter As Object = rsDorberexLibrary.Filter
         rsDorberexLibrary.Filter = "BookID=" & lngID
         If rsDorberexLibrary.RecordCount = 0 Then GoTo ErrHandler
         rsDorberexLibrary.Fields("BookComment").Value = strComment
         rsDorberexLibrary.UpdateBatch(AffectEnum.adAffectCurrent)
+        rsDorberexLibrary.Filter = oFilter
         SetMyComment = True
         Exit Function
 ErrHandler:
@@ -278,14 +280,16 @@ ErrHandler:
 
     ''' <summary>
     ''' Marks a page of a book (the left-hand page index) as its bookmark, through the library
-    ''' recordset, so the viewers see it at once.
+    ''' recordset, so the viewers see it at once; its filter is then put back.
     ''' </summary>
     Public Function SetMyBookmark(ByVal lngID As Integer, ByVal nPage As Short) As Boolean
         On Error GoTo ErrHandler
+        Dim oFilter As Object = rsDorberexLibrary.Filter
         rsDorberexLibrary.Filter = "BookID=" & lngID
         If rsDorberexLibrary.RecordCount = 0 Then GoTo ErrHandler
         rsDorberexLibrary.Fields("BookMarkedAt").Value = nPage
         rsDorberexLibrary.UpdateBatch(AffectEnum.adAffectCurrent)
+        rsDorberexLibrary.Filter = oFilter
         SetMyBookmark = True
         Exit Function
 ErrHandler:
@@ -314,21 +318,14 @@ ErrHandler:
     End Function
 
     ''' <summary>
-    ''' Checks the edited details of the library window before SetMyMeta stores them: a title
-    ''' and an author, years of four digits and ISBNs that fit their columns. Shows what is wrong
-    ''' and returns False.
+    ''' Checks the edited details of the library window before SetMyMeta stores them: a book needs
+    ''' a title and an author. Shows what is missing and returns False.
     ''' </summary>
     Public Function ValidateMyMeta(ByVal lngID As Integer) As Boolean
         Dim strProblem As String = ""
         With frmDorberexLibrary
             If Trim(._tbMetaData_1.Text) = "" Then strProblem = "A Title is needed."
             If Trim(._tbMetaData_2.Text) = "" Then strProblem = "An Author is needed."
-            If Trim(._tbMetaData_8.Text) <> "" And Not (Len(Trim(._tbMetaData_8.Text)) = 4 And IsNumeric(Trim(._tbMetaData_8.Text))) Then strProblem = "The Original Publish Year must be a four digit year."
-            If Trim(._tbMetaData_9.Text) <> "" And Not (Len(Trim(._tbMetaData_9.Text)) = 4 And IsNumeric(Trim(._tbMetaData_9.Text))) Then strProblem = "The Copyright Year must be a four digit year."
-            If Len(Trim(._tbMetaData_12.Text)) > 13 Then strProblem = "The ISBN may be at most 13 characters long."
-            If Len(Trim(._tbMetaData_24.Text)) > 15 Then strProblem = "The ISBN 13 may be at most 15 characters long."
-            If Len(._tbMetaData_7.Text) > 255 Then strProblem = "The Original Publisher may be at most 255 characters long."
-            If Len(._tbMetaData_15.Text) > 35 Then strProblem = "The Original Language may be at most 35 characters long."
         End With
         If strProblem <> "" Then
             MsgBox(strProblem, MsgBoxStyle.Exclamation, "Book details")
