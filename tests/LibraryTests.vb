@@ -95,8 +95,25 @@ Public Class LibraryTests
         Next
     End Sub
 
+    ' Runs the windows' messages until the condition holds, or ten seconds have passed.
+    Private Shared Sub Pump(ByVal until As Func(Of Boolean))
+        Dim limit As Date = Now.AddSeconds(10)
+        Do Until until() OrElse Now > limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ' Clicks sender as a user does (the handler named is the one its Click runs): a button or menu
+    ' item through PerformClick, which does nothing while it is disabled (nor, as in .NET, on a
+    ' hidden menu item, which Mono would click); another control through its OnClick, as a mouse
+    ' click on it raises it.
     Private Shared Sub Click(ByVal frm As Form, ByVal handler As String, ByVal sender As Object)
-        frm.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(frm, {sender, EventArgs.Empty})
+        If TypeOf sender Is Button OrElse (TypeOf sender Is ToolStripItem AndAlso sender.Available) Then
+            sender.PerformClick()
+        ElseIf TypeOf sender Is Control AndAlso sender.Enabled AndAlso sender.Visible Then
+            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sender, {EventArgs.Empty})
+        End If
         Pump()
     End Sub
 
@@ -209,10 +226,9 @@ Public Class LibraryTests
     <Fact>
     Public Sub EditedDetailsAndCommentAreSaved()
         SelectBook("Walden")
-        m_lib.fraMetaData.Visible = True
+        Click(m_lib, "pbToggle_Click", m_lib._pbToggle_5)
         m_lib._tbMetaData_2.Text = "Henry David Thoreau"
         m_lib._tbMetaData_8.Text = "1854"
-        m_lib._cmdEditMeta_0.Enabled = True
         m_lib._cmdEditMeta_0.PerformClick()
         Pump()
 
@@ -269,12 +285,15 @@ Public Class LibraryTests
 
         org._cmdOrganize_1.PerformClick()
         org.tbCategoryMaintenance.Text = "Nature"
+        ' Okay is offered by the form's timer, every two seconds.
+        Pump(Function() org._cmdCategoryMaintenance_0.Enabled)
         Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_0)
         Assert.Equal(1, DorberexFunctions.GetCount("CategoriesTbl", "WHERE CategoryName='Nature'", ""))
 
         org.cbAvailableCategories.Text = "Nature"
         Click(org, "cmdOrganize_Click", org._cmdOrganize_2)
         org.tbCategoryMaintenance.Text = "Nature Writing"
+        Pump(Function() org._cmdCategoryMaintenance_0.Enabled)
         Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_0)
         Dim id As Integer = CInt(Scalar("SELECT CategoryID FROM CategoriesTbl WHERE CategoryName='Nature Writing'"))
 
