@@ -78,12 +78,12 @@ Public Class CatalogBrowserTests
         Return f
     End Function
 
-    ' Types the criteria and runs the search as the typing timer does.
+    ' Types the criteria; the typing starts the form's timer, whose tick runs the search.
     Private Sub Search(ByVal f As frmGutenbergCatalog, ByVal kind As RadioButton, ByVal criteria As String, ByVal matchCase As Boolean)
         kind.Checked = True
         f.chbMatchCase.Checked = matchCase
         f.tbSearchCriteria.Text = criteria
-        GetType(frmGutenbergCatalog).GetMethod("Timer2_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.Timer2, EventArgs.Empty})
+        Pump(Function() Not f.Timer2.Enabled)
     End Sub
 
     <Theory>

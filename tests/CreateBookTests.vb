@@ -60,7 +60,9 @@ Public Class CreateBookTests
         frm.Show()
         frm.initialProcessOfTextFile(textFile)
         m_boxCloser.Start()
-        GetType(frmCreateNewDorberex).GetMethod("cmdCreateBook_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {frm._cmdCreateBook_0, EventArgs.Empty})
+        ' Create Now, once the book maker's own timer offers it.
+        CatalogBrowserTests.Pump(Function() frm._cmdCreateBook_0.Enabled)
+        frm._cmdCreateBook_0.PerformClick()
         m_boxCloser.Stop()
     End Sub
 
