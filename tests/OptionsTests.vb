@@ -93,7 +93,7 @@ Public Class OptionsTests
 
     ' Utilities, Program Settings.
     Private Function OpenOptions() As frmOptions
-        m_library.mnuSettings_Click(Nothing, EventArgs.Empty)
+        m_library.mnuSettings.PerformClick()
         Pump()
         Return RetroReader.My.MyProject.Forms.frmOptions
     End Function
@@ -286,12 +286,12 @@ Public Class OptionsTests
         Dim mobile As String = DorberexGlobals.sUserDocPath & "/My eBooks/Mobile/"
 
         ' The callers' guesses do not open the locks: nothing is written.
-        m_library.mnuExportPDFForDevice_Click(Nothing, EventArgs.Empty)
-        m_library.mnuExportImagesForDevice_Click(Nothing, EventArgs.Empty)
+        m_library.mnuExportPDFForDevice.PerformClick()
+        m_library.mnuExportImagesForDevice.PerformClick()
         Assert.Empty(Directory.GetFileSystemEntries(mobile))
 
         OpenLock(m_library.iuc_CreatePDF, "YOUR_PDFMAKER_KEY")
-        Answering(Sub() m_library.mnuExportPDFForDevice_Click(Nothing, EventArgs.Empty))
+        Answering(Sub() m_library.mnuExportPDFForDevice.PerformClick())
         Dim pdf As New iTextSharp.text.pdf.PdfReader(mobile & "Small_Book_by_Ann_Author_240x320.pdf")
         Assert.Equal(240, pdf.GetPageSize(1).Width)
         Assert.Equal(320, pdf.GetPageSize(1).Height)
@@ -300,7 +300,7 @@ Public Class OptionsTests
         Assert.Contains("DejaVuSans", File.ReadAllText(mobile & "Small_Book_by_Ann_Author_240x320.pdf"))
 
         OpenLock(m_library.iuc_CreateImageBook, "YOUR_IMAGIFIER_KEY")
-        m_library.mnuExportImagesForDevice_Click(Nothing, EventArgs.Empty)
+        m_library.mnuExportImagesForDevice.PerformClick()
         Dim pictures() As String = Directory.GetFiles(mobile & "Small_Book_by_Ann_Author_240x320")
         Assert.True(pictures.Length > 1)
         Assert.Equal(mobile & "Small_Book_by_Ann_Author_240x320/Small_Book_by_Ann_Author_0001.jpg", pictures.Min())

@@ -73,8 +73,10 @@ Public Class ReadingTests
         Answering("OK", "", Sub() ok = DorberexFunctions.OpenDorberexLibrary(True, False, False))
         Assert.True(ok, String.Join(";", m_boxes))
 
-        DorberexGlobals.lngCurrentBookID = 7
-        Invoke(RetroReader.My.MyProject.Forms.frmDorberexLibrary, "cmdOpenBook_Click", Nothing, EventArgs.Empty)
+        ' The library lists the book; it is chosen and opened as a user does.
+        RetroReader.My.MyProject.Forms.frmDorberexLibrary.Show()
+        RetroReader.My.MyProject.Forms.frmDorberexLibrary.lstbxBooks.SelectedIndex = 0
+        RetroReader.My.MyProject.Forms.frmDorberexLibrary.cmdOpenBook.PerformClick()
         Pump()
     End Sub
 
@@ -143,8 +145,10 @@ Public Class ReadingTests
         Next
     End Sub
 
-    Private Shared Sub Invoke(ByVal target As Object, ByVal name As String, ByVal sender As Object, ByVal e As EventArgs)
-        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(target, {sender, e})
+    ' Raises a control's event as Windows does when the mouse, a key or the focus acts on it
+    ' (OnClick, OnKeyUp, OnMouseDown, OnLeave...).
+    Private Shared Sub Raise(ByVal target As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(target, {e})
     End Sub
 
     Private Shared Function StoredBookmark() As Integer
@@ -152,11 +156,12 @@ Public Class ReadingTests
     End Function
 
     Private Sub Nav(ByVal index As Integer)
-        Viewer.cmdNav_Click(Viewer.Controls.Find("_cmdNav_" & index, True)(0), EventArgs.Empty)
+        CType(Viewer.Controls.Find("_cmdNav_" & index, True)(0), Button).PerformClick()
     End Sub
 
     Private Sub Key(ByVal k As Keys)
-        Invoke(Viewer, "frmDorberexViewer_KeyUp", Viewer, New KeyEventArgs(k))
+        ' The window sees the key first (KeyPreview).
+        Raise(Viewer, "OnKeyUp", New KeyEventArgs(k))
     End Sub
 
     <Fact>
@@ -175,12 +180,12 @@ Public Class ReadingTests
         Assert.Equal(8, DorberexGlobals.nCurrentPage)
         Key(Keys.Left)
         Assert.Equal(6, DorberexGlobals.nCurrentPage)
-        Invoke(Viewer, "Text2_Click", Viewer.Text2, EventArgs.Empty)
+        Raise(Viewer.Text2, "OnClick", EventArgs.Empty)
         Assert.Equal(6, DorberexGlobals.nCurrentPage)
-        Viewer.mnuUIpageturn_Click(Viewer.mnuUIpageturn, EventArgs.Empty)
-        Invoke(Viewer, "Text2_Click", Viewer.Text2, EventArgs.Empty)
+        Viewer.mnuUIpageturn.PerformClick()
+        Raise(Viewer.Text2, "OnClick", EventArgs.Empty)
         Assert.Equal(8, DorberexGlobals.nCurrentPage)
-        Invoke(Viewer, "Text1_Click", Viewer.Text1, EventArgs.Empty)
+        Raise(Viewer.Text1, "OnClick", EventArgs.Empty)
         Assert.Equal(6, DorberexGlobals.nCurrentPage)
         Nav(5)
         Assert.Equal(18, DorberexGlobals.nCurrentPage)
@@ -189,31 +194,31 @@ Public Class ReadingTests
         Assert.Equal(4, DorberexGlobals.nCurrentPage)
 
         ' Holding >> for two seconds jumps 4 pages and 4 more for each second.
-        Invoke(Viewer, "cmdNav_MouseDown", Viewer.Controls.Find("_cmdNav_4", True)(0), New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
-        Invoke(Viewer, "timerSecondsDown_Tick", Nothing, EventArgs.Empty)
-        Invoke(Viewer, "timerSecondsDown_Tick", Nothing, EventArgs.Empty)
+        Raise(Viewer._cmdNav_4, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        CatalogBrowserTests.Pump(Function() Viewer.mnuPagePosition.Text = "Moving to page 9")
         Assert.Equal("Moving to page 9", Viewer.mnuPagePosition.Text)
+        Raise(Viewer._cmdNav_4, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         Nav(4)
         Assert.Equal(16, DorberexGlobals.nCurrentPage)
 
         ' Go to page 7: the spread of stored pages 10 and 11.
-        Answering("OK", "7", Sub() Viewer.mnuGoToPage_Click(Nothing, EventArgs.Empty))
+        Answering("OK", "7", Sub() Viewer.mnuGoToPage.PerformClick())
         Assert.Equal(10, DorberexGlobals.nCurrentPage)
 
         ' Find "needle" (pages 9 and 14) from page 4; Enter in the search box runs it.
         Nav(0)
-        Viewer.mnuFindinText_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuFindinText.PerformClick()
         Viewer.tbToSearchFor.Text = "needle"
         Key(Keys.Return)
         Assert.False(Viewer.fraToSearchFor.Visible)
         Assert.Equal(8, DorberexGlobals.nCurrentPage)
         Assert.Equal("needle", Viewer.Text2.SelectedText)
         Assert.True(Viewer.mnuFindNext.Enabled)
-        Viewer.mnuFindNext_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuFindNext.PerformClick()
         Assert.Equal(14, DorberexGlobals.nCurrentPage)
         Assert.Equal("needle", Viewer.Text1.SelectedText)
         ' Past the last hit the search starts again from the first, and says so.
-        Answering("OK", "", Sub() Viewer.mnuFindNext_Click(Nothing, EventArgs.Empty))
+        Answering("OK", "", Sub() Viewer.mnuFindNext.PerformClick())
         Assert.Equal(8, DorberexGlobals.nCurrentPage)
         Assert.Equal({"End of book reached. Searched from beginning."}, m_boxes)
     End Sub
@@ -223,12 +228,12 @@ Public Class ReadingTests
         Dim front As String = Path.Combine(DorberexGlobals.sUserDocPath, "The_Test_Book_FrontPrint.doc")
         Dim back As String = Path.Combine(DorberexGlobals.sUserDocPath, "The_Test_Book_BackPrint.doc")
 
-        Answering("OK", "", Sub() Viewer.mnuPrint_Click(Nothing, EventArgs.Empty))
+        Answering("OK", "", Sub() Viewer.mnuPrint.PerformClick())
         Assert.Equal({"Printing only allowed from the registered version of Retro Reader"}, m_boxes)
         Assert.False(File.Exists(front))
 
         DorberexGlobals.blnSharewareOnly = False
-        Answering("Yes|OK", "", Sub() Viewer.mnuPrint_Click(Nothing, EventArgs.Empty))
+        Answering("Yes|OK", "", Sub() Viewer.mnuPrint.PerformClick())
         Assert.Equal(2, m_boxes.Count)
         Assert.StartsWith("Your Book has been created as two Word Documents", m_boxes(1))
         ' The front holds pages 0, 3, 4, 7, 8 ... and the back 1, 2, 5, 6 ..., with the comment
@@ -248,7 +253,7 @@ Public Class ReadingTests
         Key(Keys.Right)
         Key(Keys.Right)
         Key(Keys.Right)
-        Viewer.mnuBookmark_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuBookmark.PerformClick()
         Assert.Equal(10, StoredBookmark())
         Assert.True(Viewer.lnBookmark.Visible)
         Key(Keys.Right)
@@ -256,26 +261,26 @@ Public Class ReadingTests
 
         ' Without the automatic bookmark, Close leaves it where it was; the book opens there again.
         DorberexGlobals.pulledAutoBookmark = "False"
-        Answering("OK", "", Sub() Viewer.mnuClose_Click(Nothing, EventArgs.Empty))
+        Answering("OK", "", Sub() Viewer.mnuClose.PerformClick())
         Assert.False(Viewer.Visible)
         Assert.True(RetroReader.My.MyProject.Forms.frmDorberexLibrary.Visible)
         Assert.Equal(10, StoredBookmark())
-        Invoke(RetroReader.My.MyProject.Forms.frmDorberexLibrary, "cmdOpenBook_Click", Nothing, EventArgs.Empty)
+        RetroReader.My.MyProject.Forms.frmDorberexLibrary.cmdOpenBook.PerformClick()
         Assert.Equal(10, DorberexGlobals.nCurrentPage)
         Assert.True(Viewer.lnBookmark.Visible)
 
         DorberexGlobals.pulledAutoBookmark = "True"
         Key(Keys.Right)
-        Answering("OK", "", Sub() Viewer.mnuOpenBook_Click(Nothing, EventArgs.Empty))
+        Answering("OK", "", Sub() Viewer.mnuOpenBook.PerformClick())
         Assert.Equal(12, StoredBookmark())
     End Sub
 
     <Fact>
     Public Sub TheViewerMinimisesToTheTrayAndComesBack()
-        Viewer.mnuMinimize_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuMinimize.PerformClick()
         Assert.False(Viewer.Visible)
         Assert.True(Viewer.NotifyIcon1.Visible)
-        Invoke(Viewer, "TrayRestore_Click", Nothing, EventArgs.Empty)
+        Viewer.TrayRestore.PerformClick()
         Assert.True(Viewer.Visible)
         Assert.False(Viewer.NotifyIcon1.Visible)
     End Sub
@@ -300,24 +305,24 @@ Public Class ReadingTests
     Public Sub AChapterIsSetFromTheSelectedTextEditedAndDeleted()
         DorberexFunctions.PresentAPage(12)
         Viewer.Text1.Select(Viewer.Text1.Text.IndexOf("The Middle"), 10)
-        Invoke(Viewer, "Text1_Leave", Viewer.Text1, EventArgs.Empty)
-        Viewer.mnuManageChapters_Click(Nothing, EventArgs.Empty)
+        Raise(Viewer.Text1, "OnLeave", EventArgs.Empty)
+        Viewer.mnuManageChapters.PerformClick()
         Pump()
         Assert.True(Chapters.Visible)
         Assert.False(Viewer.Visible)
 
-        Invoke(Chapters, "cmdChapters_SetNew_Click", Nothing, EventArgs.Empty)
+        Chapters.cmdChapters_SetNew.PerformClick()
         Assert.Equal("The Middle", Chapters.tbEditChap.Text)
-        Invoke(Chapters, "cmdEditChap_Okay_Click", Nothing, EventArgs.Empty)
+        Chapters.cmdEditChap_Okay.PerformClick()
         Assert.Equal("12 The Middle", StoredChapters())
         Assert.Equal("Chapter 1- Page 9 - The Middle", Chapters.lstbxChapters.Items(0).ToString())
 
-        Invoke(Chapters, "cmdChapters_Edit_Click", Nothing, EventArgs.Empty)
+        Chapters.cmdChapters_Edit.PerformClick()
         Chapters.tbEditChap.Text = "  The Middle Part "
-        Invoke(Chapters, "cmdEditChap_Okay_Click", Nothing, EventArgs.Empty)
+        Chapters.cmdEditChap_Okay.PerformClick()
         Assert.Equal("12 The Middle Part", StoredChapters())
 
-        Invoke(Chapters, "cmdChapters_Delete_Click", Nothing, EventArgs.Empty)
+        Chapters.cmdChapters_Delete.PerformClick()
         Assert.Equal("", StoredChapters())
         Assert.Equal(0, Chapters.lstbxChapters.Items.Count)
         Assert.False(Chapters.cmdChapters_Edit.Enabled)
@@ -332,45 +337,46 @@ Public Class ReadingTests
 
     <Fact>
     Public Sub AutoChapterizeFindsTheHeadingsAndTheViewerGoesToThemAndBetweenThem()
-        Viewer.mnuManageChapters_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuManageChapters.PerformClick()
         Pump()
-        Answering("Yes", "", Sub() Invoke(Chapters, "cmdChapters_AutoCreate_Click", Nothing, EventArgs.Empty))
+        Answering("Yes", "", Sub() Chapters.cmdChapters_AutoCreate.PerformClick())
         Assert.Equal("4 The Start;12 The Middle", StoredChapters())
         Assert.Equal(2, Chapters.lstbxChapters.Items.Count)
 
         Chapters.lstbxChapters.SelectedIndex = 1
-        Invoke(Chapters, "cmdChapters_GoTo_Click", Nothing, EventArgs.Empty)
+        Chapters.cmdChapters_GoTo.PerformClick()
         Pump()
         Assert.False(Chapters.Visible)
         Assert.True(Viewer.Visible)
         Assert.Equal(12, DorberexGlobals.nCurrentPage)
 
         ' The chapter menu offers only the directions that have a chapter.
-        Viewer.mnuChapters_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuChapters.PerformClick()
         Assert.True(Viewer.mnuPreviousChapter.Enabled)
         Assert.False(Viewer.mnuNextChapter.Enabled)
-        Viewer.mnuPreviousChapter_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuPreviousChapter.PerformClick()
         Assert.Equal(4, DorberexGlobals.nCurrentPage)
-        Viewer.mnuNextChapter_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuChapters.PerformClick()
+        Viewer.mnuNextChapter.PerformClick()
         Assert.Equal(12, DorberexGlobals.nCurrentPage)
     End Sub
 
     <Fact>
     Public Sub TheMenusOpenHelpTheSpeakingViewerAndLocate()
         Dim f = RetroReader.My.MyProject.Forms
-        Viewer.mnuHelpForm_Click(Nothing, EventArgs.Empty)
+        Viewer.mnuHelpForm.PerformClick()
         Assert.True(f.frmHelpThem.Visible)
 
         ' Enable Speech opens the speaking viewer that the settings name.
         DorberexGlobals.pulledTTSType = "Sapi"
-        Invoke(Viewer, "mnuSpeechEnabler_Click", Nothing, EventArgs.Empty)
+        Viewer.mnuSpeechEnabler.PerformClick()
         Assert.False(Viewer.Visible)
         Assert.True(f.frmSapiDorberexViewer.Visible)
         f.frmSapiDorberexViewer.Hide()
 
         Viewer.Show()
         Key(Keys.Right)
-        Answering("OK", "", Sub() Viewer.mnuLocateInLibrary_Click(Nothing, EventArgs.Empty))
+        Answering("OK", "", Sub() Viewer.mnuLocateInLibrary.PerformClick())
         Assert.False(Viewer.Visible)
         Assert.True(f.frmLocateInLibrary.Visible)
         Assert.Equal(6, StoredBookmark())

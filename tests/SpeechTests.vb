@@ -98,10 +98,6 @@ Public Class SpeechTests
         Next
     End Sub
 
-    Private Shared Sub Click(ByVal target As Object, ByVal handler As String)
-        target.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(target, {target, EventArgs.Empty})
-    End Sub
-
     ' Runs the form's messages until the condition holds or the time is up.
     Private Shared Function PumpUntil(ByVal condition As Func(Of Boolean), ByVal seconds As Integer, Optional ByVal eachTime As Action = Nothing) As Boolean
         Dim until As Date = Now.AddSeconds(seconds)
@@ -117,9 +113,10 @@ Public Class SpeechTests
     ' The library's Open Book, then the viewer's Enable Speech.
     Private Function OpenAndEnableSpeech() As Form
         Dim library As frmDorberexLibrary = RetroReader.My.MyProject.Forms.frmDorberexLibrary
+        library.Show()
         library.lstbxBooks.SelectedIndex = 0
-        Click(library, "cmdOpenBook_Click")
-        Click(RetroReader.My.MyProject.Forms.frmDorberexViewer, "mnuSpeechEnabler_Click")
+        library.cmdOpenBook.PerformClick()
+        RetroReader.My.MyProject.Forms.frmDorberexViewer.mnuSpeechEnabler.PerformClick()
         Application.DoEvents()
         If DorberexGlobals.pulledTTSType = "Agent" Then Return RetroReader.My.MyProject.Forms.frmAgentDorberexViewer
         Return RetroReader.My.MyProject.Forms.frmSapiDorberexViewer
@@ -205,8 +202,9 @@ Public Class SpeechTests
     ' any), then step three's Save with the name it proposes; GetDisk reads the drives' free space.
     Private Function ConvertToWave(Optional ByVal format As String = "") As frmConvertToWave
         Dim library As frmDorberexLibrary = RetroReader.My.MyProject.Forms.frmDorberexLibrary
+        library.Show()
         m_boxCloser.Start()
-        library.mnuAudioBook_Click(library.mnuAudioBook, EventArgs.Empty)
+        library.mnuAudioBook.PerformClick()
         Dim wave As frmConvertToWave = RetroReader.My.MyProject.Forms.frmConvertToWave
         Assert.Equal("Short Days_by_Ann Lee", wave.lstbxCreateAnAudioBook.Text)
         wave._cmdCreateAnAudioBook_0.PerformClick()
