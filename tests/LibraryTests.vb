@@ -95,15 +95,6 @@ Public Class LibraryTests
         Next
     End Sub
 
-    ' Runs the windows' messages until the condition holds, or ten seconds have passed.
-    Private Shared Sub Pump(ByVal until As Func(Of Boolean))
-        Dim limit As Date = Now.AddSeconds(10)
-        Do Until until() OrElse Now > limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
     ' Clicks sender as a user does (the handler named is the one its Click runs): a button or menu
     ' item through PerformClick, which does nothing while it is disabled (nor, as in .NET, on a
     ' hidden menu item, which Mono would click); another control through its OnClick, as a mouse
@@ -286,14 +277,14 @@ Public Class LibraryTests
         org._cmdOrganize_1.PerformClick()
         org.tbCategoryMaintenance.Text = "Nature"
         ' Okay is offered by the form's timer, every two seconds.
-        Pump(Function() org._cmdCategoryMaintenance_0.Enabled)
+        CatalogBrowserTests.Pump(Function() org._cmdCategoryMaintenance_0.Enabled)
         Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_0)
         Assert.Equal(1, DorberexFunctions.GetCount("CategoriesTbl", "WHERE CategoryName='Nature'", ""))
 
         org.cbAvailableCategories.Text = "Nature"
         Click(org, "cmdOrganize_Click", org._cmdOrganize_2)
         org.tbCategoryMaintenance.Text = "Nature Writing"
-        Pump(Function() org._cmdCategoryMaintenance_0.Enabled)
+        CatalogBrowserTests.Pump(Function() org._cmdCategoryMaintenance_0.Enabled)
         Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_0)
         Dim id As Integer = CInt(Scalar("SELECT CategoryID FROM CategoriesTbl WHERE CategoryName='Nature Writing'"))
 
