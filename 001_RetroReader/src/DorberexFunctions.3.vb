@@ -25,9 +25,9 @@ Partial Module DorberexFunctions
         rsDorberexBook.Open(SQLDorberexBook, cnDorberexLibrary, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
         If rsDorberexBook.RecordCount > 0 And rsDorberexLibrary.RecordCount > 0 Then
             rsDorberexBook.MoveFirst()
-            ' With more than three pages fetched, the cursor moves four records past the first, so
+            ' With more than four pages fetched, the cursor moves four records past the first, so
             ' the preview shows the fifth fetched page, not the first.
-            If rsDorberexBook.RecordCount > 3 Then
+            If rsDorberexBook.RecordCount > 4 Then
                 rsDorberexBook.Move(4)
             End If
 
@@ -58,6 +58,7 @@ Partial Module DorberexFunctions
                 ' fields read below see the new value.
                 cnDorberexLibrary.Execute("UPDATE BooksTbl SET BookPageCount = " & GetCount("PagesTbl", "WHERE BookID = " & lngBookID, "") & " WHERE BookID = " & lngBookID & "")
                 rsDorberexLibrary.Requery()
+                frmDorberexLibrary._tbMetaData_6.Text = (rsDorberexLibrary.Fields("BookPageCount").Value) & ("")
             End If
 
             'GET THE REST
@@ -103,7 +104,7 @@ Partial Module DorberexFunctions
             If rsDorberexLibrary.Fields("BookCreationDate").Value Is DBNull.Value Then
                 ' Jet date literals between # signs read month first, so the date is written in
                 ' MM/dd/yyyy whatever the machine's locale.
-                cnDorberexLibrary.Execute("UPDATE BooksTbl SET BookCreationDate = #" & Format(Now(), "MM/dd/yyyy") & "# WHERE BookID = " & lngBookID & "")
+                cnDorberexLibrary.Execute("UPDATE BooksTbl SET BookCreationDate = #" & Now().ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# WHERE BookID = " & lngBookID & "")
                 rsDorberexLibrary.Requery()
             End If
             frmDorberexLibrary._tbMetaData_23.Text = FormatDateTime(rsDorberexLibrary.Fields("BookCreationDate").Value, DateFormat.ShortDate)
@@ -170,12 +171,12 @@ Partial Module DorberexFunctions
         Dim ovArray() As String
 
         frmDorberexLibrary.tbMetaCategories.Clear()
-        ' BookCategory holds category IDs separated by dots; each part must be numeric, as an
-        ' empty field or a stray dot gives an empty part that CDbl cannot convert.
+        ' BookCategory holds category IDs separated by dots; empty parts, from an empty field or
+        ' a stray dot, are skipped because CDbl cannot convert them.
         ovArray = Split(frmDorberexLibrary._tbMetaData_5.Text, ".")
         For i = 0 To UBound(ovArray)
             For j = 0 To frmDorberexLibrary.lstbxCategories.Items.Count - 1
-                If DirectCast(frmDorberexLibrary.lstbxCategories.Items(j), CategoriesListItem).CategoryID = CDbl(ovArray(i)) Then
+                If ovArray(i) <> "" AndAlso DirectCast(frmDorberexLibrary.lstbxCategories.Items(j), CategoriesListItem).CategoryID = CDbl(ovArray(i)) Then
                     frmDorberexLibrary.tbMetaCategories.Text = frmDorberexLibrary.tbMetaCategories.Text & CStr(DirectCast(frmDorberexLibrary.lstbxCategories.Items(j), CategoriesListItem).CategoryName) & Chr(13) & Chr(10)
                 End If
             Next j
