@@ -257,6 +257,9 @@ Partial Module DorberexFunctions
                     alphaNumerical.Add("500")
                 Case "M"c
                     alphaNumerical.Add("1000")
+                Case Else
+                    TranslateRoman = strWord
+                    Exit Function
             End Select
         Next
         For lngIndex = 0 To arrChars.Length - 1
@@ -320,7 +323,7 @@ Partial Module DorberexFunctions
                 End If
                 For j As Short = 0 To shrHighLine
                     strCurrentWord = strArrayofWords(j)
-                    blnIsWord = IsRomanNumeral(strCurrentWord)
+                    blnIsWord = IsRomanNumeral(strCurrentWord) AndAlso TranslateRoman(strCurrentWord) <> strCurrentWord
                     If (blnIsWord = True) Then
                         If UBound(strArrayofWords) = 0 Then
                             ' The appended CRLF, followed by the line separator at the end, leaves
