@@ -469,6 +469,7 @@ ENDOFSUB:
             Else
                 Dim strFirstPart As String = Mid(strTempString, 1, intSpaceCount)
                 Dim strSecondPart As String = Mid(strTempString, intSpaceCount)
+                strReturnMe = Space(Math.Max(0, (intCharsInStrTempString - Len(Trim(strFirstPart))) \ 2)) & Trim(strFirstPart) & Environment.NewLine & Space(Math.Max(0, (intCharsInStrTempString - Len(Trim(strSecondPart))) \ 2)) & Trim(strSecondPart)
             End If
 
         Else
