@@ -243,7 +243,7 @@ ErrhHandler:
     Function UnloadAllForms(ByRef sFormName As String) As Boolean
         On Error Resume Next
         Dim TheForm As Form
-        For Each TheForm In My.Application.OpenForms
+        For Each TheForm In New System.Collections.ArrayList(My.Application.OpenForms)
             If TheForm.Name <> sFormName Then
                 TheForm.Close()
                 TheForm = Nothing
@@ -270,7 +270,7 @@ ErrhHandler:
         'Output -InputString cleaned
 
         Dim myString As String
-        Dim i, j As Short
+        Dim i, j As Integer
         Dim resultString As String = ""
 
         myString = ""
@@ -297,7 +297,7 @@ ErrhHandler:
             End If
         End If
 
-        myString = myString.Replace(Constants.vbCr, Environment.NewLine) ' replaces cr with a line break
+        myString = myString.Replace(Constants.vbCrLf, Constants.vbLf).Replace(Constants.vbCr, Constants.vbLf) ' replaces cr with a line break
         myString = myString.Replace(Constants.vbLf, Environment.NewLine) ' replaces lf with a line break
 
         myString = myString.Replace(Environment.NewLine & Environment.NewLine, Environment.NewLine)
@@ -552,8 +552,8 @@ ErrhHandler:
                                 MonLecteur = DispBytes(d2)
                                 TailleLibre = TailleLibre + d2
                                 ' TailleLibre is a running total across the drives seen so far, so
-                                ' the second drive's entry holds the free bytes of both drives.
-                                FreeSpaceAvailable(NbLecteur - 1).HD_M_FreeSpaceInBytes = TailleLibre
+                                ' each drive's entry takes its own free bytes from d2.
+                                FreeSpaceAvailable(NbLecteur - 1).HD_M_FreeSpaceInBytes = d2
                                 GetDiskFreeSpace(arDrivesArr(i), _
                                                  SectInCluster, _
                                                  BytesInSector, _
