@@ -6,7 +6,7 @@ Partial Module DorberexFunctions
     ''' <summary>
     ''' Runs the schema step named by TableName on its own connection. Names not listed do nothing.
     ''' It returns True whenever it ends normally; there is no error handler, so a failed statement
-    ''' raises to the caller before the connection is closed.
+    ''' raises to the caller after the connection is closed.
     ''' </summary>
     Public Function AddATable(ByRef TableName As String) As Boolean
         'Open the Name of Connection Variable.
@@ -14,6 +14,7 @@ Partial Module DorberexFunctions
         ' Mode is appended directly, so strDorberexConnectionString must already end with a
         ' separator.
         cnn.Open(strDorberexConnectionString & "Mode=Read|Write")
+        Try
         Select Case TableName
             Case "CHAPSTBL"
                 cnn.Execute("CREATE TABLE " & TableName & "(BookID LONG, ChapID LONG, PageNum Integer, ChapName Text(125))")
@@ -29,10 +30,10 @@ Partial Module DorberexFunctions
                 cnn.Execute("ALTER TABLE FileVersionInfoTbl ALTER COLUMN Version_ID Text(25)")
                 ' Deleting first leaves exactly one version row after the insert.
                 cnn.Execute("DELETE * FROM FileVersionInfoTbl")
-                cnn.Execute("INSERT INTO FileVersionInfoTbl (Version_ID) VALUES (" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision & ")")
+                cnn.Execute("INSERT INTO FileVersionInfoTbl (Version_ID) VALUES ('" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision & "')")
             Case "FileVersionInfoTblUpdate"
                 cnn.Execute("DELETE * FROM FileVersionInfoTbl")
-                cnn.Execute("INSERT INTO FileVersionInfoTbl (Version_ID) VALUES (" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision & ")")
+                cnn.Execute("INSERT INTO FileVersionInfoTbl (Version_ID) VALUES ('" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision & "')")
             ' This step creates the version table and then upgrades BooksTbl, so it must run only
             ' once per file. A second run fails on CREATE TABLE or on an ADD COLUMN for a column
             ' that already exists.
@@ -70,7 +71,7 @@ Partial Module DorberexFunctions
                 'Build Categories for the first time.
                 CategoryBuilder()
         End Select
-
+        Finally
         If Not cnn Is Nothing Then
             If cnn.State And ADODB.ObjectStateEnum.adStateOpen Then
                 cnn.Close()
@@ -78,6 +79,7 @@ Partial Module DorberexFunctions
             cnn = Nothing
             System.GC.Collect()
         End If
+        End Try
 
         AddATable = True
     End Function
@@ -179,6 +181,10 @@ Partial Module DorberexFunctions
                     frmDorberexLibrary.lstbxCategories.Items.Add(New CategoriesListItem(ListRS.Fields("CategoryID").Value, ListRS.Fields("CategoryName").Value))
                     ListRS.MoveNext()
                 Next i
+                If ListRS.State And ADODB.ObjectStateEnum.adStateOpen Then
+                    ListRS.Close()
+                End If
+                ListRS = Nothing
             End If
         End If
         GoTo CategoryFinishedNow
