@@ -100,6 +100,7 @@ Public Class FontPicker
                     myfontfilenamearray.Add(reg.GetValue(values(i)).ToString.Trim)
                 End If
             Next
+            If reg IsNot Nothing Then reg.Close()
 
             ' The name and file lists are parallel; pairing them before the sort keeps each name
             ' aligned with its file.
