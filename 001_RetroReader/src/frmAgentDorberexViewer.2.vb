@@ -33,11 +33,10 @@ Partial Friend Class frmAgentDorberexViewer
 	
 	Public Sub GetScreenPositions()
 		Dim intScreenWidth, intScreenHeight As Integer
-		' "/" gives a Double that is rounded into an Integer, so this is the left offset that
-		' centres the form, not the screen width. For example, a 1920 screen and a 1000 form give
-		' 460, and the centre X is then 230 minus half the character's width.
-		intScreenWidth = (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2
-		intScreenHeight = (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2
+		' These are the full primary screen width and height. For example, a 1920 screen gives a
+		' centre X of 960 minus half the character's width.
+		intScreenWidth = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
+		intScreenHeight = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height
 		
 		AgentCharCenterX = (intScreenWidth \ 2) - (AgentChar.Width \ 2)
 		AgentCharRightX = (intScreenWidth) - (AgentChar.Width - 75)
@@ -103,7 +102,7 @@ Partial Friend Class frmAgentDorberexViewer
 		If IsNumeric(strPageNumber) Then
 			' Only pages more than six below the record count are accepted. An odd page n maps to
 			' n+3 and an even page to n+2, so 5 opens 8 and 4 opens 6.
-			If (rsDorberexBook.RecordCount - 6) > CShort(strPageNumber) Then
+			If Math.Abs(CDbl(strPageNumber)) < Short.MaxValue AndAlso (rsDorberexBook.RecordCount - 6) > CShort(strPageNumber) Then
 				If CShort(strPageNumber) Mod 2 <> 0 Then
 					x = PresentASpeakingPage(CShort(strPageNumber) + 3)
 				Else
