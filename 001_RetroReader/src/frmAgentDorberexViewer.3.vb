@@ -136,11 +136,11 @@ Partial Friend Class frmAgentDorberexViewer
         ' Error Resume Next.
         If input.Confidence <= - 40 Then Exit Sub
 		
-		' A command is dropped whenever it has a named alternative, unless that alternative's
-		' absolute confidence beats the top result's by at least 10. With Confidence 60, Alt1 75
+		' A command is dropped when it has a named alternative whose absolute confidence is
+		' within 10 of the top result's. With Confidence 60, Alt1 75 or 45
 		' gives 15 and the command is kept, while Alt1 65 gives 5 and it is dropped.
-		If (input.Alt1Name <> "") And (Math.Abs(input.Alt1Confidence) - Math.Abs(input.Confidence)) < 10 Then Exit Sub
-		If (input.Alt2Name <> "") And (Math.Abs(input.Alt2Confidence) - Math.Abs(input.Confidence)) < 10 Then Exit Sub
+		If (input.Alt1Name <> "") And Math.Abs(Math.Abs(input.Alt1Confidence) - Math.Abs(input.Confidence)) < 10 Then Exit Sub
+		If (input.Alt2Name <> "") And Math.Abs(Math.Abs(input.Alt2Confidence) - Math.Abs(input.Confidence)) < 10 Then Exit Sub
 		
 		' These IDs must match those registered in InitAgentCommands.
 		Select Case input.name
