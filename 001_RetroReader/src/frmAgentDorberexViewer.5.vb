@@ -335,7 +335,7 @@ Partial Friend Class frmAgentDorberexViewer
 		strSQL = "SELECT BookID, PageNumber,  PageContent FROM PagesTbl WHERE BookID=" & lngCurrentBookID & " AND PageNumber > 3 ORDER BY PageNumber ASC"
 		rsDorberex = GetRS(strSQL, "")
 		
-		rsDorberex.MoveFirst()
+		If Not rsDorberex.EOF Then rsDorberex.MoveFirst()
 		
 		For m = 0 To rsDorberex.RecordCount - 1
 			PageText = CStr(rsDorberex.Fields("PageContent").Value)
@@ -437,7 +437,7 @@ Partial Friend Class frmAgentDorberexViewer
 				If Not rsLocationOfText.EOF Then
 					
 					i = rsLocationOfText.Fields("PageNumber").Value
-					If Text1.SelectionStart > 0 And Text1.SelectionLength > 0 Then
+					If Text1.SelectionStart >= 0 And Text1.SelectionLength > 0 Then
 						' The next search starts inside the current hit. A hit at SelectionStart 4
 						' with length 3 resumes at position 7.
 						nStartAtThisPlace = Text1.SelectionStart + Len(strToSearchFor)
@@ -452,7 +452,7 @@ Partial Friend Class frmAgentDorberexViewer
 						End If
 					End If
 					
-					If Text2.SelectionStart > 0 And Text2.SelectionLength > 0 Then
+					If Text2.SelectionStart >= 0 And Text2.SelectionLength > 0 Then
 						nStartAtThisPlace = Text2.SelectionStart + Len(strToSearchFor)
 						Found = InStr(nStartAtThisPlace, Text2.Text, strToSearchFor)
 						
