@@ -216,7 +216,7 @@ funcexit:
 				nPageToRead = nPageToRead + 2
 				nCurrentPage = nPageToRead - 3
 			Case "cmdNav_RightHop"
-				nPageToRead = nPageToRead + 4 + (nSecondsDown * 4) - 1
+				nPageToRead = nPageToRead + 4 + (nSecondsDown * 4)
 				nCurrentPage = nPageToRead - 3
 			Case "cmdNav_RightWall"
 				nPageToRead = rsReaderDB.RecordCount - 1
@@ -276,13 +276,15 @@ funcexit:
 	End Sub
 	
 	Private Sub mnuFileMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileMenu.Click
-		' When no path is stored, the menu item keeps its current Enabled state.
+		' When no path is stored, the menu item is disabled.
 		If Len(rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value) > 0 Then
 			If File.Exists(CStr(rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value)) Then
 				mnuOriginalText.Enabled = True
 			Else
 				mnuOriginalText.Enabled = False
 			End If
+		Else
+			mnuOriginalText.Enabled = False
 		End If
 	End Sub
 	
