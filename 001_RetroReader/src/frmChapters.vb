@@ -255,9 +255,9 @@ Friend Class frmChapters
     End Function
     ''' <summary>
     ''' Returns the line after the first heading found in Text1, then in Text2, or "" when there is
-    ''' none. Lines are not trimmed, so the numeral or "CHAPTER" must be the second space-separated
-    ''' word, as in " 5" or "x Chapter 5". Any caller other than frmDorberexViewer reads the agent
-    ''' viewer's text.
+    ''' none. Lines are trimmed, so the numeral or "CHAPTER" must be the first space-separated
+    ''' word, as in "5" or "Chapter 5". The calling viewer's text is read when it is the plain or
+    ''' speech-API viewer; any other caller reads the agent viewer's text.
     ''' </summary>
     Public Function FindTheChapterBreak() As String
         FindTheChapterBreak = ""
@@ -269,17 +269,19 @@ Friend Class frmChapters
 
         If tmpCallingChapterForm = "frmDorberexViewer" Then
             strPageContent = frmDorberexViewer.Text1.Text
+        ElseIf tmpCallingChapterForm = "frmSapiDorberexViewer" Then
+            strPageContent = frmSapiDorberexViewer.Text1.Text
         Else
             strPageContent = frmAgentDorberexViewer.Text1.Text
         End If
         strWordsInPage = Split(strPageContent.Replace(vbCrLf, vbLf), vbLf, , CompareMethod.Text)
         Dim CVTR = UBound(strWordsInPage)
         For ii = 0 To CVTR
-            strWordsInStringArr = Split(strWordsInPage(ii), " ", , CompareMethod.Text)
+            strWordsInStringArr = Split(Trim(strWordsInPage(ii)), " ", , CompareMethod.Text)
 
-            If UBound(strWordsInStringArr) = 1 Or UBound(strWordsInStringArr) = 2 Then
-                If UBound(strWordsInStringArr) = 1 Then
-                    If IsNumeric(strWordsInStringArr(1)) Or IsRomanNumeral(strWordsInStringArr(1)) Then
+            If UBound(strWordsInStringArr) = 0 Or UBound(strWordsInStringArr) = 1 Then
+                If UBound(strWordsInStringArr) = 0 Then
+                    If IsNumeric(strWordsInStringArr(0)) Or IsRomanNumeral(strWordsInStringArr(0)) Then
                         Dim CVTR2 = UBound(strWordsInPage)
                         For iii = ii + 1 To CVTR2
                             If Trim(strWordsInPage(iii)) <> "" Then
@@ -289,8 +291,8 @@ Friend Class frmChapters
                         Next
                     End If
                 Else
-                    If UCase(strWordsInStringArr(1)) = "CHAPTER" Then
-                        If IsNumeric(strWordsInStringArr(2)) Or IsRomanNumeral(strWordsInStringArr(2)) Then
+                    If UCase(strWordsInStringArr(0)) = "CHAPTER" Then
+                        If IsNumeric(strWordsInStringArr(1)) Or IsRomanNumeral(strWordsInStringArr(1)) Then
                             Dim CVTR2 = UBound(strWordsInPage)
                             For iii = ii + 1 To CVTR2
                                 If Trim(strWordsInPage(iii)) <> "" Then
@@ -298,8 +300,8 @@ Friend Class frmChapters
                                     Exit Function
                                 End If
                             Next
-                        ElseIf strWordsInStringArr(2).Length > 1 Then
-                            If IsNumeric(strWordsInStringArr(2).Substring(0, strWordsInStringArr(2).Length - 1)) Then
+                        ElseIf strWordsInStringArr(1).Length > 1 Then
+                            If IsNumeric(strWordsInStringArr(1).Substring(0, strWordsInStringArr(1).Length - 1)) Then
                                 Dim CVTR2 = UBound(strWordsInPage)
                                 For iii = ii + 1 To CVTR2
                                     If Trim(strWordsInPage(iii)) <> "" Then
@@ -317,6 +319,8 @@ Friend Class frmChapters
 
         If tmpCallingChapterForm = "frmDorberexViewer" Then
             strPageContent = frmDorberexViewer.Text2.Text
+        ElseIf tmpCallingChapterForm = "frmSapiDorberexViewer" Then
+            strPageContent = frmSapiDorberexViewer.Text2.Text
         Else
             strPageContent = frmAgentDorberexViewer.Text2.Text
         End If
@@ -325,11 +329,11 @@ Friend Class frmChapters
         Dim CVTR3 = UBound(strWordsInPage)
         For ii = 0 To CVTR3
 
-            strWordsInStringArr = Split(strWordsInPage(ii), " ", , CompareMethod.Text)
+            strWordsInStringArr = Split(Trim(strWordsInPage(ii)), " ", , CompareMethod.Text)
 
-            If UBound(strWordsInStringArr) = 1 Or UBound(strWordsInStringArr) = 2 Then
-                If UBound(strWordsInStringArr) = 1 Then
-                    If IsNumeric(strWordsInStringArr(1)) Or IsRomanNumeral(strWordsInStringArr(1)) Then
+            If UBound(strWordsInStringArr) = 0 Or UBound(strWordsInStringArr) = 1 Then
+                If UBound(strWordsInStringArr) = 0 Then
+                    If IsNumeric(strWordsInStringArr(0)) Or IsRomanNumeral(strWordsInStringArr(0)) Then
 
                         Dim CVTR2 = UBound(strWordsInPage)
 
@@ -342,8 +346,8 @@ Friend Class frmChapters
                     End If
 
                 Else
-                    If UCase(strWordsInStringArr(1)) = "CHAPTER" Then
-                        If IsNumeric(strWordsInStringArr(2)) Or IsRomanNumeral(strWordsInStringArr(2)) Then
+                    If UCase(strWordsInStringArr(0)) = "CHAPTER" Then
+                        If IsNumeric(strWordsInStringArr(1)) Or IsRomanNumeral(strWordsInStringArr(1)) Then
 
                             Dim CVTR2 = UBound(strWordsInPage)
 
