@@ -294,13 +294,13 @@ ERROR_CONVERTIN:
         If System.IO.Directory.Exists(sUserDocPath & "\My eBooks\Audio") Then
             ComDlgSave.InitialDirectory = sUserDocPath & "\My eBooks\Audio\"
         Else
-            ComDlgSave.InitialDirectory = sUserDocPath
+            ComDlgSave.InitialDirectory = sUserDocPath & "\"
         End If
         ComDlgSave.FileName = ComDlgSave.InitialDirectory & CAAY_Ndx & ".wav"
         ComDlgSave.Title = "Save to a set of Audio files"
         ComDlgSave.Filter = "Wave Files (*.wav)|*.wav"
         ComDlgSave.FilterIndex = 1
-        ComDlgSave.ShowDialog()
+        If ComDlgSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         ' Only the first character of the path is kept and compared with HD_M_DriveLetter in
         ' TestForAudioBook. A path not starting with a drive letter finds no match there.
         strDriveToSaveAudioTo = Mid$(ComDlgSave.FileName, 1, 1)
@@ -314,6 +314,7 @@ ERROR_CONVERTIN:
         System.Windows.Forms.Application.DoEvents()
         ' When TestForAudioBook returns False, no folder or file is created.
         If bIsAok = False Then
+            Me.cmdFileSaveToWave.Enabled = True
             Exit Sub
         End If
 
@@ -418,11 +419,13 @@ ERROR_CONVERTIN:
         Me.Close()
         Exit Sub
 
-' Any error while writing closes the form without a message. Files written before the error stay
+' Any error while writing shows a message and closes the form. Files written before the error stay
 ' on disk.
 ERROR_WAVING:
 
+        MsgBox("Error while creating the audio files: " & System.Environment.NewLine & Err.Description)
         If objFileStream Is Nothing = False Then
+            CloseWaveStream(objFileStream)
             objFileStream = Nothing
             System.GC.Collect()
         End If
@@ -432,9 +435,15 @@ ERROR_WAVING:
         Me.Close()
 
     End Sub
+    Private Sub CloseWaveStream(ByVal fs As SpeechLib.SpFileStream)
+        Try
+            fs.Close()
+        Catch
+        End Try
+    End Sub
     ''' <summary>
     ''' Checks free space, writes the book to TempBook.gti, and fills THECDCHUNKSTBL and
-    ''' THETRACKSTBL in Audio.rrs. Returns False only when the space check fails.
+    ''' THETRACKSTBL in Audio.rrs. Returns False when the space check fails or an error occurs.
     ''' </summary>
     Private Function TestForAudioBook() As Boolean
         Dim iSecBy13Chars As Double
@@ -495,10 +504,10 @@ ERROR_WAVING:
 
         ' Number of CDs and Tracks for the book
         If iBookLen > 65000.0 Then
-            ' CShort rounds to the nearest whole number before the +1. 100000 characters gives
-            ' 1.54 -> 2 + 1 = 3, and 140000 gives 2.15 -> 2 + 1 = 3. The chunk loop below runs to
+            ' Math.Ceiling rounds up to a whole number before the +1. 100000 characters gives
+            ' 1.54 -> 2 + 1 = 3, and 140000 gives 2.15 -> 3 + 1 = 4. The chunk loop below runs to
             ' nCDCount - 1.
-            nCDCount = CShort(iBookLen / 65000.0#) + 1S
+            nCDCount = CShort(Math.Ceiling(iBookLen / 65000.0#)) + 1S
         Else
             nCDCount = CShort(1)
         End If
@@ -647,8 +656,8 @@ ERROR_WAVING:
                 End If
             End If
             ' When no break is found at or after the current start, the rest of the text becomes
-            ' this chunk.
-            If iCutPos < iCuttingLen Then
+            ' this chunk, and the last chunk takes the rest, so no text is left after it.
+            If iCutPos < iCuttingLen Or iChunkOrdinal = nCDCount - 1 Then
                 sCuttingPiece = Mid$(sTmp, iCuttingLen, Len(sTmp))
             Else
                 sCuttingPiece = Mid$(sTmp, CInt(iCuttingLen), CInt(iCutPos - iCuttingLen))
@@ -755,8 +764,8 @@ ERROR_WAVING:
 
 ERROR_TESTING:
 
-        ' TestForAudioBook was set to True at the start, so an error anywhere after that returns
-        ' True.
+        ' An error anywhere returns False.
+        TestForAudioBook = False
         Exit Function
 
     End Function
@@ -875,9 +884,14 @@ ERROR_TESTING:
 
     Private Sub VoiceCB_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles VoiceCB.SelectedIndexChanged
 
-        ' The combo index is used directly as an index into GetVoices, so the items in VoiceCB
-        ' must stay in the same order as the voice tokens.
-        objVoice.Voice = objVoice.GetVoices("", "").Item(Me.VoiceCB.SelectedIndex)
+        ' The voice token is found by its description, so VoiceCB may leave out some voices.
+        Dim i As Integer
+        For i = 0 To objVoice.GetVoices("", "").Count - 1
+            If objVoice.GetVoices("", "").Item(i).GetDescription(0) = CStr(Me.VoiceCB.SelectedItem) Then
+                objVoice.Voice = objVoice.GetVoices("", "").Item(i)
+                Exit For
+            End If
+        Next i
 
     End Sub
 
