@@ -11,7 +11,7 @@ Partial Friend Class frmDorberexLibrary
     ''' </summary>
     Sub mnuExportImagesForDevice_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExportImagesForDevice.Click
         'THIS EXPORTS IMAGES
-        On Error Resume Next
+        On Error GoTo ExportFailed
         If lstbxBooks.Items.Count = 0 Then Exit Sub
         ' flMinimizeReason is set back to 0 and the tray menu is restored only after the export
         ' call, so both stay changed for the whole export.
@@ -87,10 +87,18 @@ Partial Friend Class frmDorberexLibrary
         ' The temporary text file is deleted only after createGraphicBook returns. If no pages
         ' were read, strSourceFile is "" and the error from Kill is ignored under On Error Resume
         ' Next.
+        On Error Resume Next
         Kill(strSourceFile)
+        Exit Sub
+ExportFailed:
+        flMinimizeReason = 0
+        NotifyIcon1.ContextMenu = ContextMenu1
+        NotifyIcon1.Visible = False
+        Me.Visible = True
+        MsgBox("The export could not be completed." & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "Export")
     End Sub
     Sub mnuExportPDFForDevice_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExportPDFForDevice.Click
-        On Error Resume Next
+        On Error GoTo ExportFailed
         'THIS EXPORTS PDFS
         If lstbxBooks.Items.Count = 0 Then Exit Sub
         flMinimizeReason = 1
@@ -159,7 +167,15 @@ Partial Friend Class frmDorberexLibrary
         NotifyIcon1.Visible = False
         Me.Visible = True
         ' The temporary file is removed only after actuallyCreatePDFFile returns.
+        On Error Resume Next
         Kill(strSourceFile)
+        Exit Sub
+ExportFailed:
+        flMinimizeReason = 0
+        NotifyIcon1.ContextMenu = ContextMenu1
+        NotifyIcon1.Visible = False
+        Me.Visible = True
+        MsgBox("The export could not be completed." & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "Export")
     End Sub
     Private Sub cmdCatAutToggle_Click(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) _
