@@ -11,10 +11,9 @@ Partial Friend Class frmDorberexLibrary
 
     Private Sub actuallyExportABook()
 
-        ' With Resume Next, a failing step is skipped and the next one still runs. The success
-        ' message at 212 therefore shows whenever the book row and at least one page were found,
-        ' even if a copy step failed.
-        On Error Resume Next
+        ' A failing step jumps to the cleanup at ExportErr, which discards the partial export and
+        ' reports the failure instead of the success message.
+        On Error GoTo ExportErr
 
         If Me.lstbxBooks.Items.Count < 1 Then Exit Sub
         If Me.lstbxBooks.SelectedIndex < 0 Then Exit Sub
@@ -34,7 +33,7 @@ Partial Friend Class frmDorberexLibrary
         If Directory.Exists(sUserDocPath & "\My eBooks\Exports\") Then
             sExportDir = sUserDocPath & "\My eBooks\Exports\"
         Else
-            sExportDir = sUserDocPath
+            sExportDir = sUserDocPath & "\"
         End If
 
         ' Apostrophes and the characters in genreplaceChars are removed from the list item's text
@@ -129,6 +128,7 @@ Partial Friend Class frmDorberexLibrary
                 Application.DoEvents()
 
                 'transfer chapters
+                rsSource.Close()
                 rsSource = DorberexFunctions.GetRS("SELECT * FROM ChapsTbl WHERE BookID=" & CStr(lngBookID), "")
                 If Not rsSource Is Nothing Then
                     If rsSource.RecordCount > 0 Then
@@ -155,6 +155,7 @@ Partial Friend Class frmDorberexLibrary
                 End If
 
                 'transfer categories
+                If Not rsSource Is Nothing AndAlso CBool(rsSource.State And ADODB.ObjectStateEnum.adStateOpen) Then rsSource.Close()
                 rsSource = DorberexFunctions.GetRS("SELECT * FROM CategoriesTbl", "")
                 If Not rsSource Is Nothing Then
                     If rsSource.RecordCount > 0 Then
@@ -179,6 +180,7 @@ Partial Friend Class frmDorberexLibrary
                 End If
 
                 'transfer categories info
+                If Not rsSource Is Nothing AndAlso CBool(rsSource.State And ADODB.ObjectStateEnum.adStateOpen) Then rsSource.Close()
                 rsSource = DorberexFunctions.GetRS("SELECT * FROM BooksCategoriesTbl WHERE BookID=" & CStr(lngBookID), "")
                 If Not rsSource Is Nothing Then
                     If rsSource.RecordCount > 0 Then
@@ -234,8 +236,11 @@ Partial Friend Class frmDorberexLibrary
             End If
         End If
 
-        ' Reached only when the book is not found exactly once, or when it has no pages. In both
-        ' cases the partial export is discarded.
+        ' Reached when the book is not found exactly once, when it has no pages, or when a step
+        ' fails. In each case the partial export is discarded.
+ExportErr:
+        On Error GoTo -1
+        On Error Resume Next
         Err.Clear()
 
         If Not rsSource Is Nothing Then
@@ -290,8 +295,7 @@ Partial Friend Class frmDorberexLibrary
             comdiagImporttBookOpen.InitialDirectory = sUserDocPath
         End If
         comdiagImporttBookOpen.Filter = "Retro Reader Export files| *.rre"
-        comdiagImporttBookOpen.ShowDialog()
-        If Not comdiagImporttBookOpen.FileName = "" Then
+        If comdiagImporttBookOpen.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso Not comdiagImporttBookOpen.FileName = "" Then
             GetFileToImport = comdiagImporttBookOpen.FileName
         Else
             GetFileToImport = ""
