@@ -5,7 +5,7 @@ Partial Friend Class frmDorberexLibrary
 	Private Const m_CryptoKey As String = "2wAtadOusIhTaeyr"
 	
     Private Sub ImportABook(ByVal strTempFileName As String)
-        On Error Resume Next
+        On Error GoTo CorruptError
         Dim blnContinue As Boolean
         Dim cnnNewImportedBook As Connection
         Dim dblFriendCount As Double
@@ -112,7 +112,7 @@ Partial Friend Class frmDorberexLibrary
             Next dblFriendCount
         End If
         System.Windows.Forms.Application.DoEvents()
-        rstNewImportedBook.Close()
+        If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
 
         If Not connBooksTbl Is Nothing Then connBooksTbl.Close()
 
@@ -167,13 +167,11 @@ Partial Friend Class frmDorberexLibrary
                 connCategoriesTbl = Nothing
             End If
             If Not connCategoriesTbl Is Nothing Then
-                connCategoriesTbl.MoveFirst()
+                If connCategoriesTbl.RecordCount > 0 Then connCategoriesTbl.MoveFirst()
 
                 strNewPageNumber = "SELECT * FROM CategoriesTbl"
                 rstNewImportedBook.Open(strNewPageNumber, cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
                 rstNewImportedBook.MarshalOptions = MarshalOptionsEnum.adMarshalModifiedOnly
-
-                If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
 
                 For intnumOfBooksInLib = 0 To connCategoriesTbl.RecordCount - 1
                     ' Single quotes are doubled because the filter value sits inside single
@@ -182,9 +180,7 @@ Partial Friend Class frmDorberexLibrary
                     If rstNewImportedBook.RecordCount < 1 Then
                         ' Double quotes are doubled because the name sits inside a double-quoted
                         ' literal in the INSERT.
-                        rstNewImportedBook.Open("INSERT INTO CategoriesTbl (CategoryID, CategoryName) VALUES (" & CStr(intCategoryID) & ", """ & Replace(connCategoriesTbl.Fields("CategoryName").Value & "", """", """""") & """)", cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
-
-                        If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
+                        cnnNewImportedBook.Execute("INSERT INTO CategoriesTbl (CategoryID, CategoryName) VALUES (" & CStr(intCategoryID) & ", """ & Replace(connCategoriesTbl.Fields("CategoryName").Value & "", """", """""") & """)")
 
                         ' Each name inserted takes the next free ID.
                         strNewBookID = CStr(intCategoryID) & "." & strNewBookID
@@ -198,16 +194,24 @@ Partial Friend Class frmDorberexLibrary
 
                 ' This second pass looks up each export category's library ID by name. A name with
                 ' no match keeps its export ID in the list.
-                connCategoriesTbl.MoveFirst()
+                If connCategoriesTbl.RecordCount > 0 Then connCategoriesTbl.MoveFirst()
+                If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
                 rstNewImportedBook.Open(strNewPageNumber, cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
+                Dim strMappedCategoryIDs() As String = CType(strLibeanAuthorizationETS.Clone(), String())
+                Dim intListIndex As Integer
                 For intnumOfBooksInLib = 0 To connCategoriesTbl.RecordCount - 1
                     rstNewImportedBook.Filter = "CategoryName = '" & Replace(connCategoriesTbl.Fields("CategoryName").Value & "", "'", "''") & "'"
                     If rstNewImportedBook.RecordCount > 0 Then
                         rstNewImportedBook.MoveFirst()
-                        strLibeanAuthorizationETS(intnumOfBooksInLib) = rstNewImportedBook.Fields("CategoryID").Value
+                        For intListIndex = 0 To UBound(strLibeanAuthorizationETS)
+                            If strLibeanAuthorizationETS(intListIndex) = CStr(connCategoriesTbl.Fields("CategoryID").Value) Then
+                                strMappedCategoryIDs(intListIndex) = rstNewImportedBook.Fields("CategoryID").Value
+                            End If
+                        Next intListIndex
                     End If
                     connCategoriesTbl.MoveNext()
                 Next intnumOfBooksInLib
+                strLibeanAuthorizationETS = strMappedCategoryIDs
                 System.Windows.Forms.Application.DoEvents()
                 strNewBookID = Join(strLibeanAuthorizationETS, ".")
 
@@ -221,14 +225,21 @@ Partial Friend Class frmDorberexLibrary
                 rstNewImportedBook.Open(strNewPageNumber, cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
                 rstNewImportedBook.MarshalOptions = MarshalOptionsEnum.adMarshalModifiedOnly
                 If rstNewImportedBook.RecordCount > 0 Then rstNewImportedBook.MoveFirst()
-                ' One link row is added per category ID, all pointing at the new BookID.
+                If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
+                ' One link row is added per category ID, all pointing at the new BookID; an ID
+                ' listed twice gets one.
                 For intnumOfBooksInLib = 0 To UBound(strLibeanAuthorizationETS)
-                    rstNewImportedBook.Open("INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (" & CStr(lngMaxBookID) & ", " & strLibeanAuthorizationETS(intnumOfBooksInLib) & ")", cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
+                    If Array.IndexOf(strLibeanAuthorizationETS, strLibeanAuthorizationETS(intnumOfBooksInLib)) = intnumOfBooksInLib Then rstNewImportedBook.Open("INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (" & CStr(lngMaxBookID) & ", " & strLibeanAuthorizationETS(intnumOfBooksInLib) & ")", cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
                     If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
                 Next intnumOfBooksInLib
             End If
         End If
 
+
+        If Not (connCategoriesTbl Is Nothing) Then
+            If (connCategoriesTbl.State And ADODB.ObjectStateEnum.adStateOpen) Then connCategoriesTbl.Close()
+            connCategoriesTbl = Nothing
+        End If
 
         ' Everything opened on the library is closed before OpenDorberexLibrary reopens the same
         ' file.
@@ -288,6 +299,11 @@ Partial Friend Class frmDorberexLibrary
 ' application, so no caller resumes.
 CorruptError:
         Err.Clear()
+
+        If Not (connCategoriesTbl Is Nothing) Then
+            If (connCategoriesTbl.State And ADODB.ObjectStateEnum.adStateOpen) Then connCategoriesTbl.Close()
+            connCategoriesTbl = Nothing
+        End If
 
         If Not (connBooksTbl Is Nothing) Then
             If (connBooksTbl.State And ADODB.ObjectStateEnum.adStateOpen) Then connBooksTbl.Close()
@@ -466,7 +482,10 @@ ErrronosOnusCorrusicus:
 		comdiagLibrariesOpen.Filter = "Retro Reader Library files| *.rrl"
 		comdiagLibrariesSave.Filter = "Retro Reader Library files| *.rrl"
 		
-		comdiagLibrariesOpen.ShowDialog()
+		If comdiagLibrariesOpen.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+			GetLibraryToOpen = ""
+			Exit Function
+		End If
 		comdiagLibrariesSave.FileName = comdiagLibrariesOpen.FileName
         If Not (comdiagLibrariesOpen.FileName = "") Then
             ' get fill path
@@ -536,9 +555,9 @@ openErr:
 
         Call DorberexFunctions.FlushTwice()
 
-        ' File.Copy is not asked to overwrite, so an existing target file raises an error. After
+        ' File.Copy overwrites an existing target file, which the save dialog has confirmed. After
         ' the copy, work continues on the new file.
-        File.Copy(DorberexGlobals.strLibraryPath, DorberexGlobals.strProposedLibraryPath)
+        File.Copy(DorberexGlobals.strLibraryPath, DorberexGlobals.strProposedLibraryPath, True)
 		DorberexGlobals.strLibraryPath = DorberexGlobals.strProposedLibraryPath
 		'This connects, and if associated files are missing, alerts the user, and DIMs
 		DorberexGlobals.blnContinue = DorberexFunctions.OpenDorberexLibrary(True, False, False)
@@ -577,7 +596,10 @@ openErr:
         comdiagLibrariesOpen.Filter = "Retro Reader Library files| *.rrl"
         comdiagLibrariesSave.Filter = "Retro Reader Library files| *.rrl"
 
-        comdiagLibrariesSave.ShowDialog()
+        If comdiagLibrariesSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            GetNameForLibrary = ""
+            Exit Function
+        End If
 
 		comdiagLibrariesOpen.FileName = comdiagLibrariesSave.FileName
         If Not (comdiagLibrariesOpen.FileName = "") Then
