@@ -18,7 +18,7 @@ Partial Friend Class frmDorberexLibrary
             If pulledLastTextExportLocation = "" Then
                 comdiagTextExportsSave.InitialDirectory = sUserDocPath & "\My eBooks\Texts\"
             Else
-                If System.IO.File.Exists(pulledLastTextExportLocation) Then
+                If System.IO.Directory.Exists(pulledLastTextExportLocation) Then
                     comdiagTextExportsSave.InitialDirectory = pulledLastTextExportLocation
 
                 Else
@@ -326,7 +326,7 @@ L0:
 
 
         If rsDorberexLibrary.RecordCount > 0 Then
-            If tbEditComment.Text <> rsDorberexLibrary.Fields("BookComment").Value Then
+            If tbEditComment.Text <> rsDorberexLibrary.Fields("BookComment").Value & "" Then
                 _cmdEditDetails_0.Enabled = True
                 _cmdEditDetails_1.Enabled = True
             End If
