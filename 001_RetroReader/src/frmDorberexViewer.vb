@@ -266,7 +266,7 @@ Friend Class frmDorberexViewer
         strSQL = "SELECT BookID, PageNumber,  PageContent FROM PagesTbl WHERE " & "BookID=" & lngCurrentBookID & " AND " & "PageNumber > 3 ORDER BY PageNumber ASC"
         Dim rsBookLoc As ADODB.Recordset
         rsBookLoc = GetRS(strSQL, "")
-        rsBookLoc.MoveFirst()
+        If Not rsBookLoc.EOF Then rsBookLoc.MoveFirst()
         For anotherint = 0 To rsBookLoc.RecordCount - 1
             strPageContent = rsBookLoc.Fields("PageContent").Value
             'this will need to be case sensitive reader.
@@ -435,7 +435,7 @@ Friend Class frmDorberexViewer
             lngReplacement = rsLocationOfText.Fields("PageNumber").Value
         End If
 
-        If Text1.SelectionStart > 0 And Text1.SelectionLength > 0 Then
+        If Text1.SelectionStart >= 0 And Text1.SelectionLength > 0 Then
             'selected text is displayed and presumably within our current strsearchfor result
             nSelStart = Text1.SelectionStart + Len(strToSearchFor)
             lngAt = InStr(nSelStart, Text1.Text, strToSearchFor)
@@ -450,7 +450,7 @@ Friend Class frmDorberexViewer
             End If
         End If
 
-        If Text2.SelectionStart > 0 And Text2.SelectionLength > 0 Then
+        If Text2.SelectionStart >= 0 And Text2.SelectionLength > 0 Then
             'selected text must be displayed in the other box within the current search range
             nSelStart = Text2.SelectionStart + Len(strToSearchFor)
             lngAt = InStr(nSelStart, Text2.Text, strToSearchFor)
@@ -508,7 +508,7 @@ MightHaveFound:
     Public Sub mnuGoToPage_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGoToPage.Click
         Dim strPageToGo As String
         strPageToGo = InputBox("Page Number?")
-        If IsNumeric(strPageToGo) Then
+        If IsNumeric(strPageToGo) AndAlso Math.Abs(CDbl(strPageToGo)) < Short.MaxValue - 3 Then
             ' Both numbers of a user page pair land on the same even stored page. User page 1 or 2
             ' opens 4, the page that |< also opens, and 7 or 8 opens 10.
             If CShort(strPageToGo) Mod 2 = 0 Then
@@ -636,11 +636,13 @@ exiting:
         Exit Sub
 
 hell:
-        ' On any other error the viewer stays hidden and the error is cleared.
+        ' On any other error this viewer is shown again, the error is reported and then cleared.
         If Err.Number = 364 Then
             ' User has canceled out of the voice load, just close the whole program
             End
         End If
+        Me.Show()
+        MsgBox(Err.Description)
         Err.Clear()
     End Sub
 
@@ -696,12 +698,14 @@ hell:
 
     Private Sub mnuFileMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileMenu.Click
         ' The menu item is enabled only when the stored source path exists on disk. An empty path
-        ' leaves its state unchanged.
+        ' disables it.
         If Len(rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value) > 0 Then
             If System.IO.File.Exists(rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value) = True Then
                 mnuOriginalText.Enabled = True
             Else : mnuOriginalText.Enabled = False
             End If
+        Else
+            mnuOriginalText.Enabled = False
         End If
     End Sub
     Private Sub mnuOriginalText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOriginalText.Click
