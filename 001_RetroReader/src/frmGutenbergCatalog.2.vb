@@ -31,7 +31,7 @@ Partial Friend Class frmGutenbergCatalog
                     "(SELECT PG_eTextID FROM CrossCreatorTBL WHERE PG_CreatorID = " & _
                     CType(lstbxFoundCriteria.Items(lstbxFoundCriteria.SelectedIndex), ListItemCreator).CreatorID & ")"
                     rs = GetRS(sql, cnstring)
-                    rs.MoveFirst()
+                    If Not rs.EOF Then rs.MoveFirst()
                     'If we got a single title id returned, then we need to automatically load it - otherwise display the list
                     If rs.RecordCount = 1 Then
                         lstvwBookListResults.Visible = False
@@ -56,7 +56,7 @@ Partial Friend Class frmGutenbergCatalog
                    "(SELECT PG_eTextID FROM CrossContributorTBL WHERE PG_ContributorID = " & _
                    CType(lstbxFoundCriteria.Items(lstbxFoundCriteria.SelectedIndex), ListItemContributor).ContributorID & ")"
                     rs = GetRS(sql, cnstring)
-                    rs.MoveFirst()
+                    If Not rs.EOF Then rs.MoveFirst()
                     'If we got a single title id returned, then we need to automatically load it - otherwise display the list
                     If rs.RecordCount = 1 Then
                         lstvwBookListResults.Visible = False
@@ -78,7 +78,7 @@ Partial Friend Class frmGutenbergCatalog
                    "(SELECT PG_eTextID FROM CrossSubjectTBL WHERE PG_SubjectID = " & _
                    CType(lstbxFoundCriteria.Items(lstbxFoundCriteria.SelectedIndex), ListItemSubject).SubjectID & ")"
                     rs = GetRS(sql, cnstring)
-                    rs.MoveFirst()
+                    If Not rs.EOF Then rs.MoveFirst()
                     'If we got a single title id returned, then we need to automatically load it - otherwise display the list
                     If rs.RecordCount = 1 Then
                         lstvwBookListResults.Visible = False
@@ -95,6 +95,7 @@ Partial Friend Class frmGutenbergCatalog
 
                 End If
         End Select
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
 
         'If we are showing something in the creator/contributor/subject panels then we need to populate the information on that panel too
         'Creator panel
@@ -261,9 +262,9 @@ Partial Friend Class frmGutenbergCatalog
         Dim size As Short
         Dim counter As Integer
         Try
+            lstbx.BeginUpdate()
             rsGather = GetRS(sqlstr, cnstring)
 
-            lstbx.BeginUpdate()
             lstbx.Items.Clear()
             ' Integer division gives the chunk size for the progress bar. Example: 10,000 titles
             ' gives 200, so the bar moves one step every 200 records. Below 50 records it is 0 and
@@ -272,8 +273,8 @@ Partial Friend Class frmGutenbergCatalog
             For counter = 0 To rsGather.RecordCount - 1
                 Select Case lstbx.Name
                     Case "lstbxSubject"
-                        ' Text is stored with doubled apostrophes and shown with single ones, so
-                        ' O''Brien is displayed as O'Brien.
+                        ' Catalogs built by older versions store doubled apostrophes; they are
+                        ' shown single, so O''Brien is displayed as O'Brien.
                         lstbx.Items.Add(New ListItemSubject(rsGather.Fields("PG_SubjectID").Value, rsGather.Fields("PG_Subject").Value.replace("''", "'")))
                     Case "lstbxCreator"
                         lstbx.Items.Add(New ListItemCreator( _
@@ -305,6 +306,8 @@ Partial Friend Class frmGutenbergCatalog
             Next
             lstbx.EndUpdate()
         Catch ex As Exception
+            lstbx.EndUpdate()
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -328,6 +331,7 @@ Partial Friend Class frmGutenbergCatalog
             lblLoading.Text = lblLoading.Text & "."
             LoadDataRepeater("YOUR_PASSWORD")
         Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             ' Finally runs whether or not loading succeeded. The loading panel is always hidden
             ' and the form is always enabled, even if some lists failed to fill.
