@@ -267,7 +267,7 @@ Partial Friend Class frmGutenbergCatalog
                                             Process.Start(DorberexGlobals.sUserDocPath & "\My eBooks\Gutenberg\" & shortFN.Substring(0, InStrRev(shortFN, "\")))
                                         End Try
                                     Case "video/mpeg"
-                                        Process.Start(DorberexGlobals.sUserDocPath & "\My eBooks\Gutenberg\" & shortFN.Substring(0, shortFN.Length - 3))
+                                        Process.Start(DorberexGlobals.sUserDocPath & "\My eBooks\Gutenberg\" & shortFN.Substring(0, shortFN.Length - 3) & "mpg")
                                         Me.Show()
                                     ' No mime given: the unpacked folder is shown.
                                     Case ""
@@ -301,6 +301,8 @@ Partial Friend Class frmGutenbergCatalog
 
         Catch ex As Exception
             Me.Show()
+            CType(sender, Button).Enabled = True
+            MessageBox.Show(ex.Message, "Unable to open file", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
