@@ -86,7 +86,7 @@ Partial Friend Class frmGutenbergCatalog
         Dim DRV As DataRowView = Me.bs.Item(e.DataRepeaterItem.ItemIndex)
         CType(e.DataRepeaterItem.Controls("tbDRFileName"), TextBox).Text = "..." & Mid(DRV("PG_Link").ToString(), 30, 50)
         ToolTip1.SetToolTip(CType(e.DataRepeaterItem.Controls("tbDRFileName"), TextBox), DRV("PG_Link").ToString())
-        If (DRV("PG_FileSize") \ 1024) > 1000 Then
+        If (DRV("PG_FileSize") \ 1024) >= 1024 Then
             CType(e.DataRepeaterItem.Controls("lblDRSize"), Label).Text = (DRV("PG_FileSize") \ 1024 \ 1024).ToString() & " Mb"
         Else
             CType(e.DataRepeaterItem.Controls("lblDRSize"), Label).Text = (DRV("PG_FileSize") \ 1024).ToString() & " Kb"
@@ -123,6 +123,8 @@ Partial Friend Class frmGutenbergCatalog
             If DRV("PG_Extension") = "txt" Then
                 CType(e.DataRepeaterItem.Controls("cmdEditFile"), Button).Visible = True
                 CType(e.DataRepeaterItem.Controls("cmdEditFile"), Button).Tag = sUserDocPath & "\My eBooks\Gutenberg\" & locSaved
+            Else
+                CType(e.DataRepeaterItem.Controls("cmdEditFile"), Button).Visible = False
             End If
         Else
             CType(e.DataRepeaterItem.Controls("lblDRAvailableLocally"), Label).Text = ""
@@ -196,8 +198,8 @@ Partial Friend Class frmGutenbergCatalog
         lstvwBookListResults.Columns.Add(TitleColumn)
         TitleColumn = Nothing
         GC.Collect()
-        rsResults.MoveFirst()
-        For i As Short = 0 To (rsResults.RecordCount - 1)
+        If rsResults.RecordCount > 0 Then rsResults.MoveFirst()
+        For i As Integer = 0 To (rsResults.RecordCount - 1)
 
             ' loop through each recordset
             TempList = New ListViewItem
@@ -295,8 +297,8 @@ Partial Friend Class frmGutenbergCatalog
                                     Else
                                         System.Diagnostics.Process.Start(savedlocation.Substring(0, InStrRev(savedlocation, "\")))
                                     End If
-                                Case "video/mpeg" 'strips off the "zip" extension from the file name to open the video file.
-                                    System.Diagnostics.Process.Start(savedlocation.Substring(0, savedlocation.Length - 3))
+                                Case "video/mpeg" 'swaps the "zip" extension of the file name for "mpg" to open the video file.
+                                    System.Diagnostics.Process.Start(savedlocation.Substring(0, savedlocation.Length - 3) & "mpg")
                                     If Not Progress Is Nothing Then Progress.IsFinished = True
                                     Me.Visible = True
                                 Case ""
@@ -351,6 +353,7 @@ Partial Friend Class frmGutenbergCatalog
         Dim fsStream As New IO.FileStream(whereToSave, IO.FileMode.Create)
         Dim bytesread As Integer
         Dim position As Integer
+        Try
         Do
             If Me.BackgroundWorker1.CancellationPending Then
                 Exit Do
@@ -359,7 +362,7 @@ Partial Friend Class frmGutenbergCatalog
             Dim buff(4095) As Byte
             bytesread = res.GetResponseStream.Read(buff, 0, 4096)
             position += bytesread
-            Dim perc As Short = (position / total) * 100
+            Dim perc As Short = If(total > 0, (position / total) * 100, 0)
 
             Me.Invoke(NewMethod, total, position, perc)
 
@@ -367,8 +370,10 @@ Partial Friend Class frmGutenbergCatalog
             fsStream.Write(buff, 0, bytesread)
 
         Loop
-        res.GetResponseStream.Close()
-        fsStream.Close()
+        Finally
+            res.GetResponseStream.Close()
+            fsStream.Close()
+        End Try
 
 
         If Me.BackgroundWorker1.CancellationPending Then
