@@ -36,10 +36,6 @@ Partial Friend Class frmGutenbergCatalog
         Dim strSQL As String
 
         Try
-            strSQL = "Select * from PGDescriptionTBL"
-            rsGather = GetRS(strSQL, cnstring)
-            ' Only the first row of PGDescriptionTBL supplies the last-updated date.
-            Me.Text = Me.Text & " - Last update on : " & Format(rsGather.Fields("PGLastUpdated").Value, "MM/dd/yyyy")
 
             ' All four panels sit at the same spot. CriteriaRadioButtons_CheckedChanged picks the
             ' visible one.
@@ -59,6 +55,11 @@ Partial Friend Class frmGutenbergCatalog
                     ctlX.Enabled = False
                 End If
             Next ctlX
+
+            strSQL = "Select * from PGDescriptionTBL"
+            rsGather = GetRS(strSQL, cnstring)
+            ' Only the first row of PGDescriptionTBL supplies the last-updated date.
+            Me.Text = Me.Text & " - Last update on : " & Format(rsGather.Fields("PGLastUpdated").Value, "MM/dd/yyyy")
 
         Catch ert
 
@@ -380,7 +381,7 @@ Partial Friend Class frmGutenbergCatalog
         If SubjectIds.Length > 0 Then
             tmpSql = "Select * from SubjectTBL where PG_SubjectID IN (" & SubjectIds & ") "
             datarowbook = GetRS(tmpSql, cnstring)
-            datarowbook.MoveNext()
+            If Not datarowbook.EOF Then datarowbook.MoveNext()
         Else
             ' Setting Nothing here keeps the contributor recordset from being filled into the
             ' subject list.
