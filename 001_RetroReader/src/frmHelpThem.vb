@@ -10,13 +10,15 @@ Friend Class frmHelpThem
         Dim Index As Short = CShort(CType(eventSender, System.Windows.Forms.Control).Name.Chars(9).ToString())
 
         ' Every page panel and the browser share one spot and overlap, so all are hidden first and
-        ' exactly one is shown below.
-        _fraHelp_0.Visible = False
-        _fraHelp_1.Visible = False
-        _fraHelp_2.Visible = False
-        _fraHelp_3.Visible = False
-        _fraHelp_4.Visible = False
-        WebBrowser1.Visible = False
+        ' exactly one is shown below; the update button leaves the current page showing.
+        If Index <> 6 Then
+            _fraHelp_0.Visible = False
+            _fraHelp_1.Visible = False
+            _fraHelp_2.Visible = False
+            _fraHelp_3.Visible = False
+            _fraHelp_4.Visible = False
+            WebBrowser1.Visible = False
+        End If
 
         Select Case Index
             Case 0
