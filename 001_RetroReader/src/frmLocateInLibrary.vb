@@ -411,6 +411,17 @@ Friend Class frmLocateInLibrary
             End If
         End If
 
+        If Not rsOne Is Nothing Then
+            If rsOne.State And ADODB.ObjectStateEnum.adStateOpen Then
+                rsOne.Close()
+            End If
+        End If
+        If Not rsTwo Is Nothing Then
+            If rsTwo.State And ADODB.ObjectStateEnum.adStateOpen Then
+                rsTwo.Close()
+            End If
+        End If
+
         ' RecordCount here counts only the matches added above.
         If rsResultSet.RecordCount > 0 Then
             m_booResultsFound = True
@@ -467,10 +478,10 @@ Friend Class frmLocateInLibrary
                     If m_matchcase Then
                         ' With Match Case set, the comparison is exact; otherwise both sides are
                         ' upper-cased.
-                        strHolder = rsOne.Fields("BookComment").Value
+                        strHolder = rsOne.Fields("BookComment").Value.ToString()
                         strTextToSearch = tbCriteria.Text
                     Else
-                        strHolder = UCase(rsOne.Fields("BookComment").Value)
+                        strHolder = UCase(rsOne.Fields("BookComment").Value.ToString())
                         strTextToSearch = UCase(tbCriteria.Text)
                     End If
 
@@ -484,6 +495,9 @@ Friend Class frmLocateInLibrary
                     rsOne.MoveNext()
                 Next
 
+            End If
+            If rsOne.State And ADODB.ObjectStateEnum.adStateOpen Then
+                rsOne.Close()
             End If
         End If
 
