@@ -304,7 +304,7 @@ Partial Friend Class frmOptions
 		ElseIf System.IO.File.Exists(tmpPreviewPicPath) = True Then
 			_optPreviewPic_1.Checked = True
 			cmdSetPreviewPic.Enabled = True
-			_imgPreviewDefault_1.Image = Image.FromFile(tmpPreviewPicPath)
+			_imgPreviewDefault_1.Image = LoadPictureCopy(tmpPreviewPicPath)
 			_imgPreviewDefault_1.Visible = True
 		Else
 			'the user does not have the pic that came with the app
@@ -326,7 +326,7 @@ Partial Friend Class frmOptions
 		ElseIf System.IO.File.Exists(tmpCommentPicPath) = True Then
 			_optCommentPic_1.Checked = True
 			cmdSetCommentPic.Enabled = True
-			_imgCommentDefault_1.Image = Image.FromFile(tmpCommentPicPath)
+			_imgCommentDefault_1.Image = LoadPictureCopy(tmpCommentPicPath)
 			_imgCommentDefault_1.Visible = True
 		Else
 			'the user does not have the pic that came with the app
@@ -349,7 +349,7 @@ Partial Friend Class frmOptions
 		ElseIf System.IO.File.Exists(tmpCategoriesPicPath) = True Then
 			_optCategoriesPic_1.Checked = True
 			cmdSetCategoriesPic.Enabled = True
-			_imgCategoriesDefault_1.Image = Image.FromFile(tmpCategoriesPicPath)
+			_imgCategoriesDefault_1.Image = LoadPictureCopy(tmpCategoriesPicPath)
 			_imgCategoriesDefault_1.Visible = True
 		Else
 			'the user does not have the pic that came with the app
@@ -668,5 +668,14 @@ Partial Friend Class frmOptions
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Returns an in-memory copy of the picture so the file itself is not kept open.
+    ''' </summary>
+    Private Function LoadPictureCopy(ByVal strPath As String) As Image
+        Using imgFile As Image = Image.FromFile(strPath)
+            Return New Bitmap(imgFile)
+        End Using
+    End Function
 
 End Class
