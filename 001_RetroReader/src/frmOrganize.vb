@@ -34,6 +34,7 @@ Partial Friend Class frmOrganize
                             ' only an exact match counts.
                             intRecords = GetCount("CategoriesTbl", "Where CategoryName='" & replaceThese(tbCategoryMaintenance.Text, genreplaceChars, "", True, 1, True, "", True) & "'", "")
                             If intRecords > 0 Then
+                                rsCategoryMaintenance.Close()
                                 MsgBox("Category already exists")
                                 ' Exit Sub skips the reset at the end of this handler, so the
                                 ' panel stays open in "New" mode and the timer keeps updating the
@@ -46,6 +47,7 @@ Partial Friend Class frmOrganize
                             rsCategoryMaintenance.UpdateBatch(3)
                             System.Windows.Forms.Application.DoEvents()
                             'Close it
+                            rsCategoryMaintenance.Close()
                             rsCategoryMaintenance = Nothing
                             GC.Collect()
                             System.Windows.Forms.Application.DoEvents()
@@ -63,6 +65,20 @@ Partial Friend Class frmOrganize
                     Case "Edit"
                         'Get recordset of Category Tbl
                         If replaceThese(tbCategoryMaintenance.Text, genreplaceChars, "", True, 1, True, "", True) <> "" Then
+                            ' The name is compared as the UPDATE below stores it, its quotes single.
+                            Dim cmdSameName As New ADODB.Command
+                            cmdSameName.ActiveConnection = cnDorberexLibrary
+                            cmdSameName.CommandText = "SELECT CategoryID FROM CategoriesTbl WHERE CategoryName = ? AND CategoryID <> ?"
+                            cmdSameName.Parameters.Append(cmdSameName.CreateParameter("CategoryName", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, Replace(Trim(MonkeyCull((tbCategoryMaintenance.Text), False, True)), "''", "'")))
+                            cmdSameName.Parameters.Append(cmdSameName.CreateParameter("CategoryID", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , lngOldCategoryID))
+                            rsCategoryMaintenance = New ADODB.Recordset
+                            rsCategoryMaintenance.Open(cmdSameName, , 3, 1)
+                            intRecords = rsCategoryMaintenance.RecordCount
+                            rsCategoryMaintenance.Close()
+                            If intRecords > 0 Then
+                                MsgBox("Category already exists")
+                                Exit Sub
+                            End If
                             strCategoryMaintenance = "UPDATE CategoriesTbl SET CategoryName ='" & Trim(MonkeyCull((tbCategoryMaintenance.Text), False, True)) & "' WHERE CategoryID =" & CStr(lngOldCategoryID)
                             rsCategoryMaintenance = New ADODB.Recordset
                             rsCategoryMaintenance.Open(strCategoryMaintenance, strDorberexConnectionString, 2, 4)
@@ -303,9 +319,11 @@ Partial Friend Class frmOrganize
                         MsgBox("You cannot edit the General category")
                     End If
                 Else
-                    ' Setting index 1 needs at least two items in the combo; with fewer it raises
-                    ' an exception.
-                    cbAvailableCategories.SelectedIndex = 1
+                    ' Setting index 1 needs at least two items in the combo, so it is skipped
+                    ' with fewer.
+                    If cbAvailableCategories.Items.Count > 1 Then
+                        cbAvailableCategories.SelectedIndex = 1
+                    End If
                     MsgBox("First, select a category from the 'Available Categories' list.")
                 End If
             Case 3
@@ -361,7 +379,9 @@ Partial Friend Class frmOrganize
                         blnSuccess = RebuildEverything()
                     End If
                 Else
-                    cbAvailableCategories.SelectedIndex = 1
+                    If cbAvailableCategories.Items.Count > 1 Then
+                        cbAvailableCategories.SelectedIndex = 1
+                    End If
                     MsgBox("First, select a category from the 'Available Categories' list.")
                 End If
             Case 4
@@ -448,7 +468,10 @@ Partial Friend Class frmOrganize
         If pulledUseDefCategoriesPic = "False" Then
             If Len(Trim(pulledCategoriesPicPath)) > 7 Then
                 If System.IO.File.Exists(pulledCategoriesPicPath) Then
-                    _Image1_1.Image = Image.FromFile(pulledCategoriesPicPath)
+                    If _Image1_1.Image IsNot Nothing Then _Image1_1.Image.Dispose()
+                    Using imgFile As Image = Image.FromFile(pulledCategoriesPicPath)
+                        _Image1_1.Image = New Bitmap(imgFile)
+                    End Using
                     _Image1_1.Visible = True
                 Else
                     _Image1_1.Visible = False
@@ -630,10 +653,10 @@ Partial Friend Class frmOrganize
                 ' shortened the list.
                 For Z = 0 To NoOfCategories
                     If Z <= cbAvailableCategories.Items.Count - 1 Then
-                        ' Every dot-separated part of Categories must be a whole number, because
-                        ' CInt fails on an empty or non-numeric part. IDs with no entry in the
-                        ' combo are simply not listed as assigned.
-                        If CInt(BookArray(X)) = CType(cbAvailableCategories.Items.Item(Z), CategoriesListItem).CategoryID Then
+                        ' Empty parts, from an empty field or a stray dot, are skipped because CInt
+                        ' cannot convert them. IDs with no entry in the combo are simply not listed
+                        ' as assigned.
+                        If BookArray(X) <> "" AndAlso CInt(BookArray(X)) = CType(cbAvailableCategories.Items.Item(Z), CategoriesListItem).CategoryID Then
                             lstbxAssignedCategories.Items.Add(New CategoriesListItem(CType(cbAvailableCategories.Items.Item(Z), CategoriesListItem).CategoryID, CType(cbAvailableCategories.Items.Item(Z), CategoriesListItem).CategoryName))
                             lstbxAssignedCategories.Refresh()
                             ' Assigned categories are taken out of the combo, so the combo only
