@@ -247,7 +247,7 @@ Partial Friend Class frmSapiDorberexViewer
                 If Shift = 4 Then 'Find Next is Alt+F
                     If Not (rsLocationOfText Is Nothing) Then
                         If rsLocationOfText.State And ADODB.ObjectStateEnum.adStateOpen Then
-                            rsLocationOfText.MoveNext()
+                            If Not rsLocationOfText.EOF Then rsLocationOfText.MoveNext()
                             ' Find Next wraps to the first hit after the last one.
                             If rsLocationOfText.EOF Then
                                 rsLocationOfText.MoveFirst()
@@ -262,7 +262,7 @@ Partial Friend Class frmSapiDorberexViewer
                 ElseIf Shift = 2 Then 'Find is Ctrl+F
                     fraToSearchFor.Visible = True
                     If Me.Visible = True Then tbToSearchFor.Focus()
-                    tbToSearchFor.SelectionStart = 1
+                    tbToSearchFor.SelectionStart = 0
                     tbToSearchFor.SelectionLength = Len(tbToSearchFor.Text)
                     DorberexGlobals.strToSearchFor = ""
                 End If
@@ -307,9 +307,8 @@ Partial Friend Class frmSapiDorberexViewer
                 If nPageToRead >= rsReaderDB.RecordCount Then nPageToRead = rsReaderDB.RecordCount - 2
                 DorberexGlobals.nCurrentPage = nPageToRead - 3
             Case 4
-                ' Each held second adds four pages, e.g. from 20 after two seconds 20 + 4 + 8 - 1
-                ' = 31, which PresentASpeakingPage lowers to the even index 30.
-                nPageToRead = nPageToRead + 4 + (DorberexGlobals.nSecondsDown * 4) - 1
+                ' Each held second adds four pages, e.g. from 20 after two seconds 20 + 4 + 8 = 32.
+                nPageToRead = nPageToRead + 4 + (DorberexGlobals.nSecondsDown * 4)
                 If nPageToRead >= rsReaderDB.RecordCount Then nPageToRead = rsReaderDB.RecordCount - 2
                 DorberexGlobals.nCurrentPage = nPageToRead - 3
             Case 5
@@ -403,7 +402,7 @@ Partial Friend Class frmSapiDorberexViewer
         resstr = "SELECT BookID, PageNumber,  PageContent FROM PagesTbl WHERE BookID=" & DorberexGlobals.lngCurrentBookID & " AND PageNumber > 3 ORDER BY PageNumber ASC"
         Dim rstResult As ADODB.Recordset
         rstResult = GetRS(resstr, "")
-        rstResult.MoveFirst()
+        If Not rstResult.EOF Then rstResult.MoveFirst()
         ' Only pages numbered above 3 are searched, and the match is case-sensitive.
         For nPageIndex = 0 To rstResult.RecordCount - 1
             strIterativePage = rstResult.Fields("PageContent").Value
@@ -415,6 +414,7 @@ Partial Friend Class frmSapiDorberexViewer
             End If
             rstResult.MoveNext()
         Next
+        rstResult.Close()
         rstResult = Nothing
         System.GC.Collect()
         ' Hit counts are kept in a Short; a thousand or more matching pages are rejected with a
