@@ -149,13 +149,15 @@ Partial Friend Class frmSapiDorberexViewer
     End Sub
 
     Private Sub mnuFileMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileMenu.Click
-        ' With an empty path the menu item's Enabled state is left as it was.
+        ' With an empty path the menu item is disabled.
         If Len(rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value) > 0 Then
             If System.IO.File.Exists(rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value) Then
                 mnuOriginalText.Enabled = True
             Else
                 mnuOriginalText.Enabled = False
             End If
+        Else
+            mnuOriginalText.Enabled = False
         End If
     End Sub
 
@@ -230,7 +232,7 @@ Partial Friend Class frmSapiDorberexViewer
     End Sub
 
     Private Sub Voice_Word(ByVal StreamNum As Integer, ByVal StreamPos As Object, ByVal Pos As Integer, ByVal Length As Integer) Handles Voice.Word
-        If m_bHighlightWords Or chkHighlightWordsPreference.CheckState = CheckState.Checked Then
+        If chkHighlightWordsPreference.CheckState = CheckState.Checked Then
             ' Pos counts from where speech began, so the cursor offset is added. A start at 120
             ' with a word at Pos 5 highlights from 125.
             HighLightSpokenWords(tbWhichBox, (Pos + m_nPositionReadingFromCursor), Length)
