@@ -318,11 +318,13 @@ Partial Friend Class frmSapiDorberexViewer
         On Error GoTo eh
         Voice = New SpVoiceClass
 
+        VoiceCB.Items.Clear()
         For Each voiceTkn In Voice.GetVoices()
             VoiceCB.Items.Add(voiceTkn.GetDescription)
         Next
         VoiceCB.SelectedIndex = 0
 
+        FormatCB.Items.Clear()
         AddItemToFmtCB()
 
         ' SAPI rate runs from -10 to 10 and volume from 0 to 100, so the sliders must allow those
@@ -331,6 +333,7 @@ Partial Friend Class frmSapiDorberexViewer
         VoiceVolumeSldr.Value = Voice.Volume
         FormatCB.Text = pulledSapiFormat
 
+        AudioOutputCB.Items.Clear()
         If Voice.GetAudioOutputs().Count > 0 Then
             For Each voiceTkn In Voice.GetAudioOutputs()
                 AudioOutputCB.Items.Add(voiceTkn.GetDescription)
