@@ -40,6 +40,7 @@ Friend Class frmSplash
             lngHwnd = FindWindow(vbNullString, Text)
             lngShowResult = ShowWindow(lngHwnd, 3)
             Application.Exit()
+            Exit Sub
         End If
         '#### End of disallow duplicate instances ############
         '#####################################################
