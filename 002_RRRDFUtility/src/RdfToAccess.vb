@@ -25,7 +25,7 @@ Public Class RdfToAccess
         If inputString Is Nothing Then Return ""
         Dim cF As Int16 = 0
         Dim myCountlines As Int16 = 0
-        Dim i As Int16
+        Dim i As Int32
         Dim myStringbuilder As String = ""
         Dim myReturnString As String = ""
         myReturnString = inputString
@@ -39,7 +39,8 @@ Public Class RdfToAccess
             End If
         End If
 
-        myReturnString = myReturnString.Replace(vbCr, vbCrLf)
+        myReturnString = myReturnString.Replace(vbCrLf, vbLf)
+        myReturnString = myReturnString.Replace(vbCr, vbLf)
         myReturnString = myReturnString.Replace(vbLf, vbCrLf)
         myReturnString = myReturnString.Replace(vbCrLf & vbCrLf, vbCrLf)
         If Not theworks Then
@@ -90,7 +91,7 @@ Public Class RdfToAccess
         End If
 
         If killorreplacelinebreaks Then
-            If linebreakreplacestring <> " " Then
+            If linebreakreplacestring = " " Then
                 myReturnString = myReturnString.Replace(vbCrLf, " ")
             Else
                 myReturnString = myReturnString.Replace(vbCrLf, linebreakreplacestring)
@@ -99,7 +100,7 @@ Public Class RdfToAccess
         myReturnString = Replace(myReturnString, "&", "and")
         myReturnString = Replace(myReturnString, "'' '", "'")
         myReturnString = Replace(myReturnString, "''", "'")
-        myReturnString = Replace(myReturnString, "'", "''")
+        myReturnString = Replace(myReturnString, """", """""")
         Return myReturnString
     End Function
 
@@ -123,7 +124,7 @@ Public Class RdfToAccess
         Try
             myItems = Split(inputstring, "|")
             For i = 0 To myItems.Length - 1
-                If Not myItemsAL.Contains(myItems(i)) Then
+                If myItems(i).Trim <> "" AndAlso Not myItemsAL.Contains(myItems(i)) Then
                     myItemsAL.Add(myItems(i))
                 End If
             Next i
@@ -152,9 +153,10 @@ Public Class RdfToAccess
             Next
 
         Catch ex As Exception
-
+            Return False
         End Try
 
+        Return True
 
     End Function
     Public Function RdfToAccessAddContributor(ByVal inputstring As String, ByVal etext As String, ByRef cn As ADODB.Connection, ByVal cnstring As String) As Boolean
@@ -189,7 +191,7 @@ Public Class RdfToAccess
             For i = 0 To myitems.Length - 1
                 rstemp = GetRS("Select PG_ContributorID from ContributorTBL where PG_Contributor_StoredName = """ & myitems(i).Trim & """", cnstring)
                 If rstemp.RecordCount = 0 Then
-                    mStoredName = myitems(i)
+                    mStoredName = myitems(i).Trim
                     myBparanStart = -1
                     myBparanEnd = -1
                     myNparanStart = -1
@@ -270,8 +272,9 @@ Public Class RdfToAccess
 
             Next
         Catch ex As Exception
-
+            Return False
         End Try
+        Return True
 
     End Function
     Public Function RdfToAccessAddCreator(ByVal inputstring As String, ByVal etext As String, ByRef cn As ADODB.Connection, ByVal cnstring As String) As Boolean
@@ -372,8 +375,9 @@ Public Class RdfToAccess
 
             Next
         Catch ex As Exception
-
+            Return False
         End Try
+        Return True
     End Function
 
     Public Function RdfToAccessPre(ByVal Feed As RdfFeed, ByVal ConnectionString As String, ByVal TemplatePathAndName As String, ByVal DBPathAndName As String) As Boolean
@@ -390,15 +394,21 @@ Public Class RdfToAccess
         File.Copy(TemplatePathAndName, DBPathAndName)
         Application.DoEvents()
         cn = New ADODB.ConnectionClass
-        cn.CursorLocation = CursorLocationEnum.adUseClient
-        cn.Open(ConnectionString & """" & DBPathAndName & """" & ";Mode=Read|Write")
-        xstring = ""
-        xstring = Feed.PGDescription
-        myarray = Split(xstring, "-")
-        MyUpdatedDate = ""
-        If myarray.Length = 3 Then MyUpdatedDate = CInt(myarray(1)) & "/" & CInt(myarray(2)) & "/" & CInt(myarray(0))
-        xstring = ""
-        cn.Execute("INSERT INTO PGDescriptionTBL (PGLastUpdated, PGUpdateState) VALUES (#" & MyUpdatedDate & "#, 'Updating')")
+        Try
+            cn.CursorLocation = CursorLocationEnum.adUseClient
+            cn.Open(ConnectionString & """" & DBPathAndName & """" & ";Mode=Read|Write")
+            xstring = ""
+            xstring = Feed.PGDescription
+            myarray = Split(xstring, "-")
+            MyUpdatedDate = ""
+            If myarray.Length = 3 Then MyUpdatedDate = CInt(myarray(1)) & "/" & CInt(myarray(2)) & "/" & CInt(myarray(0))
+            xstring = ""
+            cn.Execute("INSERT INTO PGDescriptionTBL (PGLastUpdated, PGUpdateState) VALUES (#" & MyUpdatedDate & "#, 'Updating')")
+        Finally
+            If (cn.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                cn.Close()
+            End If
+        End Try
     End Function
 
     Public Function RdfToAccessMain(ByVal Feed As RdfFeed, ByVal ConnectionString As String, ByVal TemplatePathAndName As String, ByVal DBPathAndName As String) As Boolean
@@ -430,19 +440,19 @@ Public Class RdfToAccess
             Dim mCategory As String = ""
 
             For i = 0 To Feed.PGeText.Count - 1
-                mTitle = replaceThese(Feed.PGeText(i).PGTitle, myCharList, " ", True, 1, True, False, False)
+                mTitle = replaceThese(Feed.PGeText(i).PGTitle, myCharList, " ", True, 1, True, " ", False)
                 If mTitle = "" Then mTitle = "Unknown Title Number " & i
-                mDescription = replaceThese(Feed.PGeText(i).PGDescription, myCharList, " ", True, 1, True, False, False)
-                mTOC = replaceThese(Feed.PGeText(i).PGTOC, myCharList, " ", True, 1, True, False, False)
-                myPublisher = replaceThese(Feed.PGeText(i).PGPublisher, myCharList, " ", True, 1, True, False, False)
+                mDescription = replaceThese(Feed.PGeText(i).PGDescription, myCharList, " ", True, 1, True, " ", False)
+                mTOC = replaceThese(Feed.PGeText(i).PGTOC, myCharList, " ", True, 1, True, " ", False)
+                myPublisher = replaceThese(Feed.PGeText(i).PGPublisher, myCharList, " ", True, 1, True, " ", False)
                 myRights = Feed.PGeText(i).PGRights
                 mCategory = Feed.PGeText(i).PGCategory
                 xstring = Feed.PGeText(i).PGCreated
                 myarray = Split(xstring, "-")
                 MyUpdatedDate = ""
                 If myarray.Length = 3 Then MyUpdatedDate = myarray(1) & "/" & myarray(2) & "/" & myarray(0)
-                mFriendlyTitle = replaceThese(Feed.PGeText(i).PGFriendlyTitle, myCharList, " ", True, 1, True, False, False)
-                mAlternative = replaceThese(Feed.PGeText(i).PGAlternative, myCharList, " ", True, 1, True, False, False)
+                mFriendlyTitle = replaceThese(Feed.PGeText(i).PGFriendlyTitle, myCharList, " ", True, 1, True, " ", False)
+                mAlternative = replaceThese(Feed.PGeText(i).PGAlternative, myCharList, " ", True, 1, True, " ", False)
 
                 cn.Execute("INSERT INTO eTextTBL (PG_EtextID, PG_Title, PG_Description, PG_TOC, PG_Publisher, PG_Created, PG_Language, PG_FriendlyTitle, PG_Alternative, PG_Category, PG_Rights) " & _
                 "VALUES (""" & SqlText(Feed.PGeText(i).PGeText.Trim) & """, """ & mTitle & """, """ & mDescription & """, """ & mTOC & """, """ & myPublisher & """, """ & SqlText(MyUpdatedDate) & """, """ & SqlText(Feed.PGeText(i).PGLanguage) & """, """ & mFriendlyTitle & """, """ & mAlternative & """, """ & SqlText(mCategory) & """, """ & SqlText(myRights) & """)")
