@@ -25,13 +25,14 @@ Public Class RssHtmlMaker
         Dim AllItems As String = ""
         Dim Item As String = ""
 
-        ' 0 or a value above the etext count means all items. The clamped value is written back to
-        ' MaxItems and applies to later calls.
+        ' 0 or a value above the etext count means all items. The clamped value applies to
+        ' this call only.
+        Dim itemCount As Integer = Me.m_maxItems
         If Me.m_maxItems = 0 OrElse Me.m_maxItems > Feed.PGeText.Count Then
-            m_maxItems = Feed.PGeText.Count
+            itemCount = Feed.PGeText.Count
         End If
 
-        For _cnt = 0 To m_maxItems - 1
+        For _cnt = 0 To itemCount - 1
 
             Item = ItemPrefix
             Item = Item.Replace("%eText%", Feed.PGeText(_cnt).PGeText)
