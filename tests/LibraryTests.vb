@@ -215,6 +215,23 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub ABookOfFourPagesWithNoPageCountAndADotAfterItsCategoryIsShown()
+        ' As from an older library: Walden keeps pages 1 to 4, has no page count, and "3." as its categories.
+        Dim cn As New ADODB.Connection
+        cn.Open(DorberexGlobals.strDorberexConnectionString)
+        cn.Execute("DELETE FROM PagesTbl WHERE BookID=2 AND PageNumber>4")
+        cn.Execute("UPDATE BooksTbl SET BookPageCount=NULL, BookCategory='3.' WHERE BookID=2")
+        cn.Close()
+        AnswerFileDialog(m_lib.comdiagLibrariesOpen, DorberexGlobals.strLibraryPath)
+        Click(m_lib, "mnuOpenLibraryFile_Click", m_lib.mnuOpenLibraryFile)
+        SelectBook("Walden")
+
+        Assert.Equal("Walden page 1, in Concord. ", m_lib.tbPreview.Text)
+        Assert.Equal("4", m_lib._tbMetaData_6.Text)
+        Assert.Equal("Essays" & vbCrLf, m_lib.tbMetaCategories.Text)
+    End Sub
+
+    <Fact>
     Public Sub EditedDetailsAndCommentAreSaved()
         SelectBook("Walden")
         Click(m_lib, "pbToggle_Click", m_lib._pbToggle_5)
