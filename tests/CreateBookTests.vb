@@ -179,4 +179,17 @@ Public Class CreateBookTests
         frm.cmdClose.PerformClick()
         Assert.Contains("General", RetroReader.My.MyProject.Forms.frmDorberexLibrary.cbCategoryPicker.Items.Cast(Of Object).Select(Function(c) c.ToString()))
     End Sub
+
+    <Fact>
+    Public Sub ChapteringAFolderLeavesWordsOfNumeralLettersThatAreNoNumerals()
+        Sample("folder/tale.txt", "Title: A Tale", "Author: Ann Teller", "", "II", "", "Mix well", "", "i")
+        Dim frm As frmImportEntireFolderOfTextFiles = RetroReader.My.MyProject.Forms.frmImportEntireFolderOfTextFiles
+        frm.Show()
+        frm.tbFolder.Text = Path.Combine(m_root, "folder")
+        frm.chbTranslateChaptering.Checked = True
+        frm.cmdImport.PerformClick()
+
+        Assert.Equal("1 of 1 text files imported.", frm.lblStatus.Text)
+        Assert.Equal("Title: A Tale Author: Ann Teller" & vbLf & vbLf & "Chapter 2" & vbLf & vbLf & "Mix well" & vbLf & vbLf & "i" & vbLf, Pages(1)(4))
+    End Sub
 End Class
