@@ -224,6 +224,13 @@ Public Class ReadingTests
     End Sub
 
     <Fact>
+    Public Sub GoToPageWithANumberPastAShortIsRefused()
+        Answering("OK", "40000", Sub() Viewer.mnuGoToPage.PerformClick())
+        Assert.Contains("Please enter a number.", m_boxes)
+        Assert.Equal(4, DorberexGlobals.nCurrentPage)
+    End Sub
+
+    <Fact>
     Public Sub PrintingIsRefusedInTheTrialAndOtherwiseWritesTheFrontAndBackDocuments()
         Dim front As String = Path.Combine(DorberexGlobals.sUserDocPath, "The_Test_Book_FrontPrint.doc")
         Dim back As String = Path.Combine(DorberexGlobals.sUserDocPath, "The_Test_Book_BackPrint.doc")
@@ -333,6 +340,18 @@ Public Class ReadingTests
         Viewer.mnuManageChapters.PerformClick()
         Chapters.cmdChapters_SetNew.PerformClick()
         Assert.Equal("The Start", Chapters.tbEditChap.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SetNewInTheSpeakingViewerProposesTheHeadingAfterANumeralOnItsPage()
+        DorberexGlobals.pulledTTSType = "Sapi"
+        Viewer.mnuSpeechEnabler.PerformClick()
+        Dim sapi As frmSapiDorberexViewer = RetroReader.My.MyProject.Forms.frmSapiDorberexViewer
+        ' User page 9 is stored page 12, whose heading is the numeral "II".
+        Answering("OK", "9", Sub() sapi.mnuGoToPage.PerformClick())
+        sapi.mnuManageChapters.PerformClick()
+        Chapters.cmdChapters_SetNew.PerformClick()
+        Assert.Equal("The Middle", Chapters.tbEditChap.Text)
     End Sub
 
     <Fact>
