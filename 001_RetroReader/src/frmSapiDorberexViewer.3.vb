@@ -65,7 +65,7 @@ Partial Friend Class frmSapiDorberexViewer
         StopBtnAction()
         fraToSearchFor.Visible = True
         tbToSearchFor.Focus()
-        tbToSearchFor.SelectionStart = 1
+        tbToSearchFor.SelectionStart = 0
         tbToSearchFor.SelectionLength = VB.Len(tbToSearchFor.Text)
         ' Clearing the term makes the next search use whatever is entered in the search box.
         strToSearchFor = ""
@@ -87,8 +87,7 @@ Partial Friend Class frmSapiDorberexViewer
                 If Not rsLocationOfText.EOF Then
                     nStartPage = CShort(rsLocationOfText.Fields("PageNumber").Value)
 
-                    ' A selection starting at index 0 counts here as no current match.
-                    If Text1.SelectionStart > 0 And Text1.SelectionLength > 0 Then
+                    If Text1.SelectionStart >= 0 And Text1.SelectionLength > 0 Then
                         ' InStr is 1-based and SelectionStart is 0-based. The search restarts
                         ' inside the current match, so each call moves forward past the previous
                         ' hit.
@@ -105,7 +104,7 @@ Partial Friend Class frmSapiDorberexViewer
                         End If
                     End If
 
-                    If Text2.SelectionStart > 0 And Text2.SelectionLength > 0 Then
+                    If Text2.SelectionStart >= 0 And Text2.SelectionLength > 0 Then
                         nStartAt = Text2.SelectionStart + VB.Len(strToSearchFor)
                         nFoundAt = VB.InStr(nStartAt, Text2.Text, strToSearchFor)
                         If nFoundAt <> 0 Then
@@ -169,10 +168,9 @@ Partial Friend Class frmSapiDorberexViewer
         Dim strPageNumber As String
 
         strPageNumber = InputBox("Page Number?")
-        If IsNumeric(strPageNumber) Then
+        If IsNumeric(strPageNumber) AndAlso Math.Abs(CDbl(strPageNumber)) < Short.MaxValue - 3 Then
             ' Entered page numbers are shifted so the page passed on is always even. For example,
-            ' 10 becomes 12 and 11 becomes 14. Fractional input is rounded by CShort first, and a
-            ' value outside the Short range raises an error.
+            ' 10 becomes 12 and 11 becomes 14. Fractional input is rounded by CShort first.
             If CShort(strPageNumber) Mod 2 = 0 Then
                 PresentASpeakingPage(CShort(strPageNumber) + 2)
             Else
