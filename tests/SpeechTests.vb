@@ -245,6 +245,25 @@ Public Class SpeechTests
     End Sub
 
     <Fact>
+    Public Sub ALongBookIsSplitIntoCDChunksToItsLastWord()
+        ' About 140,000 characters: a little over two chunks of 65,000.
+        Dim pages As New ADODB.Recordset
+        pages.Open("SELECT BookID, PageNumber, PageContent FROM PagesTbl WHERE BookID=7 AND PageNumber=5", DorberexGlobals.cnDorberexLibrary, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
+        pages.Fields("PageContent").Value = String.Concat(Enumerable.Repeat("A dog ran by. ", 10000))
+        pages.UpdateBatch()
+        ConvertToWave()
+        Assert.Equal({"Audio Book Created"}, m_boxes)
+
+        Dim cn As New ADODB.Connection
+        cn.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DorberexGlobals.sAppPath & "\bin\Audio.rrs;Mode=Read")
+        Dim chunks As ADODB.Recordset = cn.Execute("SELECT CD_Chunk_Content FROM THECDCHUNKSTBL ORDER BY CD_Chunk_Ordinal")
+        Assert.Equal(3, chunks.RecordCount)
+        chunks.MoveLast()
+        Assert.EndsWith("Rain fell all day. The end came.", CStr(chunks.Fields("CD_Chunk_Content").Value))
+        cn.Close()
+    End Sub
+
+    <Fact>
     Public Sub TooLittleFreeSpaceCancelsTheAudioBook()
         ' The estimate is 250 MB and 12904 bytes a character in this format, and another 250 MB
         ' must stay free: the last page is made as long as the drive's free space allows for.
