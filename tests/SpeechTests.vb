@@ -146,6 +146,24 @@ Public Class SpeechTests
         Assert.True(sapi.SpeakBtn.Enabled)
     End Sub
 
+    ' Ctrl+F opens the search box with the last term selected, so typing replaces it; Alt+F is Find Next.
+    <Fact>
+    Public Sub FindAndFindNextByKeysInTheSpeakingViewer()
+        Dim sapi As frmSapiDorberexViewer = OpenAndEnableSpeech()
+        Dim keyUp As Action(Of Keys) = Sub(k) GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(sapi, {New KeyEventArgs(k)})
+        keyUp(Keys.F Or Keys.Control)
+        sapi.tbToSearchFor.SelectedText = "cat"
+        sapi.cmdAssignSearchText_Okay.PerformClick()
+        ' The only hit is on the pages shown; Find Next goes round to it.
+        keyUp(Keys.F Or Keys.Alt)
+        Assert.Equal(4, CInt(DorberexGlobals.rsLocationOfText.Fields("PageNumber").Value))
+
+        keyUp(Keys.F Or Keys.Control)
+        sapi.tbToSearchFor.SelectedText = "dog"
+        sapi.cmdAssignSearchText_Okay.PerformClick()
+        Assert.Equal("dog", sapi.Text2.SelectedText)
+    End Sub
+
     ' On a fresh install: the format is the one Program Settings saves untouched.
     <Fact>
     Public Sub SaveToWaveWritesBothPagesAsSound()
