@@ -13,6 +13,8 @@ Public Class SpeechTests
     Private ReadOnly m_root As String = Path.Combine(Path.GetTempPath(), "SpeechTests" & Guid.NewGuid().ToString("N"))
     Private WithEvents m_boxCloser As New Timer With {.Interval = 100}
     Private m_boxes As New List(Of String)
+    ' A file dialog is answered with Cancel instead of Save.
+    Private m_cancelDialog As Boolean
     ' The wave format setting as a fresh install has it, put back when the test ends.
     Private ReadOnly m_sapiFormat As String = DorberexGlobals.pulledSapiFormat
 
@@ -90,7 +92,9 @@ Public Class SpeechTests
     Private Sub m_boxCloser_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_boxCloser.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             ' A file dialog is answered with its Save button, for the name the test gave it.
-            If f.GetType().Name = "DialogForm" Then f.AcceptButton.PerformClick()
+            If f.GetType().Name = "DialogForm" Then
+                If m_cancelDialog Then f.CancelButton.PerformClick() Else f.AcceptButton.PerformClick()
+            End If
             If f.GetType().Name.Contains("MessageBox") Then
                 m_boxes.Add(f.Text)
                 f.Close()
@@ -279,6 +283,15 @@ Public Class SpeechTests
         chunks.MoveLast()
         Assert.EndsWith("Rain fell all day. The end came.", CStr(chunks.Fields("CD_Chunk_Content").Value))
         cn.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CancellingTheSaveDialogWritesNoAudioBook()
+        m_cancelDialog = True
+        Dim wave As frmConvertToWave = ConvertToWave()
+        Assert.Empty(m_boxes)
+        Assert.True(wave.Visible)
+        Assert.False(Directory.Exists(DorberexGlobals.sUserDocPath & "/My eBooks/Audio/ShortDays_by_AnnLee"))
     End Sub
 
     <Fact>
