@@ -106,6 +106,18 @@ Public Class CatalogBrowserTests
     End Sub
 
     <Fact>
+    Public Sub AnApostropheShowsOnceAndTheBooksSubjectSearchesOnDoubleClick()
+        Dim f As frmGutenbergCatalog = OpenBrowser()
+        Search(f, f.rbEText, "alice", False)
+        Assert.Equal("Alice's Adventures in Wonderland", f.tbBookTitle.Text)
+
+        f.lbBookSubjects.SelectedIndex = f.lbBookSubjects.FindString("Children")
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.lbBookSubjects, {EventArgs.Empty})
+        Pump(Function() Not f.Timer2.Enabled)
+        Assert.Equal("Children's stories", String.Join("|", f.lstbxFoundCriteria.Items.Cast(Of Object).Select(Function(o) o.ToString())))
+    End Sub
+
+    <Fact>
     Public Sub ABookListsItsFilesWithTheirActions()
         Directory.CreateDirectory(DorberexGlobals.sUserDocPath & "/My eBooks/Gutenberg/1/11")
         File.WriteAllText(DorberexGlobals.sUserDocPath & "/My eBooks/Gutenberg/1/11/11.txt", "x")
