@@ -146,6 +146,27 @@ Public Class CatalogUtilityTests
     End Sub
 
     <Fact>
+    Public Sub ABookWithADescriptionOfOver32767CharactersIsExtractedWithTheOthers()
+        File.WriteAllText(m_ini, "Successful=False")
+        Using zip As New Ionic.Zip.ZipFile(m_common & "/Gutenberg/catalog.rdf.zip")
+            zip.AddEntry("catalog.rdf", "<?xml version=""1.0""?><rdf:RDF xmlns:rdf=""http://www.w3.org/1999/02/22-rdf-syntax-ns#"" xmlns:dc=""http://purl.org/dc/elements/1.1/"" xmlns:pgterms=""http://www.gutenberg.org/rdfterms/"">" &
+                         "<rdf:Description rdf:about=""""><dc:created>2010-03-14</dc:created></rdf:Description>" &
+                         "<pgterms:etext rdf:ID=""etext1""><dc:title>Book 1</dc:title><dc:description>" & String.Concat(Enumerable.Repeat("A long one. ", 3000)) & "</dc:description></pgterms:etext>" &
+                         "<pgterms:etext rdf:ID=""etext2""><dc:title>Book 2</dc:title></pgterms:etext></rdf:RDF>")
+            zip.Save()
+        End Using
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
+        f.Show()
+        m_answerer.Start()
+        f.cmdRun.PerformClick()
+        Dim ini As String = File.ReadAllText(m_ini)
+        f.Close()
+
+        Assert.Contains("Successful=True", ini)
+        Assert.Equal(2, Count("eTextTBL"))
+    End Sub
+
+    <Fact>
     Public Sub ResetLeavesNoFiles()
         File.WriteAllText(m_common & "/Gutenberg/catalog.rdf.zip", "x")
         Directory.CreateDirectory(m_common & "/Gutenberg/catalog.rdf")
