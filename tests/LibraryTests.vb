@@ -343,6 +343,28 @@ Public Class LibraryTests
         Assert.Equal({"1|General", "2|Novels", "4|Drama"}, Rows("SELECT CategoryID, CategoryName FROM CategoriesTbl ORDER BY CategoryID"))
     End Sub
 
+    <Fact>
+    Public Sub ACategoryIsNotRenamedToAnotherOnesNameAndEditWithNoneOfferedAsksForOne()
+        SelectBook("Emma")
+        m_lib.cmdOrganize.PerformClick()
+        Pump()
+        Dim org As frmOrganize = RetroReader.My.MyProject.Forms.frmOrganize
+        org.cbAvailableCategories.Text = "Essays"
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_2)
+        org.tbCategoryMaintenance.Text = "Novels"
+        CatalogBrowserTests.Pump(Function() org._cmdCategoryMaintenance_0.Enabled)
+        Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_0)
+        Assert.Equal("Category already exists", m_boxes.Single())
+        Assert.Equal({"1|General", "2|Novels", "3|Essays"}, Rows("SELECT CategoryID, CategoryName FROM CategoriesTbl ORDER BY CategoryID"))
+
+        ' Given Essays too, Emma holds every category and the list offers none.
+        Click(org, "cmdCategoryMaintenance_Click", org._cmdCategoryMaintenance_1)
+        org.cbAvailableCategories.SelectedIndex = 1
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_0)
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_2)
+        Assert.Equal("First, select a category from the 'Available Categories' list.", m_boxes.Last())
+    End Sub
+
     Private Function Search(ByVal loc As frmLocateInLibrary, ByVal searchType As RadioButton, ByVal term As String) As Integer()
         searchType.Checked = True
         loc.tbCriteria.Text = term
