@@ -102,9 +102,7 @@ ErrHandler:
     Public Function myInflate(ByVal infilename As String, ByVal outfilename As String) As Boolean
         Dim doesItWork As Boolean = True
         Try
-            ' specify the name of the zip
-            Dim ZipFileToExtract As String = infilename
-            Using zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(ZipFileToExtract)
+            Using zip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(infilename)
                 ' Files already in the output folder are replaced without a prompt. Any failure,
                 ' including a missing or unreadable archive, makes the function return False.
                 zip.ExtractAll(outfilename, Ionic.Zip.ExtractExistingFileAction.OverwriteSilently)
