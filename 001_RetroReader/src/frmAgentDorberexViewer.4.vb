@@ -703,7 +703,6 @@ Partial Friend Class frmAgentDorberexViewer
 
 	Private Sub frmAgentDorberexViewer_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
         ' Cancel is raised first so any reading in progress stops before the bookmark is saved and
         ' the agent is unloaded.

@@ -96,7 +96,6 @@ Public Class RdfReader
 
         Dim _mCount As Integer
         Dim Feed As New RdfFeed
-        Dim NewFeedLoadOk As Boolean = True
 
         Feed.PGeText = New RdfETexts
         Feed.PGFile = New RdfFiles

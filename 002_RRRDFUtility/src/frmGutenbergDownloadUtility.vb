@@ -378,14 +378,12 @@ L0:
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        Dim readFromCatalog As Stream
         Dim writeToCatalog As FileStream
 
         Dim webRequest As HttpWebRequest
         Dim webResponse As HttpWebResponse
 
         Dim speedwatch As Stopwatch 'Declare a Stopwatch (to get download speed)
-        Dim secondsCount As Integer 'Declare an integer to store the seconds elapsed
 
         Dim speed As Double = -1
 
