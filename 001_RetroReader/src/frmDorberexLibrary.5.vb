@@ -13,7 +13,7 @@ Partial Friend Class frmDorberexLibrary
         Dim lngMaxPageNumber As Integer
         Dim lngMaxBookID As Integer
         Dim intCategoryID As Integer
-        Dim intnumOfBooksInLib As Short
+        Dim intCategoryIndex As Short
         Dim rstNewImportedBook As Recordset
         Dim connBooksTbl As Recordset
         Dim connCategoriesTbl As Recordset
@@ -148,21 +148,21 @@ Partial Friend Class frmDorberexLibrary
             ' Categories that are new to this library are numbered from one past the library's
             ' highest CategoryID.
             intCategoryID = DorberexFunctions.GetMinMax("CategoryID", "CategoriesTbl", DorberexGlobals.strDorberexConnectionString, "TheMax") + 1
-            Dim strLibeanAuthorizationETS() As String = Split(strCategoryRecipient, ".")
+            Dim strExportCategoryIDs() As String = Split(strCategoryRecipient, ".")
             Dim blnNumericCategoryIDs As Boolean = True
             Dim intParsedCategoryID As Integer
             ' Every part must parse as an integer before the list goes into the IN clause. One
             ' non-numeric or empty part disables remapping; this covers an empty category value or
             ' a trailing dot. Parsed parts are rewritten in normal form, so "07" becomes "7".
-            For intnumOfBooksInLib = 0 To UBound(strLibeanAuthorizationETS)
-                If Integer.TryParse(strLibeanAuthorizationETS(intnumOfBooksInLib), intParsedCategoryID) Then
-                    strLibeanAuthorizationETS(intnumOfBooksInLib) = CStr(intParsedCategoryID)
+            For intCategoryIndex = 0 To UBound(strExportCategoryIDs)
+                If Integer.TryParse(strExportCategoryIDs(intCategoryIndex), intParsedCategoryID) Then
+                    strExportCategoryIDs(intCategoryIndex) = CStr(intParsedCategoryID)
                 Else
                     blnNumericCategoryIDs = False
                 End If
-            Next intnumOfBooksInLib
+            Next intCategoryIndex
             If blnNumericCategoryIDs Then
-                connCategoriesTbl = DorberexFunctions.GetRS("SELECT * FROM CategoriesTbl WHERE CategoryID IN(" & Join(strLibeanAuthorizationETS, ",") & ")", strTempConnectionString)
+                connCategoriesTbl = DorberexFunctions.GetRS("SELECT * FROM CategoriesTbl WHERE CategoryID IN(" & Join(strExportCategoryIDs, ",") & ")", strTempConnectionString)
             Else
                 connCategoriesTbl = Nothing
             End If
@@ -173,7 +173,7 @@ Partial Friend Class frmDorberexLibrary
                 rstNewImportedBook.Open(strNewPageNumber, cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
                 rstNewImportedBook.MarshalOptions = MarshalOptionsEnum.adMarshalModifiedOnly
 
-                For intnumOfBooksInLib = 0 To connCategoriesTbl.RecordCount - 1
+                For intCategoryIndex = 0 To connCategoriesTbl.RecordCount - 1
                     ' Single quotes are doubled because the filter value sits inside single
                     ' quotes.
                     rstNewImportedBook.Filter = "CategoryName = '" & Replace(connCategoriesTbl.Fields("CategoryName").Value & "", "'", "''") & "'"
@@ -187,7 +187,7 @@ Partial Friend Class frmDorberexLibrary
                         intCategoryID = (intCategoryID + 1)
                     End If
                     connCategoriesTbl.MoveNext()
-                Next intnumOfBooksInLib
+                Next intCategoryIndex
                 System.Windows.Forms.Application.DoEvents()
                 rstNewImportedBook.Requery()
                 System.Windows.Forms.Application.DoEvents()
@@ -197,23 +197,23 @@ Partial Friend Class frmDorberexLibrary
                 If connCategoriesTbl.RecordCount > 0 Then connCategoriesTbl.MoveFirst()
                 If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
                 rstNewImportedBook.Open(strNewPageNumber, cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
-                Dim strMappedCategoryIDs() As String = CType(strLibeanAuthorizationETS.Clone(), String())
+                Dim strMappedCategoryIDs() As String = CType(strExportCategoryIDs.Clone(), String())
                 Dim intListIndex As Integer
-                For intnumOfBooksInLib = 0 To connCategoriesTbl.RecordCount - 1
+                For intCategoryIndex = 0 To connCategoriesTbl.RecordCount - 1
                     rstNewImportedBook.Filter = "CategoryName = '" & Replace(connCategoriesTbl.Fields("CategoryName").Value & "", "'", "''") & "'"
                     If rstNewImportedBook.RecordCount > 0 Then
                         rstNewImportedBook.MoveFirst()
-                        For intListIndex = 0 To UBound(strLibeanAuthorizationETS)
-                            If strLibeanAuthorizationETS(intListIndex) = CStr(connCategoriesTbl.Fields("CategoryID").Value) Then
+                        For intListIndex = 0 To UBound(strExportCategoryIDs)
+                            If strExportCategoryIDs(intListIndex) = CStr(connCategoriesTbl.Fields("CategoryID").Value) Then
                                 strMappedCategoryIDs(intListIndex) = rstNewImportedBook.Fields("CategoryID").Value
                             End If
                         Next intListIndex
                     End If
                     connCategoriesTbl.MoveNext()
-                Next intnumOfBooksInLib
-                strLibeanAuthorizationETS = strMappedCategoryIDs
+                Next intCategoryIndex
+                strExportCategoryIDs = strMappedCategoryIDs
                 System.Windows.Forms.Application.DoEvents()
-                strNewBookID = Join(strLibeanAuthorizationETS, ".")
+                strNewBookID = Join(strExportCategoryIDs, ".")
 
                 If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
                 ' The new book's BookCategory is overwritten with the remapped dotted list.
@@ -228,10 +228,10 @@ Partial Friend Class frmDorberexLibrary
                 If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
                 ' One link row is added per category ID, all pointing at the new BookID; an ID
                 ' listed twice gets one.
-                For intnumOfBooksInLib = 0 To UBound(strLibeanAuthorizationETS)
-                    If Array.IndexOf(strLibeanAuthorizationETS, strLibeanAuthorizationETS(intnumOfBooksInLib)) = intnumOfBooksInLib Then rstNewImportedBook.Open("INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (" & CStr(lngMaxBookID) & ", " & strLibeanAuthorizationETS(intnumOfBooksInLib) & ")", cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
+                For intCategoryIndex = 0 To UBound(strExportCategoryIDs)
+                    If Array.IndexOf(strExportCategoryIDs, strExportCategoryIDs(intCategoryIndex)) = intCategoryIndex Then rstNewImportedBook.Open("INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (" & CStr(lngMaxBookID) & ", " & strExportCategoryIDs(intCategoryIndex) & ")", cnnNewImportedBook, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockBatchOptimistic, CommandTypeEnum.adCmdText)
                     If rstNewImportedBook.State And ADODB.ObjectStateEnum.adStateOpen Then rstNewImportedBook.Close()
-                Next intnumOfBooksInLib
+                Next intCategoryIndex
             End If
         End If
 
@@ -390,7 +390,7 @@ CorruptError:
     ''' the placeholder name, and the path is cut back to its folder.
     ''' </summary>
     Public Function ChooseFromDirectory() As String
-        On Error GoTo ErrronosOnusCorrusicus
+        On Error GoTo ChooseFolderFailed
         If Directory.Exists(DorberexGlobals.sUserDocPath & "\My eBooks\Exports") Then
             If DorberexGlobals.pulledLastTextExportLocation = "" Then
                 comdiagTextExportsSave.InitialDirectory = DorberexGlobals.sUserDocPath & "\My eBooks\Exports\"
@@ -420,7 +420,7 @@ CorruptError:
         comdiagTextExportsSave.FileName = Strings.Left(comdiagTextExportsSave.FileName, InStrRev(comdiagTextExportsSave.FileName, IO.Path.DirectorySeparatorChar) - 1)
 
         Return comdiagTextExportsSave.FileName
-ErrronosOnusCorrusicus:
+ChooseFolderFailed:
         Return ""
     End Function
 
