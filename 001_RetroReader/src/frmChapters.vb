@@ -465,7 +465,6 @@ Friend Class frmChapters
     Private Sub frmChapters_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Cancel is read and written back unchanged, so closing is never cancelled here.
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         If Not rsChaptersWork Is Nothing Then
             If rsChaptersWork.State And ADODB.ObjectStateEnum.adStateOpen Then
                 rsChaptersWork.Close()

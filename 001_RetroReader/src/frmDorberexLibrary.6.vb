@@ -212,7 +212,6 @@ L0:
 #Region "Form/Window Management"
     Private Sub frmDorberexLibrary_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         FormPosSave(Me)
         System.Windows.Forms.Application.DoEvents()
         FlushTwice()

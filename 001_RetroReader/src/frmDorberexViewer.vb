@@ -140,7 +140,6 @@ Friend Class frmDorberexViewer
     Private Sub frmDorberexViewer_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Cancel is copied and written back unchanged, so this handler never stops the close.
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
         ' The auto bookmark is written before the window position is saved and the data flushed.
         If pulledAutoBookmark = "True" Then

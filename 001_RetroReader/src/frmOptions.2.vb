@@ -503,7 +503,6 @@ Partial Friend Class frmOptions
     ''' </summary>
     Private Sub frmOptions_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         FormPosSave(Me)
 
         ' The library is shown and refilled before this form finishes closing.

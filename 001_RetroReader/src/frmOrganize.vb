@@ -590,7 +590,6 @@ Partial Friend Class frmOrganize
     Private Sub frmOrganize_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Cancel is written back unchanged, so closing is never cancelled here.
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         FormPosSave(Me)
         If Not rsCategoryMaintenance Is Nothing Then
             If (rsCategoryMaintenance.State And ADODB.ObjectStateEnum.adStateOpen) Then

@@ -210,7 +210,6 @@ Partial Friend Class frmSapiDorberexViewer
         ' Cancel is written back unchanged, so closing is never stopped here; the bookmark is
         ' saved before the window position.
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         ' The setting is compared as the text "True".
         If DorberexGlobals.pulledAutoBookmark = "True" Then 'bookmark automatically if autobookmark is set to true
             mnuBookmark_Click(mnuBookmark, New System.EventArgs())
