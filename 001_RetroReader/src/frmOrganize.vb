@@ -395,14 +395,10 @@ Partial Friend Class frmOrganize
     Private Function RebuildEverything() As Boolean
         '############walkthru - ,,
         'resets the window to the beginning, then rebuilds it again from scratch
-        Dim rsCategory As ADODB.Recordset
         Dim lngToLose As Integer
-        Dim strSQL As String
         Dim blnSuccess As Boolean
-        Dim varForeignKeyID As Object
         Dim Y As Short
         Dim BookData As BookListItem
-        Dim intSelect As Short
         strTypeOfMaintenance = ""
         lstbxAssignedCategories.Items.Clear()
         blnContinue = OpenDorberexLibrary(False, False, False)

@@ -382,8 +382,6 @@ Public Class RdfToAccess
 
     Public Function RdfToAccessPre(ByVal Feed As RdfFeed, ByVal ConnectionString As String, ByVal TemplatePathAndName As String, ByVal DBPathAndName As String) As Boolean
         Dim cn As ADODB.Connection
-        Dim i As Int32
-        Dim mytempstring As String
         Dim myarray() As String
         Dim MyUpdatedDate As String = ""
         Dim xstring As String
@@ -414,7 +412,6 @@ Public Class RdfToAccess
     Public Function RdfToAccessMain(ByVal Feed As RdfFeed, ByVal ConnectionString As String, ByVal TemplatePathAndName As String, ByVal DBPathAndName As String) As Boolean
         Dim cn As ADODB.Connection = Nothing
         Dim i As Int32
-        Dim mytempstring As String
         Dim myarray() As String
         Dim MyUpdatedDate As String = ""
         Dim xstring As String
