@@ -495,4 +495,13 @@ ErrHandler:
 
 #End Region
 
+    ''' <summary>
+    ''' Returns an in-memory copy of the picture so the file itself is not kept open.
+    ''' </summary>
+    Public Function LoadPictureCopy(ByVal strPath As String) As Image
+        Using imgFile As Image = Image.FromFile(strPath)
+            Return New Bitmap(imgFile)
+        End Using
+    End Function
+
 End Module

@@ -668,13 +668,4 @@ Partial Friend Class frmOptions
 
     End Sub
 
-    ''' <summary>
-    ''' Returns an in-memory copy of the picture so the file itself is not kept open.
-    ''' </summary>
-    Private Function LoadPictureCopy(ByVal strPath As String) As Image
-        Using imgFile As Image = Image.FromFile(strPath)
-            Return New Bitmap(imgFile)
-        End Using
-    End Function
-
 End Class

@@ -465,9 +465,7 @@ Partial Friend Class frmOrganize
             If Len(Trim(pulledCategoriesPicPath)) > 7 Then
                 If System.IO.File.Exists(pulledCategoriesPicPath) Then
                     If _Image1_1.Image IsNot Nothing Then _Image1_1.Image.Dispose()
-                    Using imgFile As Image = Image.FromFile(pulledCategoriesPicPath)
-                        _Image1_1.Image = New Bitmap(imgFile)
-                    End Using
+                    _Image1_1.Image = LoadPictureCopy(pulledCategoriesPicPath)
                     _Image1_1.Visible = True
                 Else
                     _Image1_1.Visible = False
