@@ -885,13 +885,13 @@ ERROR_TESTING:
     Private Sub VoiceCB_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles VoiceCB.SelectedIndexChanged
 
         ' The voice token is found by its description, so VoiceCB may leave out some voices.
-        Dim i As Integer
-        For i = 0 To objVoice.GetVoices("", "").Count - 1
-            If objVoice.GetVoices("", "").Item(i).GetDescription(0) = CStr(Me.VoiceCB.SelectedItem) Then
-                objVoice.Voice = objVoice.GetVoices("", "").Item(i)
+        Dim tok As SpeechLib.ISpeechObjectToken
+        For Each tok In objVoice.GetVoices("", "")
+            If tok.GetDescription(0) = CStr(Me.VoiceCB.SelectedItem) Then
+                objVoice.Voice = tok
                 Exit For
             End If
-        Next i
+        Next tok
 
     End Sub
 
