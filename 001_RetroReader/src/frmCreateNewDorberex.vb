@@ -626,7 +626,7 @@ Friend Class frmCreateNewDorberex
     ''' Builds the working copy that the rest of the dialog imports. There are three cases. If
     ''' Gutenberg start/end markers are found, the user may strip everything outside them. If a
     ''' RetroReader meta block is found, its fields go into mymeta and the block is dropped.
-    ''' Otherwise the file is copied unchanged. Except after a "No" to the Gutenberg prompt,
+    ''' Otherwise the file is copied unchanged, as it is after a "No" to the Gutenberg prompt.
     ''' strInputFilePath ends up pointing at Copy_Of_Your_Original_Text_File.txt in the Settings
     ''' folder.
     ''' </summary>
@@ -719,8 +719,8 @@ Friend Class frmCreateNewDorberex
                     "Would you like RetroReader to strip out the license information and" & Environment.NewLine & _
                     "all references to Project Gutenberg from the imported text," & Environment.NewLine & _
                     "so as to remain in compliance with the Project Gutenberg Terms of Use?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Pre-process this file?")
-            ' On "No" nothing is written, and strInputFilePath keeps pointing at the file the user
-            ' chose.
+            ' On "No" the file is copied unchanged, so the clean-ups never rewrite the user's own
+            ' file.
             If achoice = MsgBoxResult.Yes Then
 
                 tbComment.Text = ""
@@ -745,6 +745,9 @@ Friend Class frmCreateNewDorberex
                 thewriter.Write(sb.ToString)
                 thewriter.Close()
 
+                DorberexGlobals.strInputFilePath = DorberexGlobals.sApplicationDataPath & "\RetroReader\Settings\Copy_Of_Your_Original_Text_File.txt"
+            Else
+                File.Copy(DorberexGlobals.strInputFilePath, DorberexGlobals.sApplicationDataPath & "\RetroReader\Settings\Copy_Of_Your_Original_Text_File.txt")
                 DorberexGlobals.strInputFilePath = DorberexGlobals.sApplicationDataPath & "\RetroReader\Settings\Copy_Of_Your_Original_Text_File.txt"
             End If
         ElseIf finishofmeta <> 0 And intEndMeta <> 0 Then
