@@ -526,13 +526,16 @@ Friend Class frmCreateNewDorberex
         timerBrainwave.Enabled = False
 
         FirstProcess = Process.Start(theFile)
-        FirstProcess.WaitForExit()
+        ' Start gives no process when the file goes to an editor that is already running.
+        If FirstProcess IsNot Nothing Then FirstProcess.WaitForExit()
 
 
-        If FirstProcess.ExitCode = 0 Then
+        If FirstProcess Is Nothing Then
+        ElseIf FirstProcess.ExitCode = 0 Then
             FirstProcess.Close()
         Else
-            FirstProcess.Kill()
+            ' The process has exited, so it is released, as Kill would throw.
+            FirstProcess.Close()
         End If
 
         System.Windows.Forms.Application.DoEvents()
