@@ -294,7 +294,7 @@ FormatCB_SelectedIndexChanged_Error:
         ComDlgSave.Filter = "All Files (*.*)|*.*|Wave Files (*.wav)|*.wav"
         ' FilterIndex is 1-based, so 2 selects the Wave Files filter.
         ComDlgSave.FilterIndex = 2
-        ComDlgSave.ShowDialog()
+        If ComDlgSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         If m_bSpeaking Then
             ' currently speaking, terminate that first
