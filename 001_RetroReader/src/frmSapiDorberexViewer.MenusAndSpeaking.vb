@@ -350,7 +350,7 @@ mnuFileSaveToWAV_Error:
 
     Private Sub VoiceRateSldr_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles VoiceRateSldr.Scroll
 
-        Voice.Rate = VoiceRateSldr.Value
+        If Not Voice Is Nothing Then Voice.Rate = VoiceRateSldr.Value
         ' Rate is saved to UserSetting25 and mirrored in pulledSapiRate, so both stay in step.
         WriteIni(sApplicationDataPath & sIniPath, "Settings", "UserSetting25", VoiceRateSldr.Value.ToString, m_CryptoKey)
         pulledSapiRate = VoiceRateSldr.Value.ToString
@@ -605,8 +605,9 @@ StopBtn_Click_Error:
 
         If blnFormInitializing Then Exit Sub
 
-        ' The combo index must match the order of GetVoices.
-        Voice.Voice = Voice.GetVoices.Item(VoiceCB.SelectedIndex)
+        ' The combo index must match the order of GetVoices. After Stop there is no voice until
+        ' the next speak makes one.
+        If Not Voice Is Nothing Then Voice.Voice = Voice.GetVoices.Item(VoiceCB.SelectedIndex)
 
         If Visible Then
             tbWhichBox.Focus()
@@ -616,7 +617,7 @@ StopBtn_Click_Error:
 
     Private Sub VoiceVolumeSldr_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles VoiceVolumeSldr.Scroll
 
-        Voice.Volume = VoiceVolumeSldr.Value
+        If Not Voice Is Nothing Then Voice.Volume = VoiceVolumeSldr.Value
         ' Volume is saved to UserSetting26 and mirrored in pulledSapiVolume.
         WriteIni(sApplicationDataPath & sIniPath, "Settings", "UserSetting26", VoiceVolumeSldr.Value.ToString, m_CryptoKey)
         pulledSapiVolume = VoiceVolumeSldr.Value.ToString
