@@ -14,9 +14,10 @@ Partial Friend Class frmAgentDorberexViewer
 	Public Function PresentASpeakingPage(ByRef nPage As Short) As Boolean
 		
 		Dim strTempLines As String
-		' A call made after the last spread has been shown draws nothing. It swaps the trigger for
-		' blnRedLastPage, so the end of the book is reported once.
-		If blnTriggerLastPage = True Then
+		' A call for the last spread or past it, made after the last spread has been shown, draws
+		' nothing. It swaps the trigger for blnRedLastPage, so the end of the book is reported once.
+		' A call for an earlier spread draws it.
+		If blnTriggerLastPage = True AndAlso (rsReaderDB Is Nothing OrElse nPage >= rsReaderDB.RecordCount - 2) Then
 			blnRedLastPage = True
 			blnTriggerLastPage = False
 		Else
@@ -31,6 +32,8 @@ Partial Friend Class frmAgentDorberexViewer
 			If nPage >= (rsReaderDB.RecordCount - 1) Then
 				nPage = rsReaderDB.RecordCount - 1
 				blnTriggerLastPage = True
+			Else
+				blnTriggerLastPage = False
 			End If
 			
 			strTempPage = ""

@@ -9,9 +9,9 @@ Partial Friend Class frmSapiDorberexViewer
 	''' open, or when the call only consumes the last-page trigger.
 	''' </summary>
 	Public Function PresentASpeakingPage(ByRef nPage As Short) As Boolean
-        ' While the trigger is set, a call only records that the last pair was reached and returns
-        ' False without moving or redrawing.
-        If DorberexGlobals.blnTriggerLastPage = True Then ' the second set of pages have been presented
+        ' While the trigger is set, a call for the last pair or past it only records that the last
+        ' pair was reached and returns False without moving or redrawing.
+        If DorberexGlobals.blnTriggerLastPage = True AndAlso (rsReaderDB Is Nothing OrElse nPage >= rsReaderDB.RecordCount - 2) Then ' the second set of pages have been presented
             DorberexGlobals.blnRedLastPage = True
             DorberexGlobals.blnTriggerLastPage = False
         Else
@@ -28,6 +28,7 @@ Partial Friend Class frmSapiDorberexViewer
                 nPage = rsReaderDB.RecordCount - 1 'linking to last page causes a leading / non-trailing line break issues
                 DorberexGlobals.blnTriggerLastPage = True
             Else
+                DorberexGlobals.blnTriggerLastPage = False
             End If
             strTempPage = ""
             ' The left page always sits at an even record index, e.g. 7 becomes 6; nPage is ByRef,
