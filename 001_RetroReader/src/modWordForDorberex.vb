@@ -473,7 +473,7 @@ Module modWordForDorberex
 		
 		Dim Pic As Integer
 		' OPUSAPP is the window class of Word's main window. When none exists, no message is sent.
-		Pic = FindWindow("OPUSAPP", 0) 'Find the wordclass.
+		Pic = FindWindow("OPUSAPP", vbNullString) 'Find the wordclass.
 		If Pic = 0 Then
 			Exit Sub '(Word is asleep.) Exit sub.
 		End If
@@ -512,7 +512,7 @@ Module modWordForDorberex
 			Exit Function
 		End If
 		
-		lhWnd = FindWindow(sClass, 1)
+		lhWnd = FindWindow(sClass, vbNullString)
 		
 		If lhWnd = 0 Then
 			IsAppRunning = False
