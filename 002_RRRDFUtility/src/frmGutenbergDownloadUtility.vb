@@ -310,8 +310,8 @@ L0:
             Me.Show()
             NotifyIcon1.Visible = False
         Else
-            mySettings.LastSuccessfulDownloadDate = Format(Now, "MM/dd/yyyy")
-            mySettings.LastSuccessfulDownloadDate = Format(Now, "MM/dd/yyyy")
+            mySettings.LastSuccessfulDownloadDate = Now.ToString("MM/dd/yyyy", CultureInfo.InvariantCulture)
+            mySettings.LastSuccessfulDownloadDate = Now.ToString("MM/dd/yyyy", CultureInfo.InvariantCulture)
             mySettings.Successful = "True"
 
             setIniData(mySettings)
@@ -539,7 +539,7 @@ L0:
             success = RdfReader.GetAndProcessFeed(rdfLink, provider, templateLink, pgLink)
             If Not success Then Throw New Exception("The catalog could not be read.")
 
-            mySettings.LastSuccessfulExtractDate = Format(Now, "MM/dd/yyyy")
+            mySettings.LastSuccessfulExtractDate = Now.ToString("MM/dd/yyyy", CultureInfo.InvariantCulture)
             mySettings.Successful = "True"
 
             cmdRun.Enabled = False
