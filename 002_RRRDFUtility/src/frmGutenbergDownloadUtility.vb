@@ -525,7 +525,9 @@ L0:
 
             '----------------------------------------------------------------------------------------
             success = myInflate(whereToSave, sCommonApplicationDataPath & sInflatePath & "\catalog.rdf")
+            If Not success Then Throw New Exception("The catalog could not be unpacked.")
             success = fixLineTerminationError(sCommonApplicationDataPath & sInflatePath & "\catalog.rdf\catalog.rdf")
+            If Not success Then Throw New Exception("The catalog could not be read.")
 
             ''-------------------------------------------------------------------------
             ''Create the database and related tables and run an 'extract'.
