@@ -359,9 +359,8 @@ Partial Friend Class frmOrganize
                     If MyResult1 = MsgBoxResult.Yes Then
                         'now this category
                         rsCategoryMaintenance = New ADODB.Recordset
-                        ' The category row goes first, then its link rows. BooksTbl.BookCategory
-                        ' is not changed here, so a book's ID string can still hold the deleted
-                        ' ID, and the book list will not show it.
+                        ' The category row goes first, then its link rows, then the ID in each
+                        ' book's BooksTbl.BookCategory string.
                         strCategoryMaintenance = "DELETE * FROM CategoriesTbl WHERE CategoryID=" & CStr(TempCategoryID) & ""
                         rsCategoryMaintenance.Open(strCategoryMaintenance, strDorberexConnectionString, 2, 4)
                         System.Windows.Forms.Application.DoEvents()
@@ -370,6 +369,27 @@ Partial Friend Class frmOrganize
                         strCategoryMaintenance = "DELETE * FROM BooksCategoriesTbl WHERE CategoryID=" & CStr(TempCategoryID) & ""
                         rsCategoryMaintenance.Open(strCategoryMaintenance, strDorberexConnectionString, 2, 4)
                         System.Windows.Forms.Application.DoEvents()
+
+                        'and from each book's ID string; a book left with none goes to General
+                        rsCategoryMaintenance.Open("SELECT BookID, BookCategory FROM BooksTbl", strDorberexConnectionString & "Mode=Read|Write", 1, 3)
+                        Do While Not rsCategoryMaintenance.EOF
+                            Dim CategoryIDs() As String = Split(rsCategoryMaintenance.Fields("BookCategory").Value & "", ".")
+                            If Array.IndexOf(CategoryIDs, CStr(TempCategoryID)) >= 0 Then
+                                CategoryIDs = CategoryIDs.Where(Function(ID) ID <> CStr(TempCategoryID)).ToArray()
+                                rsCategoryMaintenance.Fields("BookCategory").Value = If(CategoryIDs.Length = 0, "1", Join(CategoryIDs, "."))
+                                rsCategoryMaintenance.Update()
+                                If CategoryIDs.Length = 0 Then
+                                    ' General's link row too, as an unassign of the last category writes it.
+                                    Dim cmd As New ADODB.Command
+                                    cmd.ActiveConnection = cnDorberexLibrary
+                                    cmd.CommandText = "INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (?, 1)"
+                                    cmd.Parameters.Append(cmd.CreateParameter("BookID", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , rsCategoryMaintenance.Fields("BookID").Value))
+                                    cmd.Execute()
+                                End If
+                            End If
+                            rsCategoryMaintenance.MoveNext()
+                        Loop
+                        rsCategoryMaintenance.Close()
 
                         'now closes
                         rsCategoryMaintenance = Nothing
