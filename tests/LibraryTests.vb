@@ -339,7 +339,7 @@ Public Class LibraryTests
         org._cmdCategoryMaintenance_0.PerformClick()
         Pump()
 
-        ' Essays had the top number, 3; Walden, in Essays only, still has it in its dotted list.
+        ' Essays had the top number, 3, which is not given again.
         Assert.Equal({"1|General", "2|Novels", "4|Drama"}, Rows("SELECT CategoryID, CategoryName FROM CategoriesTbl ORDER BY CategoryID"))
     End Sub
 
@@ -363,6 +363,28 @@ Public Class LibraryTests
         Click(org, "cmdOrganize_Click", org._cmdOrganize_0)
         Click(org, "cmdOrganize_Click", org._cmdOrganize_2)
         Assert.Equal("First, select a category from the 'Available Categories' list.", m_boxes.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ADeletedCategoryLeavesEveryBooksListAndIsNotAssignedBackWithAnother()
+        SelectBook("Walden")
+        m_lib.cmdOrganize.PerformClick()
+        Pump()
+        Dim org As frmOrganize = RetroReader.My.MyProject.Forms.frmOrganize
+        m_answer = "Yes"
+        org.cbAvailableCategories.Text = "Novels"
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_3)
+        ' Persuasion was in Novels only: it is left in General.
+        Assert.Equal("1", Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=3"))
+        Assert.Equal(1, DorberexFunctions.GetCount("BooksCategoriesTbl", "WHERE BookID=3 AND CategoryID=1", ""))
+
+        ' Emma, in General and Novels, is given Essays: Novels does not come back with it.
+        org.lstbxBooks.SelectedIndex = org.lstbxBooks.Items.Cast(Of BookListItem).ToList().FindIndex(Function(b) b.BookID = 1)
+        Pump()
+        org.cbAvailableCategories.SelectedIndex = 1
+        Click(org, "cmdOrganize_Click", org._cmdOrganize_0)
+        Assert.Equal("1.3", Scalar("SELECT BookCategory FROM BooksTbl WHERE BookID=1"))
+        Assert.Equal(0, DorberexFunctions.GetCount("BooksCategoriesTbl", "WHERE CategoryID=2", ""))
     End Sub
 
     Private Function Search(ByVal loc As frmLocateInLibrary, ByVal searchType As RadioButton, ByVal term As String) As Integer()
