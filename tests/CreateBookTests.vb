@@ -137,6 +137,42 @@ Public Class CreateBookTests
         Assert.Equal(1, DorberexFunctions.GetCount("PagesTbl"))
     End Sub
 
+    <Fact>
+    Public Sub ANoToTheGutenbergStripLeavesTheUsersFileAsItWas()
+        Dim f As String = Sample("gutenberg.txt", "Title: The Small Book", "Author: Ann Writer", "", "*** START OF THIS PROJECT GUTENBERG EBOOK THE SMALL BOOK ***", "", _
+                                 "It was _very_ small.", "", "*** END OF THIS PROJECT GUTENBERG EBOOK THE SMALL BOOK ***", "", "Licence.")
+        Dim before As String = File.ReadAllText(f)
+        Dim frm As frmCreateNewDorberex = RetroReader.My.MyProject.Forms.frmCreateNewDorberex
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm.chbRemoveAllUnderscores, {EventArgs.Empty})
+        ' The strip prompt is closed, which is no Yes: the text is taken whole.
+        m_boxCloser.Start()
+        CreateNow(f)
+        DorberexGlobals.blnRemoveAllUnderscores = False
+
+        Assert.Equal(2, m_boxesClosed)
+        Assert.Equal("The Small Book", Book(1, "BookTitle"))
+        Assert.Contains("It was very small.", String.Join("", Pages(1)))
+        Assert.Equal(before, File.ReadAllText(f))
+    End Sub
+
+    <Fact>
+    Public Sub PreEditOfATextThatEndsWithAnErrorReloadsThePreview()
+        ' A text marked executable, as on a stick formatted for Windows: the shell runs it, and
+        ' it ends with an error.
+        Dim f As String = Sample("marked.txt", "Title: The Small Book", "Author: Ann Writer", "", "Text.")
+        Diagnostics.Process.Start("chmod", "+x " & f).WaitForExit()
+        Dim frm As frmCreateNewDorberex = RetroReader.My.MyProject.Forms.frmCreateNewDorberex
+        frm.Show()
+        frm.initialProcessOfTextFile(f)
+        CatalogBrowserTests.Pump(Function() frm.cmdPreEdit.Enabled)
+        ' What was typed in the preview gives way to the file's text.
+        frm.tbPreview.Text = ""
+        frm.cmdPreEdit.PerformClick()
+
+        Assert.Equal(File.ReadAllText(f), frm.tbPreview.Text)
+        Assert.True(frm._cmdCreateBook_0.Enabled)
+    End Sub
+
     Private Function CleanUp(ByVal pass As Func(Of String, Boolean), ByVal ParamArray lines() As String) As String
         Dim f As String = Sample("pass.txt", lines)
         pass(f)
