@@ -167,6 +167,34 @@ Public Class CatalogUtilityTests
     End Sub
 
     <Fact>
+    Public Sub ARunUnderALocaleWithAnotherDateSeparatorIsUpToDateAtTheNextStart()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            File.WriteAllText(m_ini, "Successful=False")
+            Using zip As New Ionic.Zip.ZipFile(m_common & "/Gutenberg/catalog.rdf.zip")
+                zip.AddEntry("catalog.rdf", "<?xml version=""1.0""?><rdf:RDF xmlns:rdf=""http://www.w3.org/1999/02/22-rdf-syntax-ns#"" xmlns:dc=""http://purl.org/dc/elements/1.1/"" xmlns:pgterms=""http://www.gutenberg.org/rdfterms/"">" &
+                             "<rdf:Description rdf:about=""""><dc:created>2010-03-14</dc:created></rdf:Description><pgterms:etext rdf:ID=""etext1""><dc:title>Book 1</dc:title></pgterms:etext></rdf:RDF>")
+                zip.Save()
+            End Using
+            Dim f As frmGutenbergDownloadUtility = NewUtility()
+            f.Show()
+            m_answerer.Start()
+            f.cmdRun.PerformClick()
+            f.Close()
+            ' The next start reads the dates the run wrote.
+            f = NewUtility()
+            f.Show()
+            Dim feedback As String = f.lblFeedback.Text
+            f.Close()
+
+            Assert.Equal("You are up to date and do not need to run this utility. Enjoy!", feedback)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ResetLeavesNoFiles()
         File.WriteAllText(m_common & "/Gutenberg/catalog.rdf.zip", "x")
         Directory.CreateDirectory(m_common & "/Gutenberg/catalog.rdf")
