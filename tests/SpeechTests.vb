@@ -15,8 +15,10 @@ Public Class SpeechTests
     Private m_boxes As New List(Of String)
     ' A file dialog is answered with Cancel instead of Save.
     Private m_cancelDialog As Boolean
-    ' The wave format setting as a fresh install has it, put back when the test ends.
+    ' The wave format, rate and volume settings as a fresh install has them, put back when the test ends.
     Private ReadOnly m_sapiFormat As String = DorberexGlobals.pulledSapiFormat
+    Private ReadOnly m_sapiRate As String = DorberexGlobals.pulledSapiRate
+    Private ReadOnly m_sapiVolume As String = DorberexGlobals.pulledSapiVolume
 
     ' Pages 0 to 3 are the book's front pages; the reading starts at 4.
     Private ReadOnly m_pages As String() = {"Title", "Blank", "Notice", "Contents",
@@ -85,6 +87,8 @@ Public Class SpeechTests
         DorberexGlobals.pulledTTSType = "Sapi"
         DorberexGlobals.pulledAutoBookmark = "True"
         DorberexGlobals.pulledSapiFormat = m_sapiFormat
+        DorberexGlobals.pulledSapiRate = m_sapiRate
+        DorberexGlobals.pulledSapiVolume = m_sapiVolume
         DorberexGlobals.FreeSpaceAvailable = Nothing
         Directory.Delete(m_root, True)
     End Sub
@@ -182,6 +186,47 @@ Public Class SpeechTests
         AssertSpokenWave(wav, 22050, 1)
     End Sub
 
+    ' A second Save as WAV whose dialog is cancelled writes nothing, not even to the first save's name.
+    <Fact>
+    Public Sub CancellingSaveToWaveWritesNoFile()
+        Dim sapi As frmSapiDorberexViewer = OpenAndEnableSpeech()
+        Dim wav As String = Path.Combine(m_root, "pages.wav")
+        sapi.ComDlgSave.FileName = wav
+        m_boxCloser.Start()
+        sapi.mnuFileSaveToWave.PerformClick()
+        ' The reader goes on reading after a save (see Dispose); the user stops it.
+        sapi.mnuStopReading.PerformClick()
+        File.Delete(wav)
+        m_cancelDialog = True
+        sapi.mnuFileSaveToWave.PerformClick()
+        m_boxCloser.Stop()
+
+        Assert.Equal({"File Saved"}, m_boxes)
+        Assert.False(File.Exists(wav))
+    End Sub
+
+    ' After Stop there is no voice until the next speak: the rate and volume moved meanwhile are
+    ' saved, and the next Start Reading speaks with them.
+    <Fact>
+    Public Sub RateAndVolumeMovedAfterStopAreTakenByTheNextSpeak()
+        Dim sapi As frmSapiDorberexViewer = OpenAndEnableSpeech()
+        sapi.mnuStartReading.PerformClick()
+        sapi.mnuStopReading.PerformClick()
+        Dim scroll As Action(Of TrackBar, Integer) = Sub(bar, value)
+                                                         bar.Value = value
+                                                         GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(bar, {EventArgs.Empty})
+                                                     End Sub
+        scroll(sapi.VoiceRateSldr, 3)
+        scroll(sapi.VoiceVolumeSldr, 60)
+        Assert.Equal("3", DorberexGlobals.pulledSapiRate)
+        Assert.Equal("60", DorberexGlobals.pulledSapiVolume)
+
+        sapi.mnuStartReading.PerformClick()
+        Assert.True(sapi.StopBtn.Enabled)
+        Assert.Equal(3, sapi.Voice.Rate)
+        Assert.Equal(60, sapi.Voice.Volume)
+    End Sub
+
     ' A 16-bit WAV file of the rate and channels given holding at least a second of sound.
     Private Shared Sub AssertSpokenWave(ByVal wav As String, ByVal rate As Integer, ByVal channels As Short)
         Dim bytes As Byte() = File.ReadAllBytes(wav)
@@ -218,6 +263,29 @@ Public Class SpeechTests
         Assert.Contains(m_pages(7), agent.Text2.Text)
         ' After the last page the reading stops by itself.
         Assert.Equal("Start Reading", agent.mnuStartStopReading.Text)
+    End Sub
+
+    ' From the last spread (>|) each < draws the spread before it; the book gets a third spread.
+    <Fact>
+    Public Sub TheAgentReaderTurnsBackFromTheLastSpreadOneSpreadAtATime()
+        Dim pages As New ADODB.Recordset
+        pages.Open("SELECT BookID, PageNumber, PageContent FROM PagesTbl", DorberexGlobals.cnDorberexLibrary, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockBatchOptimistic, ADODB.CommandTypeEnum.adCmdText)
+        For Each n As Integer In {8, 9}
+            pages.AddNew()
+            pages.Fields("BookID").Value = 7
+            pages.Fields("PageNumber").Value = n
+            pages.Fields("PageContent").Value = "Night " & n & " came."
+            pages.UpdateBatch()
+        Next
+        DorberexGlobals.pulledTTSType = "Agent"
+        Dim agent As frmAgentDorberexViewer = OpenAndEnableSpeech()
+
+        agent.cmdNav_RightWall.PerformClick()
+        Assert.Contains("Night 8 came.", agent.Text1.Text)
+        agent.cmdNav_Left.PerformClick()
+        Assert.Contains(m_pages(6), agent.Text1.Text)
+        agent.cmdNav_Left.PerformClick()
+        Assert.Contains(m_pages(4), agent.Text1.Text)
     End Sub
 
     ' The library's Export to audio, steps one and two of the wizard (with the format given, if
