@@ -59,6 +59,20 @@ Public Class CatalogUtilityTests
         Return f
     End Function
 
+    ' Run on a catalog already downloaded, its questions answered Yes.
+    Private Function RunOnCatalog(ByVal rdf As String) As frmGutenbergDownloadUtility
+        File.WriteAllText(m_ini, "Successful=False")
+        Using zip As New Ionic.Zip.ZipFile(m_common & "/Gutenberg/catalog.rdf.zip")
+            zip.AddEntry("catalog.rdf", rdf)
+            zip.Save()
+        End Using
+        Dim f As frmGutenbergDownloadUtility = NewUtility()
+        f.Show()
+        m_answerer.Start()
+        f.cmdRun.PerformClick()
+        Return f
+    End Function
+
     Private Function StartServer() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
@@ -127,15 +141,7 @@ Public Class CatalogUtilityTests
 
     <Fact>
     Public Sub ACatalogThatCannotBeReadIsAFailedExtraction()
-        File.WriteAllText(m_ini, "Successful=False")
-        Using zip As New Ionic.Zip.ZipFile(m_common & "/Gutenberg/catalog.rdf.zip")
-            zip.AddEntry("catalog.rdf", "not a catalog")
-            zip.Save()
-        End Using
-        Dim f As frmGutenbergDownloadUtility = NewUtility()
-        f.Show()
-        m_answerer.Start()
-        f.cmdRun.PerformClick()
+        Dim f As frmGutenbergDownloadUtility = RunOnCatalog("not a catalog")
         CatalogBrowserTests.Pump(Function() m_boxes.Count = 2)
         Dim ini As String = File.ReadAllText(m_ini)
         f.Close()
@@ -147,18 +153,10 @@ Public Class CatalogUtilityTests
 
     <Fact>
     Public Sub ABookWithADescriptionOfOver32767CharactersIsExtractedWithTheOthers()
-        File.WriteAllText(m_ini, "Successful=False")
-        Using zip As New Ionic.Zip.ZipFile(m_common & "/Gutenberg/catalog.rdf.zip")
-            zip.AddEntry("catalog.rdf", "<?xml version=""1.0""?><rdf:RDF xmlns:rdf=""http://www.w3.org/1999/02/22-rdf-syntax-ns#"" xmlns:dc=""http://purl.org/dc/elements/1.1/"" xmlns:pgterms=""http://www.gutenberg.org/rdfterms/"">" &
+        Dim f As frmGutenbergDownloadUtility = RunOnCatalog("<?xml version=""1.0""?><rdf:RDF xmlns:rdf=""http://www.w3.org/1999/02/22-rdf-syntax-ns#"" xmlns:dc=""http://purl.org/dc/elements/1.1/"" xmlns:pgterms=""http://www.gutenberg.org/rdfterms/"">" &
                          "<rdf:Description rdf:about=""""><dc:created>2010-03-14</dc:created></rdf:Description>" &
                          "<pgterms:etext rdf:ID=""etext1""><dc:title>Book 1</dc:title><dc:description>" & String.Concat(Enumerable.Repeat("A long one. ", 3000)) & "</dc:description></pgterms:etext>" &
                          "<pgterms:etext rdf:ID=""etext2""><dc:title>Book 2</dc:title></pgterms:etext></rdf:RDF>")
-            zip.Save()
-        End Using
-        Dim f As frmGutenbergDownloadUtility = NewUtility()
-        f.Show()
-        m_answerer.Start()
-        f.cmdRun.PerformClick()
         Dim ini As String = File.ReadAllText(m_ini)
         f.Close()
 
@@ -171,16 +169,8 @@ Public Class CatalogUtilityTests
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Try
-            File.WriteAllText(m_ini, "Successful=False")
-            Using zip As New Ionic.Zip.ZipFile(m_common & "/Gutenberg/catalog.rdf.zip")
-                zip.AddEntry("catalog.rdf", "<?xml version=""1.0""?><rdf:RDF xmlns:rdf=""http://www.w3.org/1999/02/22-rdf-syntax-ns#"" xmlns:dc=""http://purl.org/dc/elements/1.1/"" xmlns:pgterms=""http://www.gutenberg.org/rdfterms/"">" &
+            Dim f As frmGutenbergDownloadUtility = RunOnCatalog("<?xml version=""1.0""?><rdf:RDF xmlns:rdf=""http://www.w3.org/1999/02/22-rdf-syntax-ns#"" xmlns:dc=""http://purl.org/dc/elements/1.1/"" xmlns:pgterms=""http://www.gutenberg.org/rdfterms/"">" &
                              "<rdf:Description rdf:about=""""><dc:created>2010-03-14</dc:created></rdf:Description><pgterms:etext rdf:ID=""etext1""><dc:title>Book 1</dc:title></pgterms:etext></rdf:RDF>")
-                zip.Save()
-            End Using
-            Dim f As frmGutenbergDownloadUtility = NewUtility()
-            f.Show()
-            m_answerer.Start()
-            f.cmdRun.PerformClick()
             f.Close()
             ' The next start reads the dates the run wrote.
             f = NewUtility()
