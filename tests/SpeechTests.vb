@@ -174,7 +174,7 @@ Public Class SpeechTests
 
     ' On a fresh install: the format is the one Program Settings saves untouched.
     <Fact>
-    Public Sub SaveToWaveWritesBothPagesAsSound()
+    Public Sub SaveToWaveWritesBothPagesAsSoundAndNothingWhenCancelled()
         Dim sapi As frmSapiDorberexViewer = OpenAndEnableSpeech()
         Dim wav As String = Path.Combine(m_root, "pages.wav")
         sapi.ComDlgSave.FileName = wav
@@ -184,23 +184,15 @@ Public Class SpeechTests
 
         Assert.Equal({"File Saved"}, m_boxes)
         AssertSpokenWave(wav, 22050, 1)
-    End Sub
 
-    ' A second Save as WAV whose dialog is cancelled writes nothing, not even to the first save's name.
-    <Fact>
-    Public Sub CancellingSaveToWaveWritesNoFile()
-        Dim sapi As frmSapiDorberexViewer = OpenAndEnableSpeech()
-        Dim wav As String = Path.Combine(m_root, "pages.wav")
-        sapi.ComDlgSave.FileName = wav
-        m_boxCloser.Start()
-        sapi.mnuFileSaveToWave.PerformClick()
-        ' The reader goes on reading after a save (see Dispose); the user stops it.
+        ' A second Save as WAV whose dialog is cancelled writes nothing, not even to the first
+        ' save's name. The reader goes on reading after a save (see Dispose); the user stops it.
         sapi.mnuStopReading.PerformClick()
         File.Delete(wav)
         m_cancelDialog = True
+        m_boxCloser.Start()
         sapi.mnuFileSaveToWave.PerformClick()
         m_boxCloser.Stop()
-
         Assert.Equal({"File Saved"}, m_boxes)
         Assert.False(File.Exists(wav))
     End Sub
