@@ -526,15 +526,10 @@ Friend Class frmCreateNewDorberex
         timerBrainwave.Enabled = False
 
         FirstProcess = Process.Start(theFile)
-        ' Start gives no process when the file goes to an editor that is already running.
-        If FirstProcess IsNot Nothing Then FirstProcess.WaitForExit()
-
-
-        If FirstProcess Is Nothing Then
-        ElseIf FirstProcess.ExitCode = 0 Then
-            FirstProcess.Close()
-        Else
-            ' The process has exited, so it is released, as Kill would throw.
+        ' Start gives no process when the file goes to an editor that is already running. An
+        ' editor that has exited is released, whatever its exit code.
+        If FirstProcess IsNot Nothing Then
+            FirstProcess.WaitForExit()
             FirstProcess.Close()
         End If
 
