@@ -261,6 +261,17 @@ HandleErr:
     End Function
 
     ''' <summary>
+    ''' Writes the BooksCategoriesTbl row that puts a book in General, category 1.
+    ''' </summary>
+    Public Sub LinkBookToGeneral(ByVal lngID As Integer)
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = cnDorberexLibrary
+        cmd.CommandText = "INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (?, 1)"
+        cmd.Parameters.Append(cmd.CreateParameter("BookID", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , lngID))
+        cmd.Execute()
+    End Sub
+
+    ''' <summary>
     ''' Saves the comment of a book through the library recordset, whose filter is then put back.
     ''' </summary>
     Public Function SetMyComment(ByVal lngID As Integer, ByVal strComment As String) As Boolean

@@ -83,11 +83,7 @@ Friend Class frmImportEntireFolderOfTextFiles
         rsDorberexLibrary.Fields("BookOriginalTextFileLocation").Value = sFile
         rsDorberexLibrary.UpdateBatch()
         ' Its category, General, also as the row that the category picker lists it by.
-        Dim cmd As New ADODB.Command
-        cmd.ActiveConnection = cnDorberexLibrary
-        cmd.CommandText = "INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (?, 1)"
-        cmd.Parameters.Append(cmd.CreateParameter("BookID", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , lngCurrentBookID))
-        cmd.Execute()
+        LinkBookToGeneral(lngCurrentBookID)
 
         File.Copy(sFile, sCopy, True)
         If chbRemoveAllUnderscores.Checked Then RemoveAllUnderscores(sCopy)

@@ -378,14 +378,8 @@ Partial Friend Class frmOrganize
                                 CategoryIDs = CategoryIDs.Where(Function(ID) ID <> CStr(TempCategoryID)).ToArray()
                                 rsCategoryMaintenance.Fields("BookCategory").Value = If(CategoryIDs.Length = 0, "1", Join(CategoryIDs, "."))
                                 rsCategoryMaintenance.Update()
-                                If CategoryIDs.Length = 0 Then
-                                    ' General's link row too, as an unassign of the last category writes it.
-                                    Dim cmd As New ADODB.Command
-                                    cmd.ActiveConnection = cnDorberexLibrary
-                                    cmd.CommandText = "INSERT INTO BooksCategoriesTbl (BookID, CategoryID) VALUES (?, 1)"
-                                    cmd.Parameters.Append(cmd.CreateParameter("BookID", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, , rsCategoryMaintenance.Fields("BookID").Value))
-                                    cmd.Execute()
-                                End If
+                                ' General's link row too, as an unassign of the last category writes it.
+                                If CategoryIDs.Length = 0 Then LinkBookToGeneral(rsCategoryMaintenance.Fields("BookID").Value)
                             End If
                             rsCategoryMaintenance.MoveNext()
                         Loop
